@@ -1,0 +1,186 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class IM_frmViewDebt
+    Inherits JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        components = New ComponentModel.Container()
+        Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(IM_frmViewDebt))
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(components)
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.JS_FindBar1 = New JS_FindBar()
+        Me.grbList = New JS_GroupControl()
+        Me.dgcList = New JS_GridControl()
+        Me.dgvList = New JS_GridView()
+        Me.JS_PrintBar1 = New JS_PrintBar()
+        CType(Me.DockManager1, ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        CType(Me.grbList, ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbList.SuspendLayout()
+        CType(Me.dgcList, ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Right
+        Me.DockPanel1.ID = New Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New Point(804, 0)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.FloatOnDblClick = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.Options.ShowMaximizeButton = False
+        Me.DockPanel1.OriginalSize = New Size(280, 200)
+        Me.DockPanel1.Size = New Size(280, 561)
+        Me.DockPanel1.Text = "Công cụ Tìm kiếm"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.JS_FindBar1)
+        Me.DockPanel1_Container.Location = New Point(4, 26)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New Size(273, 532)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Dock = DockStyle.Fill
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.IsUpdate = False
+        Me.JS_FindBar1.Location = New Point(0, 0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New Size(273, 532)
+        Me.JS_FindBar1.TabIndex = 0
+        Me.JS_FindBar1.UpdateVisible = True
+        '
+        'grbList
+        '
+        Me.grbList.AppearanceCaption.Font = New Font("Tahoma", 14.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        Me.grbList.AppearanceCaption.Options.UseFont = True
+        Me.grbList.CaptionImageOptions.Image = My.Resources.Resources.right_16x16
+        Me.grbList.Controls.Add(Me.dgcList)
+        Me.grbList.Controls.Add(Me.JS_PrintBar1)
+        Me.grbList.CustomHeaderButtonsLocation = DevExpress.Utils.GroupElementLocation.AfterText
+        Me.grbList.Dock = DockStyle.Fill
+        Me.grbList.IsCanEdit = False
+        Me.grbList.Location = New Point(0, 0)
+        Me.grbList.Name = "grbList"
+        Me.grbList.Size = New Size(804, 561)
+        Me.grbList.TabIndex = 0
+        Me.grbList.Text = "SỐ DƯ CÔNG NỢ HÀNG"
+        Me.grbList.Value = 0
+        '
+        'dgcList
+        '
+        Me.dgcList.Location = New Point(121, 55)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New Size(400, 200)
+        Me.dgcList.TabIndex = 1
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.CheckSelection = Nothing
+        Me.dgvList.ColumnCheck = CType(resources.GetObject("dgvList.ColumnCheck"), ObjectModel.Collection(Of String))
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.GridID = ""
+        Me.dgvList.IsCopyRight = False
+        Me.dgvList.IsCustomSelection = False
+        Me.dgvList.IsEnterFocus = False
+        Me.dgvList.IsRowHeader = True
+        Me.dgvList.MenuID = ""
+        Me.dgvList.MouseMoving = False
+        Me.dgvList.Name = "dgvList"
+        Me.dgvList.SetFocusCol = 0
+        '
+        'JS_PrintBar1
+        '
+        Me.JS_PrintBar1.Appearance.Font = New Font("Tahoma", 9.0!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_PrintBar1.Appearance.Options.UseFont = True
+        Me.JS_PrintBar1.CloseEnable = True
+        Me.JS_PrintBar1.CloseImage = CType(resources.GetObject("JS_PrintBar1.CloseImage"), Image)
+        Me.JS_PrintBar1.CloseText = "Đóng"
+        Me.JS_PrintBar1.CloseVisible = True
+        Me.JS_PrintBar1.Dock = DockStyle.Bottom
+        Me.JS_PrintBar1.GridEnable = True
+        Me.JS_PrintBar1.GridImage = My.Resources.Resources.addcalculatedfield_16x16
+        Me.JS_PrintBar1.GridText = "Tính lại số tồn kho"
+        Me.JS_PrintBar1.GridVisible = True
+        Me.JS_PrintBar1.Location = New Point(2, 521)
+        Me.JS_PrintBar1.Msg = ""
+        Me.JS_PrintBar1.Name = "JS_PrintBar1"
+        Me.JS_PrintBar1.PivotEnable = True
+        Me.JS_PrintBar1.PivotImage = CType(resources.GetObject("JS_PrintBar1.PivotImage"), Image)
+        Me.JS_PrintBar1.PivotText = "Pivot"
+        Me.JS_PrintBar1.PivotVisible = False
+        Me.JS_PrintBar1.PrintEnable = True
+        Me.JS_PrintBar1.PrintImage = My.Resources.Resources.Apply_16x16
+        Me.JS_PrintBar1.PrintText = "Chọn"
+        Me.JS_PrintBar1.PrintVisible = True
+        Me.JS_PrintBar1.Size = New Size(800, 38)
+        Me.JS_PrintBar1.TabIndex = 0
+        '
+        'IM_frmViewDebt
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = AutoScaleMode.Font
+        Me.ClientSize = New Size(1084, 561)
+        Me.Controls.Add(Me.grbList)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "IM_frmViewDebt"
+        Me.Padding = New Padding(0)
+        Me.Text = "Số dư công nợ hàng"
+        CType(Me.DockManager1, ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        CType(Me.grbList, ComponentModel.ISupportInitialize).EndInit()
+        Me.grbList.ResumeLayout(False)
+        CType(Me.dgcList, ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As JS_GroupControl
+    Friend WithEvents JS_FindBar1 As JS_FindBar
+    Friend WithEvents JS_PrintBar1 As JS_PrintBar
+    Friend WithEvents dgcList As JS_GridControl
+    Friend WithEvents dgvList As JS_GridView
+End Class
