@@ -58,7 +58,7 @@ Public Class CL_cmbPRList
         End If
     End Sub
     Private Sub ShowAdd()
-        Dim MenuAllow As New Normevel.SV.JS_MenuAllow
+        Dim MenuAllow As New JS_MenuAllow
         With MenuAllow
             .MenuID = MenuID
             .UserID = JS_Common.JS_LoginID

@@ -60,7 +60,7 @@ Public Class CL_cmbServFee
     End Sub
 
     Private Sub ShowAdd()
-        Dim MenuAllow As New Normevel.SV.JS_MenuAllow
+        Dim MenuAllow As New JS_MenuAllow
         With MenuAllow
             .MenuID = MenuID
             .UserID = JS_Common.JS_LoginID

@@ -9,7 +9,6 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.Utils.Menu
-Imports SV = Normevel.Svr
 Imports FastReport
 Imports FastReport.Export.PdfSimple
 

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports CryptoHelpers.CryptoUtil
 
 
-Namespace SqlAccess
+Namespace SV
 ''' <summary>
 ''' 連接設定
 ''' </summary>
@@ -34,6 +34,14 @@ Public Class SqlSvr
 
     Public Property SqlText As String
     Public Property CustomerID As String
+        Get
+            Return _CustomerID
+        End Get
+        Set(value As String)
+            _CustomerID = value : SqlOpen()
+        End Set
+    End Property
+    Private _CustomerID As String
     Public Property EncryptPVStr As String
     Public Property SqlCmdType As CommandType
 
@@ -45,7 +53,9 @@ Public Class SqlSvr
 #End Region
 
     Sub New()
-
+        Svr = New SvrInfo : SqlConn = New SqlConnection
+        SqlComm = New SqlCommand With {.Connection = SqlConn} : SqlDA = New SqlDataAdapter(SqlComm)
+        AddHandler SqlDA.RowUpdated, Sub(s, e) If TypeOf e.Errors Is DBConcurrencyException Then e.Status = UpdateStatus.Continue ' a save procedure's row count is not a concurrency check
     End Sub
 
 #Region "Dispose"
@@ -59,8 +69,22 @@ Public Class SqlSvr
     Public Function IsConnected() As Boolean
         ' Returns True for every state except Closed, so a Broken connection also counts as
         ' connected.
+        If SqlConn.State = ConnectionState.Closed Then SqlOpen()
         Return SqlConn.State <> ConnectionState.Closed
     End Function
+
+    ''' <summary>Opens SqlConn from the CustomerID's profile row (Server, Database, UserID, Password) in &lt;app&gt;\Normevel.Info.xml.</summary>
+    Private Sub SqlOpen()
+        Try
+            SqlConn.Close()
+            Dim dt = New XmlData().Table1XmlSchema(IO.Path.Combine(AppFolder(), "Normevel.Info.xml"))
+            Dim r = dt.Select().First(Function(x) String.Compare(x("CustomerID").ToString, CustomerID, True) = 0)
+            SqlConn.ConnectionString = New SqlConnectionStringBuilder With {.DataSource = r("Server"), .InitialCatalog = r("Database"), .UserID = r("UserID"), .Password = r("Password")}.ConnectionString
+            SqlConn.Open()
+        Catch ex As Exception
+            Call WriteLogFile(ex.ToString)
+        End Try
+    End Sub
 #End Region
 
 #Region "Para"
@@ -78,7 +102,7 @@ Public Class SqlSvr
 
     Public Sub SqlParaAdd(_Name As String, _SqlDbType As SqlDbType, _Size As Integer, _Value As String)
         ' _Size limits the parameter length for variable-length types such as NVarChar.
-        SqlComm.Parameters.Add(New SqlParameter(_Name, _SqlDbType, _Size) With {.Value = _Value})
+        SqlComm.Parameters.Add(New SqlParameter(_Name, _SqlDbType, _Size) With {.SourceColumn = _Value})
     End Sub
 
 #End Region
@@ -173,17 +197,15 @@ Public Class SqlSvr
     Public Function TableSave(_dt As DataTable) As Boolean
 
         Try
-            ' The file path comes from the user. A cancelled InputBox yields an empty string, and
-            ' that is passed through unchanged.
-            Using eExcel As New ExcuteExcel(InputBox("请输入路径", , "e:\test.xls"))
-
-
-                eExcel.DataSource(_dt, "")
-                eExcel.DataDtl()
-
-            End Using
+            Me.SqlComm.CommandText = Me.SqlText
+            Me.SqlComm.CommandType = Me.SqlCmdType
+            Me.SqlDA.InsertCommand = Me.SqlComm : Me.SqlDA.UpdateCommand = Me.SqlComm
+            Me.SqlDA.Update(_dt.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent))
         Catch ex As Exception
+            Call WriteLogFile(ex.ToString)
+            Return False
         End Try
+        Return True
 
     End Function
 
@@ -191,16 +213,19 @@ Public Class SqlSvr
     Public Function TableSave(_Data1 As DataTable, _TableName As String) As Boolean
 
         Try
-            ' _TableName is used as the output file path, not as a sheet or table name.
-            Using eExcel As New ExcuteExcel(_TableName)
-
-
-                eExcel.DataSource(_Data1, "")
-                eExcel.DataDtl()
-
+            ' Columns by ordinal, as SqlBulkCopy without mappings; one parameterised INSERT per row.
+            Using cmd As New SqlCommand("INSERT INTO [" & Replace(_TableName, "]", "]]") & "] VALUES (@p" & String.Join(",@p", Enumerable.Range(0, _Data1.Columns.Count)) & ")", Me.SqlConn)
+                For Each r As DataRow In _Data1.Rows
+                    cmd.Parameters.Clear()
+                    For i = 0 To _Data1.Columns.Count - 1 : cmd.Parameters.AddWithValue("@p" & i, r(i)) : Next
+                    cmd.ExecuteNonQuery()
+                Next
             End Using
         Catch ex As Exception
+            Call WriteLogFile(ex.ToString)
+            Return False
         End Try
+        Return True
 
 
     End Function
@@ -360,7 +385,7 @@ Public Class XmlData
             _ds.Tables.Add(_dt)
 
             'Get(row)ds to xmlScheme:
-            _ds.WriteXmlSchema(appPath + "/../" + xmlFile)
+            _ds.WriteXml(xmlFile, XmlWriteMode.WriteSchema)
 
 
         Catch ex As Exception
@@ -391,16 +416,15 @@ Public Class XmlData
         Dim _ds As DataSet = New DataSet("ds")
 
         '读取XmlSchema/并且转换成ds】
-        _ds.ReadXmlSchema(appPath + "/../" + xmlFile)
+        Try : _ds.ReadXml(xmlFile) : Catch ex As Exception : Return Nothing : End Try
 
         If _ds Is Nothing Then
             MsgBox("没有处理好的XML结构文件，程序挂起，请处理好文件后打开程序", MsgBoxStyle.Critical + vbOKOnly)
-            End
+            Return Nothing
         End If
 
-        ' Index 1 is the second table, so the schema file must define at least two tables. Clone
-        ' copies the structure without any rows.
-        Dim dt As DataTable = _ds.Tables(1).Clone
+        ' The file's first table with its rows (inline schema), as Normevel.Info.xml holds it.
+        Dim dt As DataTable = If(_ds.Tables.Count > 0, _ds.Tables(0), Nothing)
 
         Return dt
 

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Text
 Imports NormevelAp.Modules
 
-Namespace SqlAccess
+Namespace SV
 Partial Public Class SqlDataAccess
     Public Property EncryptPVStr As String
     Public Property CustomerID As String

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Namespace SqlAccess
+Namespace SV
 ''' <summary>
 ''' Holds the server settings. A new instance is created only when "load_cfg" returns exactly one
 ''' row.
