@@ -1,0 +1,49 @@
+-- Sample of the Oracle ERP views that the Oracle sync reads (CL_clsOracleSyn, AD_frmDemo), for the Oracle stand-in
+-- (stubs/Oracle): one MariaDB table per view, in database `oracle`, with a few rows. Rows dated 2018-10-01 (the date
+-- AD_frmDemo asks for) and rows dated yesterday (picked up by a sync from the last sync date). Safe to load again.
+
+DROP TABLE IF EXISTS CALBEDEX_ITEM_LIST_V;
+CREATE TABLE CALBEDEX_ITEM_LIST_V (
+  MA_HANG VARCHAR(25) NOT NULL PRIMARY KEY,
+  TEN_HANG VARCHAR(150),
+  NHOM_HANG VARCHAR(15),
+  TEN_NHOM VARCHAR(150),
+  MODEL VARCHAR(50),
+  UOM_CODE VARCHAR(20),
+  THOI_HAN_BAO_HANH VARCHAR(50),
+  CREATION_DATE DATETIME
+);
+INSERT INTO CALBEDEX_ITEM_LIST_V VALUES
+  ('MG-7KG-01', 'Máy giặt cửa trên 7kg', 'MG', 'Máy giặt', 'WT7-01', 'Cái', '24 tháng', '2018-10-01 09:00:00'),
+  ('TL-180L-01', 'Tủ lạnh 2 cửa 180 lít', 'TL', 'Tủ lạnh', 'RF180-01', 'Cái', '12 tháng', '2018-10-01 10:30:00'),
+  ('MG-9KG-02', 'Máy giặt cửa trước 9kg', 'MG', 'Máy giặt', 'WF9-02', 'Cái', '24 tháng', CURDATE() - INTERVAL 1 DAY),
+  ('DH-1HP-01', 'Điều hòa 1 chiều 1HP', 'DH', 'Điều hòa', 'AC1-01', 'Bộ', '36 tháng', CURDATE() - INTERVAL 1 DAY);
+
+DROP TABLE IF EXISTS CALBEDEX_LIST_CUSTOMER_T;
+CREATE TABLE CALBEDEX_LIST_CUSTOMER_T (
+  MA_KH VARCHAR(20) NOT NULL,
+  SITE_USE_ID VARCHAR(20) NOT NULL,
+  TEN_KH VARCHAR(250),
+  DIA_CHI_KH VARCHAR(250),
+  MA_SO_THUE_KH VARCHAR(20),
+  CREATION_DATE DATETIME,
+  PRIMARY KEY (MA_KH, SITE_USE_ID)
+);
+INSERT INTO CALBEDEX_LIST_CUSTOMER_T VALUES
+  ('KH001', '1001', 'Công ty TNHH Điện máy Sao Mai', '12 Lê Lợi, Quận 1, TP. Hồ Chí Minh', '0301234567', '2018-10-01 08:00:00'),
+  ('KH002', '1002', 'Cửa hàng Điện lạnh Hòa Bình', '45 Trần Phú, Hà Đông, Hà Nội', '0107654321', CURDATE() - INTERVAL 1 DAY);
+
+DROP TABLE IF EXISTS CALBEDEX_ITEM_SERIAL_SALE_OUT_V;
+CREATE TABLE CALBEDEX_ITEM_SERIAL_SALE_OUT_V (
+  MA_HANG VARCHAR(25),
+  NGAY_BAN DATE,
+  SERIAL_NUMBER VARCHAR(30) NOT NULL PRIMARY KEY,
+  MA_KH VARCHAR(30),
+  SITE_USE_ID VARCHAR(30),
+  SO_PHIEU VARCHAR(25)
+);
+INSERT INTO CALBEDEX_ITEM_SERIAL_SALE_OUT_V VALUES
+  ('MG-7KG-01', '2018-10-01', 'SN-MG7-000001', 'KH001', '1001', 'XB-1810-0001'),
+  ('TL-180L-01', '2018-10-01', 'SN-TL180-000001', 'KH001', '1001', 'XB-1810-0001'),
+  ('MG-9KG-02', CURDATE() - INTERVAL 1 DAY, 'SN-MG9-000001', 'KH002', '1002', 'XB-0001'),
+  ('DH-1HP-01', CURDATE() - INTERVAL 1 DAY, 'SN-DH1-000001', 'KH002', '1002', 'XB-0001');
