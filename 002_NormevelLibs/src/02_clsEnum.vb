@@ -19,4 +19,14 @@ Public Enum JS_MsgImage
     ''' </summary>
     StopOrQuit = 9
 End Enum
+''' <summary>
+''' Column kinds of JS_DelRow and Jx_TableCreate (1 Decimal, 2 Byte, 3 Date, 4 Boolean). Any other
+''' code, 0 included, compares as text; Jx_TableCreate makes text columns for all but 1 to 3.
+''' </summary>
+Public Enum clsTypeColumn
+    [Decimal] = 1
+    [Byte] = 2
+    [DateTime] = 3
+    [Boolean] = 4
+End Enum
 #End Region

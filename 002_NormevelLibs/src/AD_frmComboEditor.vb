@@ -60,7 +60,7 @@ Public Class AD_frmComboEditor
         nudColType.MaxValue = 4
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickAdd
-        iStatus = ActionBarStatus.Added
+        iStatus = JS_Status.Add
         Combo.ListData.Rows.Add()
         ' Rows.Add must come first so the last position is the new row and the bound editors show
         ' it.
@@ -81,7 +81,7 @@ Public Class AD_frmComboEditor
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickEdit(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickEdit
-        iStatus = ActionBarStatus.Edited
+        iStatus = JS_Status.Edit
     End Sub
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSave
         If Not BefSave() Then Return

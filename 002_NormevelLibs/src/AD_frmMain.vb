@@ -200,7 +200,7 @@ Public Class AD_frmMain
 
     Private Sub Me_StyleChanged(sender As Object, e As EventArgs) Handles Me.StyleChanged
         ' Re-applies Tahoma 9 as the default font after each style change.
-        AppearanceObject.DefaultFont = New Drawing.Font("Tahoma", 9.0!, Drawing.FontStyle.Regular)
+        AppearanceObject.DefaultFont = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular)
         AppearanceObject.DefaultMenuFont = AppearanceObject.DefaultFont
     End Sub
     Private Sub Me_BackColorChanged(sender As Object, e As EventArgs) Handles Me.BackColorChanged

@@ -38,13 +38,13 @@ Public Class AD_frmPrintListed
         For i As Integer = 0 To dgvList.GetSelectedRows.Count - 1
             With dgvList.GetDataRow(dgvList.GetSelectedRows(i))
                 .Item("IsSelected") = 1
-                ParaFR.EntryID = .Item("PrintID")
-                ParaFR.EntryText = .Item("PrintName")
+                MenuAllow.ParaFR.EntryID = .Item("PrintID")
+                MenuAllow.ParaFR.EntryText = .Item("PrintName")
             End With
         Next
         ' With more than one row ticked, EntryID is cleared so the caller must read the IsSelected
         ' flags instead; EntryText still holds the last ticked row's name.
-        If dgvList.GetSelectedRows.Count > 1 Then ParaFR.EntryID = ""
+        If dgvList.GetSelectedRows.Count > 1 Then MenuAllow.ParaFR.EntryID = ""
         ' Commits the flags so the RejectChanges on Close cannot undo a confirmed choice.
         Listed.ListData.AcceptChanges()
     End Sub
@@ -107,7 +107,7 @@ Public Class AD_frmPrintListed
                 JS_ActionBar1.Msg = "Không có gì để lưu cả."
                 Exit Sub
             End If
-            ParaFR.EntryID = r("PrintID")
+            MenuAllow.ParaFR.EntryID = r("PrintID")
         End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub

@@ -79,7 +79,7 @@ Public Class AD_frmUserLine
         JS_ActionBar1.DataSource = ListData
         ' StatusChanged reads iStatus, so every load, including Undo, returns the grid to
         ' read-only view.
-        iStatus = EnumStatus.View
+        iStatus = JS_Status.View
     End Sub
 
     Private Function ListSave() As Boolean
@@ -154,7 +154,7 @@ Public Class AD_frmUserLine
         'Mục đích: Nhấn nút edit( thêm, sửa)
         'Tham số: Không
         '=================================================================================================
-        iStatus = EnumStatus.Edit
+        iStatus = JS_Status.Edit
     End Sub
 
     Private Sub JS_ActionBar1_ClickSave(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSave
@@ -180,7 +180,7 @@ Public Class AD_frmUserLine
         '=================================================================================================
         With dgvList
             ' Any status above View makes the grid editable.
-            .OptionsBehavior.ReadOnly = IIf(iStatus > EnumStatus.View, False, True)
+            .OptionsBehavior.ReadOnly = IIf(iStatus > JS_Status.View, False, True)
 
             .OptionsView.ShowAutoFilterRow = CanClose
             .OptionsCustomization.AllowSort = CanClose

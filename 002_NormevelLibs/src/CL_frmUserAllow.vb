@@ -50,7 +50,7 @@ Public Class CL_frmUserAllow
         dgvList.BestFitColumns()
 
         ' Every load, undo or save returns to view mode, which makes the grid read-only.
-        iStatus = eStatus.View
+        iStatus = JS_Status.View
     End Sub
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -75,7 +75,7 @@ Public Class CL_frmUserAllow
     End Sub
 
     Private Sub JS_ActionBar1_ClickEdit(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickEdit
-        iStatus = eStatus.Edit
+        iStatus = JS_Status.Edit
     End Sub
 
     Private Sub JS_ActionBar1_ClickUndo(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
@@ -93,7 +93,7 @@ Public Class CL_frmUserAllow
         optMenu.Enabled = CanClose
 
         With dgvList
-            .OptionsBehavior.ReadOnly = IIf(iStatus > eStatus.View, False, True)
+            .OptionsBehavior.ReadOnly = IIf(iStatus > JS_Status.View, False, True)
             .OptionsView.ShowAutoFilterRow = True
             ' With sorting off, a header click only toggles the column instead of also sorting it.
             .OptionsCustomization.AllowSort = False

@@ -72,7 +72,7 @@ Public Class FR_frmManager
     Private Sub DataSourceChanged(sender As Object, e As EventArgs) Handles dgvList.DataSourceChanged
         ' View-only when at least one template exists, otherwise no status at all. This runs
         ' whenever the list grid gets a new data source.
-        iStatus = IIf(InfoFR.ListData.Rows.Count > 0, JS_Status.IsViewOnly, JS_Status.IsNone)
+        iStatus = IIf(InfoFR.ListData.Rows.Count > 0, JS_Status.View, JS_Status.None)
     End Sub
 
     Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
@@ -111,11 +111,11 @@ Public Class FR_frmManager
 
     Private Sub JS_ActionBar1_ClickAdd(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
         InfoFR.ListAdd()
-        iStatus = JS_Status.IsAdd
+        iStatus = JS_Status.Add
     End Sub
 
     Private Sub JS_ActionBar1_ClickEdit(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickEdit
-        iStatus = JS_Status.isEdit
+        iStatus = JS_Status.Edit
     End Sub
 
     Private Sub JS_ActionBar1_ClickDel(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickDel
@@ -141,7 +141,7 @@ Public Class FR_frmManager
         End If
         ' The stored FileName is the bare name from the last Browse, not the full path shown.
         InfoFR.ListPosition("FileName") = ReportFile
-        If InfoFR.ListSave(mSave) Then iStatus = JS_Status.isViewOnly
+        If InfoFR.ListSave(mSave) Then iStatus = JS_Status.View
     End Sub
 
 

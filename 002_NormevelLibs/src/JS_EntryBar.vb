@@ -1,6 +1,6 @@
 Public Class JS_EntryBar
 #Region "Prop"
-    <System.ComponentModel.DesignerSerialization(System.ComponentModel.DesignerSerializationVisibility.Hidden),
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden),
      System.ComponentModel.Browsable(False)>
     Public Property Entry As New JS_EntryInfo
 

@@ -28,7 +28,7 @@ Module JS_Menu
                 .AllowLoad()
                 ' When the right is refused, no screen is created and nothing is logged.
                 If Not .IsRun Then
-                    Call JS_MsgBox("Anh/Chị không có quyền sử dụng chức năng này.", , JS_MsgImage.Warning)
+                    Call JS_MsgBox("Anh/Chị không có quyền sử dụng chức năng này.", MsgBoxStyle.OkOnly, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
                     Exit Sub
                 End If
             End With

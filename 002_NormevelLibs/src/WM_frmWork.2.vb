@@ -10,8 +10,6 @@ Imports System.Drawing
 Partial Public Class WM_frmWork
     Inherits Normevel.Libs.JS_Form
 
-    Private Property List As WM_clsWork
-    Private Property Calc As JS_UnitAmt
 
 #Region "Load"
     Private Sub GridList()

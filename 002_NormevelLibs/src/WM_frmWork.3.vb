@@ -13,7 +13,6 @@ Imports DevExpress.XtraGrid.Views.Grid
 Partial Public Class WM_frmWork
     Inherits JS_Form
 
-    Private List As WM_clsWork
     Private Sub Me_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F7
