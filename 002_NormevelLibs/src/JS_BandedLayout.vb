@@ -25,8 +25,8 @@ Public Class JS_BandedLayout
         Dim tmp_Col = From row In JS_Common.JS_cbGridCol Where row.Field(Of String)("GridID").Equals(GridID, StringComparison.CurrentCultureIgnoreCase) Select row
         Dim tmp_Row0 As New DataTable()
         Dim tmp_Col0 As New DataTable()
-        tmp_Row0 = If(tmp_Row.Any(), tmp_Row.CopyToDataTable(), JS_Common.JS_cbGridList.Clone())
-        tmp_Col0 = If(tmp_Col.Any(), tmp_Col.CopyToDataTable(), JS_Common.JS_cbGridCol.Clone())
+        tmp_Row0 = tmp_Row.AsDataView().ToTable().Copy()
+        tmp_Col0 = tmp_Col.AsDataView().ToTable().Copy()
         Dim d_Row As DataRow
         Me.BandedGrid.Columns.Clear()
         Me.BandedGrid.GridID = GridID

@@ -40,8 +40,8 @@ Public Class JS_GridLayout
         Dim dtGridCol As New DataTable
         ' The filtered rows are copied into separate tables, so the work below does not depend on
         ' the shared lists.
-        dtGridList = If(rows.Any(), rows.CopyToDataTable(), JS_cbGridList.Clone())
-        dtGridCol = If(rowsCol.Any(), rowsCol.CopyToDataTable(), JS_cbGridCol.Clone())
+        dtGridList = rows.AsDataView.ToTable.Copy
+        dtGridCol = rowsCol.AsDataView.ToTable.Copy
         GridView.Columns.Clear()
         GridView.GridID = GridID
         ' Without a grid definition row no columns are built, and the view is left with none after

@@ -391,8 +391,24 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A Form with the extra look-and-feel properties; Appearance font/colours apply to the form.</summary>
     Public Class XtraForm
         Inherits Form
+        Private fSkinBack As Color = Color.Empty
         Public Sub New()
             AddHandler Appearance.Changed, Sub() Appearance.ApplyTo(Me)
+            AddHandler Global.DevExpress.LookAndFeel.UserLookAndFeel.Default.StyleChanged, AddressOf DefaultSkinChanged
+        End Sub
+        ''' <summary>A new application skin repaints the form in that skin's colour (BackColorChanged fires),
+        ''' unless the form has a colour of its own.</summary>
+        Private Sub DefaultSkinChanged(sender As Object, e As EventArgs)
+            If IsDisposed OrElse Not LookAndFeel.UseDefaultLookAndFeel Then Return
+            If BackColor <> SystemColors.Control AndAlso BackColor <> fSkinBack Then Return
+            Dim h = LookAndFeel.ActiveSkinName.GetHashCode()
+            Dim c = SystemColors.Control
+            fSkinBack = Color.FromArgb(Math.Max(0, c.R - (h And 7)), Math.Max(0, c.G - ((h >> 3) And 7)), Math.Max(0, c.B - ((h >> 6) And 7)))
+            BackColor = fSkinBack
+        End Sub
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then RemoveHandler Global.DevExpress.LookAndFeel.UserLookAndFeel.Default.StyleChanged, AddressOf DefaultSkinChanged
+            MyBase.Dispose(disposing)
         End Sub
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel

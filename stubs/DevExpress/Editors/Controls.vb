@@ -747,15 +747,19 @@ Namespace DevExpress.XtraEditors
                 AddHandler fCm.PositionChanged, AddressOf CmChanged
                 AddHandler fCm.ListChanged, AddressOf CmChanged
             End If
+            fLastPos = Position
             Rebuild() : UpdateText()
         End Sub
         Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
             MyBase.OnBindingContextChanged(e)
             If fSource IsNot Nothing Then Bind()
         End Sub
+        Private fLastPos As Integer = -1
         Private Sub CmChanged(sender As Object, e As EventArgs)
             UpdateText()
-            If TypeOf e IsNot ListChangedEventArgs Then RaiseEvent PositionChanged(Me, EventArgs.Empty)
+            If Position = fLastPos Then Return
+            fLastPos = Position
+            RaiseEvent PositionChanged(Me, EventArgs.Empty)
         End Sub
         Public ReadOnly Property Count As Integer
             Get

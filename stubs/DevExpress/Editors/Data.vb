@@ -95,10 +95,6 @@ Namespace DevExpress.Data.Filtering
             Next
             Return sb.ToString()
         End Function
-        ' The condition in DataView.RowFilter syntax.
-        Public Overridable Function ToRowFilter() As String
-            Return Substitute(AddressOf OperandValue.ToRowFilterLiteral)
-        End Function
         Public Overrides Function ToString() As String
             Return Substitute(AddressOf OperandValue.ToLiteral)
         End Function
@@ -130,9 +126,6 @@ Namespace DevExpress.Data.Filtering
         Public Overrides Function ToString() As String
             Return "[" & PropertyName & "]"
         End Function
-        Public Overrides Function ToRowFilter() As String
-            Return "[" & PropertyName.Replace("]", "\]") & "]"
-        End Function
     End Class
 
     Public Class OperandValue
@@ -145,29 +138,6 @@ Namespace DevExpress.Data.Filtering
         Public Property Value As Object
         Public Overrides Function ToString() As String
             Return ToLiteral(Value)
-        End Function
-        Public Overrides Function ToRowFilter() As String
-            Return ToRowFilterLiteral(Value)
-        End Function
-        Friend Shared Function ToRowFilterLiteral(v As Object) As String
-            If v Is Nothing OrElse v Is DBNull.Value Then Return "NULL"
-            If TypeOf v Is CriteriaOperator Then Return DirectCast(v, CriteriaOperator).ToRowFilter()
-            If TypeOf v Is Boolean Then Return If(CBool(v), "True", "False")
-            If TypeOf v Is Date Then Return "#" & CDate(v).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#"
-            If TypeOf v Is String OrElse TypeOf v Is Char OrElse TypeOf v Is Guid Then Return "'" & Convert.ToString(v).Replace("'", "''") & "'"
-            Return Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)
-        End Function
-        ' Text for a LIKE pattern: [ ] * % escaped, quotes doubled.
-        Friend Shared Function EscapeLike(v As Object) As String
-            Dim sb As New System.Text.StringBuilder()
-            For Each ch In Convert.ToString(v)
-                Select Case ch
-                    Case "["c, "]"c, "*"c, "%"c : sb.Append("["c).Append(ch).Append("]"c)
-                    Case "'"c : sb.Append("''")
-                    Case Else : sb.Append(ch)
-                End Select
-            Next
-            Return sb.ToString()
         End Function
         Friend Shared Function ToLiteral(v As Object) As String
             If v Is Nothing OrElse v Is DBNull.Value Then Return "Null"
@@ -192,18 +162,6 @@ Namespace DevExpress.Data.Filtering
         Public Overrides Function ToString() As String
             Return OperatorType.ToString() & "(" & String.Join(", ", Operands.Select(Function(o) If(o Is Nothing, "Null", o.ToString()))) & ")"
         End Function
-        Public Overrides Function ToRowFilter() As String
-            Dim p = If(Operands.Count > 0 AndAlso Operands(0) IsNot Nothing, Operands(0).ToRowFilter(), "")
-            Dim v = If(Operands.Count > 1, TryCast(Operands(1), OperandValue), Nothing)
-            Dim lit = If(v Is Nothing, "", OperandValue.EscapeLike(v.Value))
-            Select Case OperatorType
-                Case FunctionOperatorType.Contains : Return $"{p} LIKE '%{lit}%'"
-                Case FunctionOperatorType.StartsWith : Return $"{p} LIKE '{lit}%'"
-                Case FunctionOperatorType.EndsWith : Return $"{p} LIKE '%{lit}'"
-                Case FunctionOperatorType.IsNullOrEmpty : Return $"({p} IS NULL OR {p} = '')"
-                Case Else : Return p
-            End Select
-        End Function
     End Class
 
     Public Class BinaryOperator
@@ -221,10 +179,6 @@ Namespace DevExpress.Data.Filtering
             Dim ops = {"=", "<>", ">", "<", "<=", ">=", "Like"}
             Return $"{LeftOperand} {ops(CInt(OperatorType))} {RightOperand}"
         End Function
-        Public Overrides Function ToRowFilter() As String
-            Dim ops = {"=", "<>", ">", "<", "<=", ">=", "LIKE"}
-            Return $"{LeftOperand?.ToRowFilter()} {ops(CInt(OperatorType))} {RightOperand?.ToRowFilter()}"
-        End Function
     End Class
 
     Public Class GroupOperator
@@ -238,10 +192,6 @@ Namespace DevExpress.Data.Filtering
         Public Overrides Function ToString() As String
             If Operands.Count = 1 Then Return Operands(0).ToString()
             Return String.Join(If(OperatorType = GroupOperatorType.And, " And ", " Or "), Operands.Select(Function(o) "(" & o.ToString() & ")"))
-        End Function
-        Public Overrides Function ToRowFilter() As String
-            If Operands.Count = 1 Then Return Operands(0).ToRowFilter()
-            Return String.Join(If(OperatorType = GroupOperatorType.And, " AND ", " OR "), Operands.Select(Function(o) "(" & o.ToRowFilter() & ")"))
         End Function
     End Class
 End Namespace

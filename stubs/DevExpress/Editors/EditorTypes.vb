@@ -570,6 +570,9 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemCalcEdit
         Inherits RepositoryItemPopupBase
+        Public Sub New()
+            DisplayFormat.FormatType = FormatType.Numeric : EditFormat.FormatType = FormatType.Numeric
+        End Sub
         Public Property Precision As Integer = 6
         Public Property ShowCloseButton As Boolean
         Public Property IsFloatValue As Boolean = True
@@ -589,6 +592,7 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItemButtonEdit
         Public Sub New()
             Buttons(0).Kind = ButtonPredefines.SpinUp
+            DisplayFormat.FormatType = FormatType.Numeric : EditFormat.FormatType = FormatType.Numeric
         End Sub
         Public Property MinValue As Decimal
         Public Property MaxValue As Decimal

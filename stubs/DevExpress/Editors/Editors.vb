@@ -832,7 +832,7 @@ Namespace DevExpress.XtraEditors
             If bytes Is Nothing OrElse bytes.Length = 0 Then Return Nothing
             Try
                 Using ms As New MemoryStream(bytes)
-                    Return New Bitmap(Image.FromStream(ms))
+                    Return New Bitmap(System.Drawing.Image.FromStream(ms))
                 End Using
             Catch ex As ArgumentException
                 Return Nothing
@@ -847,12 +847,13 @@ Namespace DevExpress.XtraEditors
                 Return ms.ToArray()
             End Using
         End Function
-        Public Property Image As Image
+        ' Typed Object so that a data binding can push DBNull (no picture) through Mono's Binding.
+        Public Property Image As Object
             Get
                 Return fImage
             End Get
-            Set(value As Image)
-                If Properties.PictureStoreMode = PictureStoreMode.ByteArray Then EditValue = ToBytes(value) Else EditValue = value
+            Set(value As Object)
+                If Properties.PictureStoreMode = PictureStoreMode.ByteArray Then EditValue = ToBytes(ToImage(value)) Else EditValue = ToImage(value)
             End Set
         End Property
         Public Overrides Sub UpdateDisplayText()
@@ -868,7 +869,7 @@ Namespace DevExpress.XtraEditors
             Using dlg As New OpenFileDialog With {.Filter = "Images|*.png;*.jpg;*.jpeg;*.bmp;*.gif|All files|*.*"}
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
                 Using fs = File.OpenRead(dlg.FileName)
-                    Image = New Bitmap(Image.FromStream(fs))
+                    Image = New Bitmap(System.Drawing.Image.FromStream(fs))
                 End Using
             End Using
         End Sub

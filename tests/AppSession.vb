@@ -1,0 +1,75 @@
+Imports System.Threading
+Imports Normevel.Libs
+
+' Test helper: the session that the login sets up once its checks pass. The licence check itself stays in force
+' (the central server can't be reached); tests begin behind it, as the program's PressOK leaves things.
+Public Module AppSession
+    ''' <summary>The texts of the message boxes answered by Answer, newest last.</summary>
+    Public Messages As New List(Of String)
+
+    ''' <summary>Connects through the program's own SqlSvr with the DEMO profile and sets what PressOK sets.</summary>
+    Public Sub SignIn(Optional user As String = "ADMIN")
+        JS_Common.Js_Svr = New SV.SqlSvr
+        JS_Common.Js_Svr.Svr.LoginID = user
+        JS_Common.Js_Svr.CustomerID = "DEMO"
+        Assert.IsTrue(JS_Common.Js_Svr.IsConnected, "the stand-in must be running (stubs/SqlServer/start.sh)")
+        JS_Common.JS_LoginID = user
+        JS_Common.JS_OutputName = user & "1"
+        JS_Common.JS_BranchID = "CN01"
+        JS_Common.JS_DesignMode = False
+    End Sub
+
+    ''' <summary>Signs in and loads the system lists, as the main window does after the login.</summary>
+    Public Sub SystemLoad(Optional user As String = "ADMIN")
+        SignIn(user)
+        JS_Menu.JS_SystemLoad()
+    End Sub
+
+    ''' <summary>Opens AD_frmMain; its login dialog is closed with OK once the session is set up.</summary>
+    Public Function OpenMain(Optional user As String = "ADMIN") As AD_frmMain
+        Dim main As AD_frmMain = Nothing
+        Answer(Function(f)
+                   If TypeOf f Is AD_frmLoginOne Then
+                       SignIn(user)
+                       f.DialogResult = DialogResult.OK
+                       Return True
+                   End If
+                   Return False
+               End Function)
+        main = New AD_frmMain
+        main.Show()
+        Pump(Function() main.AD_ucMenu1.navMenuERP.Groups.Count > 0, 30)
+        Return main
+    End Function
+
+    Private WithEvents Answerer As Windows.Forms.Timer
+    Private Handler As Func(Of Form, Boolean)
+
+    ''' <summary>From now on answers the program's dialogs: message boxes get OK (their text is kept in
+    ''' Messages); other forms go to the handler.</summary>
+    Public Sub Answer(Optional handler As Func(Of Form, Boolean) = Nothing)
+        AppSession.Handler = handler
+        If Answerer Is Nothing Then Answerer = New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+    End Sub
+
+    Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If TypeOf f Is JS_MsgShow AndAlso f.Visible Then
+                Messages.Add(CType(f, JS_MsgShow).Msg)
+                f.DialogResult = DialogResult.OK
+            ElseIf f.Modal AndAlso Handler IsNot Nothing Then
+                Handler(f)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs the message loop until the condition holds or the seconds run out.</summary>
+    Public Function Pump(condition As Func(Of Boolean), seconds As Integer) As Boolean
+        Dim until = Date.Now.AddSeconds(seconds)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return condition()
+    End Function
+End Module
