@@ -57,7 +57,21 @@ Public Class LiveTests
         f.Dispose()
     End Sub
 
-    <Test> Public Sub Link2DownloadsBesideTheProgram()
+    <Test> Public Sub EmptyPathOrNoFileGivesTheDefaultLinks()
+        File.Delete(InfoFile)
+        Dim f = OpenLive()
+        Dim defaults = {Field(f, "txtPath1").Text, Field(f, "txtPath2").Text}
+        f.Dispose()
+        Assert.That(defaults(0), Does.Contain("hash="))
+
+        WriteProfiles({"NEW", "", #1/1/2025#})
+        f = OpenLive()
+        Assert.AreEqual(defaults, {Field(f, "txtPath1").Text, Field(f, "txtPath2").Text})
+        f.Dispose()
+    End Sub
+
+    <TestCase("btnLink1", "txtPath1"), TestCase("btnLink2", "txtPath2")>
+    Public Sub LinkDownloadsBesideTheProgram(button As String, box As String)
         Dim port = 18000 + New Random().Next(1000)
         Dim body = Text.Encoding.ASCII.GetBytes(New String("u"c, 200000))
         Using listener As New HttpListener()
@@ -79,8 +93,8 @@ Public Class LiveTests
             File.Delete(target)
             WriteProfiles({"DEMO", "", Date.Now})
             Dim f = OpenLive()
-            Field(f, "txtPath2").Text = $"http://127.0.0.1:{port}/NormevelUpdate.zip"
-            CType(Field(f, "btnLink2"), Button).PerformClick()
+            Field(f, box).Text = $"http://127.0.0.1:{port}/NormevelUpdate.zip"
+            CType(Field(f, button), Button).PerformClick()
             Dim until = Date.Now.AddSeconds(20)
             Do While Date.Now < until AndAlso Not (File.Exists(target) AndAlso New FileInfo(target).Length = body.Length AndAlso f.Text.Contains("100"))
                 Application.DoEvents()
@@ -88,7 +102,7 @@ Public Class LiveTests
             Loop
             Assert.AreEqual(body.Length, New FileInfo(target).Length)
             Assert.That(f.Text, Does.Contain("100%"))
-            Assert.IsFalse(Field(f, "btnLink1").Enabled)
+            Assert.IsFalse(Field(f, "btnLink1").Enabled OrElse Field(f, "btnLink2").Enabled)
             File.Delete(target)
             f.Dispose()
             listener.Stop()
