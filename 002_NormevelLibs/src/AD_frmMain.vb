@@ -164,7 +164,7 @@ Public Class AD_frmMain
             Else
                 ' Late-bound over Object. Forms closed before one that cannot close stay closed.
                 ' The dashboard and forms that are not JS_Form are left open here.
-                For Each frm In System.Windows.Forms.Application.OpenForms
+                For Each frm In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList ' a copy: Close() removes from OpenForms
                     If frm.Name.Equals("AD_frmDashboard") Then
                         Continue For
                     Else

@@ -11,7 +11,8 @@ Module JS_DataView
     Public Function AsDataView(Of T As DataRow)(source As EnumerableRowCollection(Of T)) As DataView
         ' The query keeps its source table in a private field; it gives the columns when no row is selected.
         Dim field = source.GetType().GetField("_table", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim table As DataTable = CType(field.GetValue(source), DataTable).Clone()
+        ' A query over a query (JS_Combo.ColumnLoad) keeps no table: the rows' own table gives the columns then.
+        Dim table As DataTable = If(CType(field.GetValue(source), DataTable), If(source.FirstOrDefault()?.Table, New DataTable)).Clone()
         For Each row In source
             table.ImportRow(row)
         Next

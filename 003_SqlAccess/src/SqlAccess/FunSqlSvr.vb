@@ -81,6 +81,7 @@ Public Class SqlSvr
             Dim r = dt.Select().First(Function(x) String.Compare(x("CustomerID").ToString, CustomerID, True) = 0)
             SqlConn.ConnectionString = New SqlConnectionStringBuilder With {.DataSource = r("Server"), .InitialCatalog = r("Database"), .UserID = r("UserID"), .Password = r("Password")}.ConnectionString
             SqlConn.Open()
+            Svr.DataName = r("Database").ToString ' the database name the status bar and the logout audit read
         Catch ex As Exception
             Call WriteLogFile(ex.ToString)
         End Try

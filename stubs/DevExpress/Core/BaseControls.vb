@@ -122,6 +122,7 @@ Namespace DevExpress.XtraEditors
             SetStyle(ControlStyles.Selectable, False)
             AddHandler c.GotFocus, AddressOf InnerGotFocus
             AddHandler c.LostFocus, AddressOf InnerLostFocus
+            AddHandler c.PreviewKeyDown, Sub(s, e) OnPreviewKeyDown(e)
             AddHandler c.KeyDown, AddressOf InnerKeyDown
             AddHandler c.KeyUp, Sub(s, e) OnKeyUp(e)
             AddHandler c.KeyPress, AddressOf InnerKeyPress
@@ -416,9 +417,41 @@ Namespace DevExpress.XtraEditors
         Public Property AllowFormSkin As Boolean = True
         Public Property FormBorderEffect As Integer
         Public Property ShowMdiChildCaptionInParentTitle As Boolean
+        Private fByDialogResult As Boolean
+        ''' <summary>A dialog closed by setting DialogResult closes with CloseReason.None, as on .NET (Mono says
+        ''' UserClosing, which forms that refuse user closes while editing would cancel).</summary>
+        Public Shadows Property DialogResult As DialogResult
+            Get
+                Return MyBase.DialogResult
+            End Get
+            Set(value As DialogResult)
+                fByDialogResult = value <> DialogResult.None
+                MyBase.DialogResult = value
+            End Set
+        End Property
+        Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
+            If fByDialogResult AndAlso e.CloseReason = CloseReason.UserClosing Then
+                Dim reason = GetType(FormClosingEventArgs).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).FirstOrDefault(Function(f) f.FieldType Is GetType(CloseReason))
+                reason?.SetValue(e, CloseReason.None)
+            End If
+            MyBase.OnFormClosing(e)
+            If e.Cancel Then fByDialogResult = False
+        End Sub
+        Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
+            fByDialogResult = False
+            MyBase.OnFormClosed(e)
+        End Sub
         Protected Overrides Sub OnLoad(e As EventArgs)
             Appearance.ApplyTo(Me)
             MyBase.OnLoad(e)
+        End Sub
+        ''' <summary>A form closed during its own Load (Application.Exit there) is simply not shown; Mono would
+        ''' go on creating its handle and throw ObjectDisposedException.</summary>
+        Protected Overrides Sub SetVisibleCore(value As Boolean)
+            Try
+                MyBase.SetVisibleCore(value)
+            Catch ex As ObjectDisposedException When IsDisposed
+            End Try
         End Sub
     End Class
 

@@ -151,7 +151,19 @@ Namespace DevExpress.XtraEditors.Controls
         Public Property Shortcut As KeyShortcut
         Public Property IsDefaultButton As Boolean
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public Property ImageOptions As New EditorButtonImageOptions
+        Private WithEvents fImageOptions As New EditorButtonImageOptions
+        ''' <summary>The button's image; a new image shows at once (e.g. the show/hide password icon).</summary>
+        Public Property ImageOptions As EditorButtonImageOptions
+            Get
+                Return fImageOptions
+            End Get
+            Set(value As EditorButtonImageOptions)
+                fImageOptions = value : OnChanged()
+            End Set
+        End Property
+        Private Sub ImageOptionsChanged(sender As Object, e As EventArgs) Handles fImageOptions.Changed
+            OnChanged()
+        End Sub
         Public Property Image As Image
             Get
                 Return ImageOptions.Image
@@ -421,7 +433,16 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property CharacterCasing As CharacterCasing
         Public Property MaxLength As Integer
         Public Property PasswordChar As Char
+        Private fUseSystemPasswordChar As Boolean
+        ''' <summary>Masks the text; a change applies to the editor at once (show/hide password).</summary>
         Public Property UseSystemPasswordChar As Boolean
+            Get
+                Return fUseSystemPasswordChar
+            End Get
+            Set(value As Boolean)
+                fUseSystemPasswordChar = value : OnPropertiesChanged()
+            End Set
+        End Property
         Public Property ValidateOnEnterKey As Boolean
         Public Property AutoSelectAllInEditor As Boolean
         Public Overrides Function CreateEditor() As BaseEdit
@@ -429,6 +450,8 @@ Namespace DevExpress.XtraEditors.Repository
         End Function
         Public Overrides Function GetDisplayText(format As FormatInfo, editValue As Object) As String
             Dim s = MyBase.GetDisplayText(format, editValue)
+            ' An editor's own text stays plain (Text is the password); its text box masks what it shows.
+            If OwnerEdit IsNot Nothing Then Return s
             If UseSystemPasswordChar Then Return New String("*"c, s.Length)
             If PasswordChar <> ChrW(0) Then Return New String(PasswordChar, s.Length)
             Return s

@@ -153,7 +153,7 @@ Namespace DevExpress.XtraEditors
             RebuildButtons()
         End Sub
         Private Sub RebuildButtons()
-            Dim key = String.Join("|", Properties.Buttons.Select(Function(b) $"{b.Kind},{b.GlyphText()},{b.Visible},{b.Enabled},{b.IsLeft},{b.Width}"))
+            Dim key = String.Join("|", Properties.Buttons.Select(Function(b) $"{b.Kind},{b.GlyphText()},{b.Visible},{b.Enabled},{b.IsLeft},{b.Width},{b.ImageOptions.GetImage()?.GetHashCode()}"))
             If key = fButtonsKey Then Return
             fButtonsKey = key
             fButtonPanel.Controls.Clear()
