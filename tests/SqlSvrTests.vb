@@ -75,6 +75,17 @@ Public Class SqlSvrTests
     End Sub
 
     <Test>
+    Public Sub TextSqlWithParametersAndTSql()
+        Sql.SqlParaClear()
+        Sql.SqlParaAdd("@ItemID", "A01")
+        Dim dt = Sql.ReturnDataTable("SELECT TOP 1 [ItemID], ISNULL(ItemName, N'') + N' *' AS Label, GETDATE() AS Today " &
+                                     "FROM dbo.[zSqlSvrTest_Item] WHERE (ItemID = @ItemID)", CommandType.Text)
+        Assert.AreEqual(1, dt.Rows.Count)
+        Assert.AreEqual("Seed *", dt.Rows(0)("Label"))
+        Assert.That(CDate(dt.Rows(0)("Today")), [Is].EqualTo(Date.Now).Within(1).Days)
+    End Sub
+
+    <Test>
     Public Sub FailingProcedureGivesEmptyTableAndFalse()
         Sql.SqlCmdType = CommandType.StoredProcedure
         Sql.SqlText = "ZT_spNoSuchProcedure"
