@@ -214,13 +214,8 @@ Public Class SqlSvr
     Public Function TableSave(_Data1 As DataTable, _TableName As String) As Boolean
 
         Try
-            ' Columns by ordinal, as SqlBulkCopy without mappings; one parameterised INSERT per row.
-            Using cmd As New SqlCommand("INSERT INTO [" & Replace(_TableName, "]", "]]") & "] VALUES (@p" & String.Join(",@p", Enumerable.Range(0, _Data1.Columns.Count)) & ")", Me.SqlConn)
-                For Each r As DataRow In _Data1.Rows
-                    cmd.Parameters.Clear()
-                    For i = 0 To _Data1.Columns.Count - 1 : cmd.Parameters.AddWithValue("@p" & i, r(i)) : Next
-                    cmd.ExecuteNonQuery()
-                Next
+            Using bulk As New SqlBulkCopy(Me.SqlConn) With {.DestinationTableName = _TableName}
+                bulk.WriteToServer(_Data1)
             End Using
         Catch ex As Exception
             Call WriteLogFile(ex.ToString)
