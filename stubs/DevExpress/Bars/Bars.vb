@@ -294,12 +294,7 @@ Namespace DevExpress.XtraBars
     End Class
 
     Public Class LinksInfo
-        Inherits System.Collections.ObjectModel.Collection(Of LinkPersistInfo)
-        Public Sub AddRange(links As LinkPersistInfo())
-            For Each l In links
-                Add(l)
-            Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of LinkPersistInfo)
     End Class
 
     Public Class BarOptions
@@ -330,21 +325,11 @@ Namespace DevExpress.XtraBars
     End Class
 
     Public Class BarCollection
-        Inherits System.Collections.ObjectModel.Collection(Of Bar)
-        Public Sub AddRange(bars As Bar())
-            For Each b In bars
-                Add(b)
-            Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of Bar)
     End Class
 
     Public Class BarItemCollection
-        Inherits System.Collections.ObjectModel.Collection(Of BarItem)
-        Public Sub AddRange(items As BarItem())
-            For Each i In items
-                Add(i)
-            Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of BarItem)
     End Class
 
     Public Class BarDockControlCollection

@@ -318,30 +318,15 @@ Namespace DevExpress.XtraBars.Docking
     End Class
 
     Public Class DockPanelCollection
-        Inherits System.Collections.ObjectModel.Collection(Of DockPanel)
-        Public Sub AddRange(panels As DockPanel())
-            For Each p In panels
-                Add(p)
-            Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of DockPanel)
     End Class
 
     Public Class DockingContainerCollection
-        Inherits System.Collections.ObjectModel.Collection(Of DockingContainer)
-        Public Sub AddRange(items As DockingContainer())
-            For Each c In items
-                Add(c)
-            Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of DockingContainer)
     End Class
 
     Public Class StringList
-        Inherits System.Collections.ObjectModel.Collection(Of String)
-        Public Sub AddRange(items As String())
-            For Each s In items
-                Add(s)
-            Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of String)
     End Class
 
     ''' <summary>Holds a form's dock panels (RootPanels); the panels dock themselves.</summary>

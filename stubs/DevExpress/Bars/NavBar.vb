@@ -88,7 +88,7 @@ Namespace DevExpress.XtraNavBar
     End Class
 
     Public Class NavBarGroupCollection
-        Inherits System.Collections.ObjectModel.Collection(Of NavBarGroup)
+        Inherits DevExpress.Utils.AddRangeCollection(Of NavBarGroup)
 
         Private ReadOnly _owner As NavBarControl
 
@@ -101,12 +101,6 @@ Namespace DevExpress.XtraNavBar
             Add(g)
             Return g
         End Function
-
-        Public Sub AddRange(groups As NavBarGroup())
-            For Each g In groups
-                Add(g)
-            Next
-        End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As NavBarGroup)
             MyBase.InsertItem(index, item)

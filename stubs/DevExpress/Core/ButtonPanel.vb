@@ -40,11 +40,7 @@ Namespace DevExpress.XtraEditors.ButtonPanel
         Public Property UseCaption As Boolean = True
     End Class
     Public Class BaseButtonCollection
-        Inherits System.Collections.ObjectModel.Collection(Of IBaseButton)
-        Public Sub AddRange(buttons As IBaseButton())
-            If buttons Is Nothing Then Return
-            For Each b In buttons : Add(b) : Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of IBaseButton)
     End Class
 End Namespace
 

@@ -239,11 +239,7 @@ Namespace DevExpress.XtraEditors.Repository
 
     ''' <summary>Repository items of a grid, bar manager or persistent repository.</summary>
     Public Class RepositoryItemCollection
-        Inherits System.Collections.ObjectModel.Collection(Of RepositoryItem)
-        Public Sub AddRange(items As RepositoryItem())
-            If items Is Nothing Then Return
-            For Each i In items : Add(i) : Next
-        End Sub
+        Inherits DevExpress.Utils.AddRangeCollection(Of RepositoryItem)
         Default Public Overloads ReadOnly Property Item(name As String) As RepositoryItem
             Get
                 Return Me.FirstOrDefault(Function(i) i.Name = name)

@@ -289,7 +289,7 @@ Namespace DevExpress.XtraEditors.Controls
         End Function
     End Class
     Public Class LookUpColumnInfoCollection
-        Inherits System.Collections.ObjectModel.Collection(Of LookUpColumnInfo)
+        Inherits DevExpress.Utils.AddRangeCollection(Of LookUpColumnInfo)
         Public Event CollectionChanged As EventHandler
         Protected Overrides Sub InsertItem(index As Integer, item As LookUpColumnInfo)
             MyBase.InsertItem(index, item) : RaiseEvent CollectionChanged(Me, EventArgs.Empty)
@@ -299,10 +299,6 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems() : RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-        Public Sub AddRange(columns As LookUpColumnInfo())
-            If columns Is Nothing Then Return
-            For Each c In columns : Add(c) : Next
         End Sub
         Default Public Overloads ReadOnly Property Item(fieldName As String) As LookUpColumnInfo
             Get
@@ -339,7 +335,7 @@ Namespace DevExpress.XtraEditors.Controls
         End Function
     End Class
     Public Class RadioGroupItemCollection
-        Inherits System.Collections.ObjectModel.Collection(Of RadioGroupItem)
+        Inherits DevExpress.Utils.AddRangeCollection(Of RadioGroupItem)
         Public Event CollectionChanged As EventHandler
         Private Sub Changed()
             RaiseEvent CollectionChanged(Me, EventArgs.Empty)
@@ -355,10 +351,6 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
         Protected Overrides Sub SetItem(index As Integer, item As RadioGroupItem)
             MyBase.SetItem(index, item) : Changed()
-        End Sub
-        Public Sub AddRange(items As RadioGroupItem())
-            If items Is Nothing Then Return
-            For Each i In items : Add(i) : Next
         End Sub
         Public Function GetItemIndexByValue(value As Object) As Integer
             For i = 0 To Count - 1

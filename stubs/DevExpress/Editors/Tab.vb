@@ -67,7 +67,7 @@ Namespace DevExpress.XtraTab
     End Class
 
     Public Class XtraTabPageCollection
-        Inherits System.Collections.ObjectModel.Collection(Of XtraTabPage)
+        Inherits DevExpress.Utils.AddRangeCollection(Of XtraTabPage)
         Private ReadOnly fOwner As XtraTabControl
         Friend Sub New(owner As XtraTabControl)
             fOwner = owner
@@ -86,10 +86,6 @@ Namespace DevExpress.XtraTab
             Dim all = Me.ToList()
             MyBase.ClearItems()
             For Each p In all : fOwner.PageRemoved(p) : Next
-        End Sub
-        Public Sub AddRange(pages As XtraTabPage())
-            If pages Is Nothing Then Return
-            For Each p In pages : Add(p) : Next
         End Sub
         Public Overloads Function Add(text As String) As XtraTabPage
             Dim p As New XtraTabPage With {.Text = text}
@@ -375,7 +371,7 @@ Namespace DevExpress.XtraTab.Buttons
         End Sub
     End Class
     Public Class CustomHeaderButtonCollection
-        Inherits System.Collections.ObjectModel.Collection(Of CustomHeaderButton)
+        Inherits DevExpress.Utils.AddRangeCollection(Of CustomHeaderButton)
         Public Event CollectionChanged As EventHandler
         Protected Overrides Sub InsertItem(index As Integer, item As CustomHeaderButton)
             MyBase.InsertItem(index, item) : RaiseEvent CollectionChanged(Me, EventArgs.Empty)
@@ -385,10 +381,6 @@ Namespace DevExpress.XtraTab.Buttons
         End Sub
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems() : RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-        Public Sub AddRange(buttons As CustomHeaderButton())
-            If buttons Is Nothing Then Return
-            For Each b In buttons : Add(b) : Next
         End Sub
     End Class
 End Namespace

@@ -109,7 +109,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
     End Class
 
     Public Class GridBandColumnCollection
-        Inherits System.Collections.ObjectModel.Collection(Of BandedGridColumn)
+        Inherits DevExpress.Utils.AddRangeCollection(Of BandedGridColumn)
         Private ReadOnly fBand As GridBand
         Public Sub New(band As GridBand)
             fBand = band
@@ -123,14 +123,10 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             MyBase.RemoveItem(index)
             If c.OwnerBand Is fBand Then c.OwnerBand = Nothing
         End Sub
-        Public Sub AddRange(columns As BandedGridColumn())
-            If columns Is Nothing Then Return
-            For Each c In columns : Add(c) : Next
-        End Sub
     End Class
 
     Public Class GridBandCollection
-        Inherits System.Collections.ObjectModel.Collection(Of GridBand)
+        Inherits DevExpress.Utils.AddRangeCollection(Of GridBand)
         Private ReadOnly fView As BandedGridView
         Public Sub New(view As BandedGridView)
             fView = view
@@ -145,10 +141,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             Add(b)
             Return b
         End Function
-        Public Sub AddRange(bands As GridBand())
-            If bands Is Nothing Then Return
-            For Each b In bands : Add(b) : Next
-        End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As GridBand)
             MyBase.InsertItem(index, item)
             item.View = fView

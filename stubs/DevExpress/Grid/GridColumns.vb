@@ -267,7 +267,7 @@ Namespace DevExpress.XtraGrid.Columns
     End Class
 
     Public Class GridColumnSummaryItemCollection
-        Inherits System.Collections.ObjectModel.Collection(Of GridSummaryItem)
+        Inherits DevExpress.Utils.AddRangeCollection(Of GridSummaryItem)
         Private ReadOnly fColumn As GridColumn
         Public Sub New(column As GridColumn)
             fColumn = column
@@ -280,10 +280,6 @@ Namespace DevExpress.XtraGrid.Columns
         Public Overloads Function Add(summaryType As DevExpress.Data.SummaryItemType) As GridColumnSummaryItem
             Return Add(summaryType, fColumn.FieldName, "")
         End Function
-        Public Sub AddRange(items As GridSummaryItem())
-            If items Is Nothing Then Return
-            For Each i In items : Add(i) : Next
-        End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As GridSummaryItem)
             If String.IsNullOrEmpty(item.FieldName) Then item.FieldName = fColumn.FieldName
             MyBase.InsertItem(index, item)

@@ -193,16 +193,12 @@ Namespace DevExpress.XtraGrid
     End Class
 
     Public Class GridGroupSummaryItemCollection
-        Inherits System.Collections.ObjectModel.Collection(Of GridSummaryItem)
+        Inherits DevExpress.Utils.AddRangeCollection(Of GridSummaryItem)
         Public Overloads Function Add(summaryType As DevExpress.Data.SummaryItemType, fieldName As String, showInColumn As GridColumn, displayFormat As String) As GridGroupSummaryItem
             Dim it As New GridGroupSummaryItem(summaryType, fieldName, showInColumn, displayFormat)
             Add(it)
             Return it
         End Function
-        Public Sub AddRange(items As GridSummaryItem())
-            If items Is Nothing Then Return
-            For Each i In items : Add(i) : Next
-        End Sub
     End Class
 
     ''' <summary>The footer strip under the rows: each column's summary texts under the column.</summary>

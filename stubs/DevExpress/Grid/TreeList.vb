@@ -310,7 +310,7 @@ Namespace DevExpress.XtraTreeList.Columns
 
     ''' <summary>The columns of a tree list; the string indexer finds a column by FieldName, then by Name.</summary>
     Public Class TreeListColumnCollection
-        Inherits System.Collections.ObjectModel.Collection(Of TreeListColumn)
+        Inherits DevExpress.Utils.AddRangeCollection(Of TreeListColumn)
         Private ReadOnly fOwner As TreeList
         Public Sub New(owner As TreeList)
             fOwner = owner
@@ -324,10 +324,6 @@ Namespace DevExpress.XtraTreeList.Columns
         Public Function ColumnByFieldName(fieldName As String) As TreeListColumn
             Return Me.FirstOrDefault(Function(c) String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase))
         End Function
-        Public Sub AddRange(columns As TreeListColumn())
-            If columns Is Nothing Then Return
-            For Each c In columns : Add(c) : Next
-        End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As TreeListColumn)
             MyBase.InsertItem(index, item)
             item.Owner = fOwner
