@@ -63,6 +63,7 @@ Namespace DevExpress.XtraEditors
         Inherits BaseControl
         Implements IButtonControl
         Private fPressed As Boolean, fHot As Boolean, fDefault As Boolean
+        Private Shared fSkipping As Boolean
         Public Sub New()
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
             SetStyle(ControlStyles.StandardClick Or ControlStyles.StandardDoubleClick, True)
@@ -142,7 +143,15 @@ Namespace DevExpress.XtraEditors
         End Function
         Protected Overrides Sub OnGotFocus(e As EventArgs)
             If Not AllowFocus Then
-                Parent?.SelectNextControl(Me, True, True, True, True)
+                ' One hop only: a container holding nothing but such buttons would otherwise pass focus round forever.
+                If Not fSkipping Then
+                    fSkipping = True
+                    Try
+                        Parent?.SelectNextControl(Me, True, True, True, True)
+                    Finally
+                        fSkipping = False
+                    End Try
+                End If
                 Return
             End If
             Invalidate()
