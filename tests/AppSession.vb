@@ -63,6 +63,12 @@ Public Module AppSession
         Next
     End Sub
 
+    ''' <summary>Calls a private member of the program's own code (an event handler or a step of a form) as the
+    ''' program itself would.</summary>
+    Public Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Function
+
     ''' <summary>Runs the message loop until the condition holds or the seconds run out.</summary>
     Public Function Pump(condition As Func(Of Boolean), seconds As Integer) As Boolean
         Dim until = Date.Now.AddSeconds(seconds)

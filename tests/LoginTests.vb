@@ -26,7 +26,7 @@ Public Class LoginTests
     End Sub
 
     Private Sub Invoke(name As String, ParamArray args() As Object)
-        GetType(AD_frmLoginOne).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Login, args)
+        AppSession.CallPrivate(Login, name, args)
     End Sub
 
     ' What a control raises when the user acts on it (protected On* members of WinForms).

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports DevExpress.XtraBars.Docking
 Imports Normevel.Libs
 
@@ -55,7 +54,7 @@ Public Class MainWindowJobsTests
 
     <Test> Public Sub GoToBoxOpensMenuOrDocument()
         Dim main = AppSession.OpenMain()
-        Dialog(Of AD_frmShortcut)(Sub() Call main.GetType().GetMethod("Me_KeyDown", Flags).Invoke(main, {main, New KeyEventArgs(Keys.F9)}),
+        Dialog(Of AD_frmShortcut)(Sub() AppSession.CallPrivate(main, "Me_KeyDown", main, New KeyEventArgs(Keys.F9)),
             Sub(f) Enter(f, "ADB"))
         Assert.IsTrue(main.MdiChildren.OfType(Of AD_frmBranchList).Any, "a menu code opens its screen")
 
@@ -70,7 +69,7 @@ Public Class MainWindowJobsTests
             shortcut = .ReturnDataTable()
         End With
         Assert.AreEqual("ADU", shortcut.Rows(0)("TransID"))
-        Dialog(Of AD_frmShortcut)(Sub() Call main.GetType().GetMethod("Me_KeyDown", Flags).Invoke(main, {main, New KeyEventArgs(Keys.F9)}),
+        Dialog(Of AD_frmShortcut)(Sub() AppSession.CallPrivate(main, "Me_KeyDown", main, New KeyEventArgs(Keys.F9)),
             Sub(f) Enter(f, "TESTF9-0001"))
         Assert.IsTrue(main.MdiChildren.OfType(Of AD_frmUserList).Any, "a document number opens the screen of its TransID")
     End Sub
@@ -186,10 +185,8 @@ Public Class MainWindowJobsTests
         JS_Common.JS_MainForm = Nothing
     End Sub
 
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-
     Private Shared Sub Click(main As AD_frmMain, handler As String)
-        main.GetType().GetMethod(handler, Flags).Invoke(main, {main, Nothing})
+        AppSession.CallPrivate(main, handler, main, Nothing)
     End Sub
 
     ''' <summary>Runs open (which shows a modal T) and drives the dialog once it is up; a dialog the job left open is cancelled.</summary>
@@ -217,7 +214,7 @@ Public Class MainWindowJobsTests
 
     Private Shared Sub Enter(f As AD_frmShortcut, code As String)
         f.txtEntryID.Text = code
-        f.GetType().GetMethod("txtEntryID_KeyDown", Flags).Invoke(f, {f.txtEntryID, New KeyEventArgs(Keys.Enter)})
+        AppSession.CallPrivate(f, "txtEntryID_KeyDown", f.txtEntryID, New KeyEventArgs(Keys.Enter))
     End Sub
 
     Private Shared Function TrySave(f As AD_frmUserPass, old As String, new1 As String, new2 As String, errorAt As Control) As String

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Normevel.Libs
 
 ' Normevel.Pro's start: the login up to the licence refusal, and the main window's jobs behind it.
@@ -15,7 +14,7 @@ Public Class MainWindowTests
     End Sub
 
     Private Shared Sub Run(login As AD_frmLoginOne)
-        login.GetType().GetMethod("Run", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(login, Nothing)
+        AppSession.CallPrivate(login, "Run")
     End Sub
 
     <Test> Public Sub LoginEndsAtTheExpiryMessage()
@@ -45,8 +44,7 @@ Public Class MainWindowTests
         Dim tree = groups.Cast(Of Object).First(Function(g) g.Name = "AD").ControlContainer.Controls(0)
         Dim node = CType(tree, TreeView).Nodes.Find("ADB", True).First
         Dim audits = AuditCount("ADB")
-        main.AD_ucMenu1.GetType().GetMethod("NodeMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(main.AD_ucMenu1, {tree, New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 2, 0, 0)})
+        AppSession.CallPrivate(main.AD_ucMenu1, "NodeMouseDoubleClick", tree, New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 2, 0, 0))
         AppSession.Pump(Function() main.MdiChildren.OfType(Of AD_frmBranchList).Any, 10)
         Assert.IsTrue(main.MdiChildren.OfType(Of AD_frmBranchList).Any, "the branch list opens in the main window")
         Assert.AreEqual(audits + 1, AuditCount("ADB"))
