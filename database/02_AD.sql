@@ -245,10 +245,17 @@ BEGIN
   SELECT ModuleID, ModuleName, iRow FROM AD_tblModuleList ORDER BY iRow, ModuleID;
 END$$
 
+-- The menu tree of the user signed in on this connection (AD_spUserList_Veri lists it online): the menus the user
+-- may run in some branch, and the parents of those; role 9, or a connection with no signed-in user, sees every menu.
 CREATE PROCEDURE AD_spMenuList_Get()
 BEGIN
-  SELECT MenuID, MenuName, Tooltips, ModuleID, ParentID, IsParent, iRow
-  FROM AD_tblMenuList ORDER BY ModuleID, iRow, MenuID;
+  DECLARE v_UserID VARCHAR(20) DEFAULT (SELECT UserID FROM AD_tblUserOnline WHERE ConnectionID = CONNECTION_ID());
+  SELECT M.MenuID, M.MenuName, M.Tooltips, M.ModuleID, M.ParentID, M.IsParent, M.iRow
+  FROM AD_tblMenuList M
+  WHERE v_UserID IS NULL OR EXISTS (SELECT 1 FROM AD_tblUserList U WHERE U.UserID = v_UserID AND U.UserRoles >= 9)
+     OR EXISTS (SELECT 1 FROM AD_tblMenuAllow A JOIN AD_tblMenuList C ON C.MenuID = A.MenuID
+                WHERE A.UserID = v_UserID AND A.IsRun = 1 AND (C.MenuID = M.MenuID OR (M.IsParent = 1 AND C.ParentID = M.MenuID)))
+  ORDER BY M.ModuleID, M.iRow, M.MenuID;
 END$$
 
 CREATE PROCEDURE AD_spMenuList_Edit(IN p_ModuleID VARCHAR(5))

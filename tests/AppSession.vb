@@ -42,6 +42,38 @@ Public Module AppSession
         Return main
     End Function
 
+    ''' <summary>Closes every open form, the main window too.</summary>
+    Public Sub CloseForms()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If TypeOf f Is JS_Form Then CType(f, JS_Form).CanClose = True
+            f.Dispose()
+        Next
+        JS_Common.JS_MainForm = Nothing
+    End Sub
+
+    ''' <summary>Runs open (which shows a modal T) and drives the dialog once it is up; a dialog the job left open is cancelled.</summary>
+    Public Sub Dialog(Of T As Form)(open As Action, drive As Action(Of T))
+        Dim done = False
+        Dim failure As Exception = Nothing
+        AppSession.Answer(Function(f)
+                              If done OrElse Not TypeOf f Is T Then Return False
+                              done = True
+                              Try
+                                  drive(DirectCast(CObj(f), T))
+                              Catch ex As Exception
+                                  failure = ex
+                              End Try
+                              If f.DialogResult = DialogResult.None OrElse failure IsNot Nothing Then
+                                  If TypeOf f Is JS_Form Then CType(f, JS_Form).CanClose = True
+                                  f.DialogResult = DialogResult.Cancel
+                              End If
+                              Return True
+                          End Function)
+        open()
+        Assert.IsTrue(done, GetType(T).Name & " was shown")
+        If failure IsNot Nothing Then Throw failure
+    End Sub
+
     Private WithEvents Answerer As Windows.Forms.Timer
     Private Handler As Func(Of Form, Boolean)
 

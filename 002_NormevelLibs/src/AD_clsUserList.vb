@@ -49,6 +49,8 @@ Public Class AD_clsUserList
             If _Row.Rows.Count > 0 Then
                 iMenu = _Row.Rows(0).Item("iMenu")
                 JS_Common.Js_UserRoles = _Row.Rows(0).Item("UserRoles")
+                JS_Common.JS_LoginName = _Row.Rows(0).Item("UserName")
+                JS_Common.JS_LoginEmail = _Row.Rows(0).Item("EmailAddr")
                 ' Any stored menu choice other than 1 or 2 falls back to 1.
                 If Not {1, 2}.Contains(iMenu) Then iMenu = 1
 

@@ -107,6 +107,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler g.RowPostPaint, AddressOf Dgv_RowPostPaint
             AddHandler g.RowValidating, AddressOf Dgv_RowValidating
             AddHandler g.DataError, Sub(s, e) e.ThrowException = False
+            ' Check-box row selection starts with no row ticked (the inner grid selects its first row on binding).
+            AddHandler g.DataBindingComplete, Sub(s, e) If OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect Then g.ClearSelection()
+            AddHandler g.VisibleChanged, Sub(s, e) If OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect Then g.ClearSelection()
             AddHandler g.SelectionChanged, Sub(s, e) If Active() Then RaiseSelectionChanged(New DevExpress.Data.SelectionChangedEventArgs())
             AddHandler g.CurrentCellChanged, Sub(s, e) If Active() AndAlso g.CurrentCell IsNot Nothing Then fFocusedColumn = ColumnAt(g.CurrentCell.ColumnIndex)
             AddHandler g.ColumnWidthChanged, Sub(s, e)
