@@ -512,8 +512,12 @@ BEGIN
                            p_UserGrpID, 0, '', 1);
 END$$
 
+-- A group that users still belong to is kept (the error makes the screen keep its row).
 CREATE PROCEDURE AD_spUserGrp_Del(IN p_UserGrpID VARCHAR(5), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
 BEGIN
+  IF EXISTS (SELECT 1 FROM AD_tblUserList WHERE UserGrpID = p_UserGrpID) THEN
+    SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Nhóm người dùng đang được sử dụng.';
+  END IF;
   DELETE FROM AD_tblUserGrp WHERE UserGrpID = p_UserGrpID;
   CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'AUG'), p_CreatorID, 'Delete', p_UserGrpID, p_UserGrpID, 0, '', 1);
 END$$

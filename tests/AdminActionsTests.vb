@@ -143,6 +143,53 @@ Public Class AdminActionsTests
         Assert.IsTrue(AppSession.Pump(Function() main2.MdiChildren.OfType(Of AD_frmUserGrp).Any, 5))
     End Sub
 
+    <Test> Public Sub UserFindRenameKeyDeleteAndGuards()
+        Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG1', 'Nhóm thử', NOW(3))")
+        For Each row In {"'TU1', 'An thử', 7", "'TU2', 'Bình thử', 1"}
+            Exec("INSERT INTO AD_tblUserList (UserID, UserName, UserRoles, IsAdmin, BranchID, UserGrpID, EmailAddr, CreatedDate) VALUES (" & row & ", 1, 'CN01', 'TG1', 'a@example.com', NOW(3))")
+        Next
+        Exec("INSERT INTO AD_tblMenuAllow (UserID, BranchID, MenuID, IsRun, IsAdd, IsEdit, IsDel) VALUES ('TU1', 'CN01', 'ADU', 1, 1, 1, 1), ('TU1', 'CN01', 'AUG', 1, 1, 1, 1), ('TU2', 'CN01', 'ADB', 1, 0, 0, 0)")
+        Dim u = Screen(Of AD_frmUserList)("ADU")
+        With u.JS_FindBar1.dgvList
+            .SetRowCellValue(Enumerable.Range(0, .RowCount).Single(Function(i) .GetRowCellValue(i, "DataField") = "UserName"), "DataValue", "*Bình*")
+        End With
+        u.JS_FindBar1.btnFind.PerformClick()
+        Assert.AreEqual(1, u.dgvList.RowCount, "found by name")
+        Assert.AreEqual("TU2", u.dgvList.GetRowCellValue(0, "UserID"))
+
+        Dim refused As String = Nothing
+        Dialog(Of AD_frmChangeKey)(Sub() u.btnID.PerformClick(),
+            Sub(k)
+                k.txtEntryID2.Text = "TU1"
+                k.JS_ActionBar1.btnSave.PerformClick()
+                refused = JS_Common.JS_ErrorPro.GetError(k.txtEntryID2)
+                k.txtEntryID2.Text = "TU3"
+                k.JS_ActionBar1.btnSave.PerformClick()
+            End Sub)
+        Assert.AreEqual("Mã này đã tồn tại. Anh/Chị vui lòng kiểm tra lại", refused)
+        Assert.AreEqual("TU3", u.txtUserID.Text)
+        Assert.AreEqual("Bình thử", Value("SELECT UserName FROM AD_tblUserList WHERE UserID='TU3'"), "the code is renamed")
+        Assert.AreEqual(1, Count("SELECT * FROM AD_tblMenuAllow WHERE UserID='TU3' AND MenuID='ADB'"), "its rights go with it")
+
+        u.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblUserList WHERE UserID='TU3'"))
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblMenuAllow WHERE UserID='TU3'"))
+        Assert.AreEqual(0, u.dgvList.RowCount)
+
+        ' Signed in as TU1 (role 7): its own account is not deleted, nor a group that TU1 belongs to.
+        CloseForms()
+        Main = AppSession.OpenMain("TU1")
+        u = Screen(Of AD_frmUserList)("ADU")
+        Focus(u, "UserID", "TU1")
+        u.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(1, Count("SELECT * FROM AD_tblUserList WHERE UserID='TU1'"), "own account kept")
+        Dim g = Screen(Of AD_frmUserGrp)("AUG")
+        Focus(g, "UserGrpID", "TG1")
+        g.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(1, Count("SELECT * FROM AD_tblUserGrp WHERE UserGrpID='TG1'"), "a group in use is kept")
+        Assert.IsTrue(g.dgvList.RowCount > 0 AndAlso g.txtUserGrpID.Text = "TG1", "the screen keeps its row")
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
     Private Shared Sub FillUser(u As AD_frmUserList, name As String, pass As String)
         u.txtUserName.Text = name

@@ -183,9 +183,10 @@ Public Class AD_frmUserList : Inherits JS_Form
         End If
     End Sub
     Private Sub JS_ActionBar1_ClickDelBef(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickDelBef
-        ' Delete is disabled when the selected account is the one logged in.
+        ' The account that is logged in is not deleted; the Delete button is disabled for it.
         If txtUserID.Text.Equals(JS_Common.JS_LoginID) Then
             JS_ActionBar1.DelEnable = False
+            Sender.Tag = "Deny"
         End If
     End Sub
     Private Sub JS_ActionBar1_ClickEdit(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickEdit
