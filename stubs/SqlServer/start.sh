@@ -64,6 +64,8 @@ for f in "$ROOT"/database/*.sql; do
   [ -e "$f" ] || continue
   sql normevel < "$f" || echo "WARNING: loading $(basename "$f") into normevel failed" >&2
 done
+# Report templates: database/reports/<ReportID>/report.sql and the .frx bytes.
+CNF="$CNF" bash "$HERE/load-reports.sh" "$ROOT"
 # The Oracle source views of the Oracle stand-in, as tables with sample rows.
 sql oracle < "$HERE/../Oracle/oracle.sql" || echo "WARNING: loading oracle.sql failed" >&2
 
