@@ -139,8 +139,8 @@ Public Class FR_frmManager
             InfoFR.RptSource = Nothing
             mSave = False
         End If
-        ' The stored FileName is the bare name from the last Browse, not the full path shown.
-        InfoFR.ListPosition("FileName") = ReportFile
+        ' The stored FileName is the bare name of the path shown (browsed or kept from the row).
+        InfoFR.ListPosition("FileName") = Path.GetFileName(txtFileName.Text)
         If InfoFR.ListSave(mSave) Then iStatus = JS_Status.View
     End Sub
 

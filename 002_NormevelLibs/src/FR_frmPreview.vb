@@ -196,6 +196,13 @@ Public Class FR_frmPreview
             .Items.Add(btnSave)
             .Items.Add(btnSign)
             .Items.Add(btnClose)
+            ' Every toolbar item and export entry writes its audit row through ItemClick.
+            For Each it In .Items
+                AddHandler it.Click, AddressOf ItemClick
+                For Each sub1 In it.SubItems
+                    AddHandler sub1.Click, AddressOf ItemClick
+                Next
+            Next
 
             ' Printing and exporting both depend on the single CanPrt flag.
             .Items("btnPrint").Enabled = ParaFR.CanPrt

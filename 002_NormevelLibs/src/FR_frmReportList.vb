@@ -149,9 +149,9 @@ Public Class FR_frmReportList
             bCheckFile = False
         End If
         With InfoFR
-            ' ReportFile holds only the bare name picked by Browse on this form, not the full path
-            ' in txtFileName, so the stored FileName never carries a folder path.
-            .ListPosition("FileName") = ReportFile
+            ' The bare name of the path in txtFileName (picked by Browse or kept from the row), so
+            ' the stored FileName never carries a folder path.
+            .ListPosition("FileName") = IO.Path.GetFileName(txtFileName.Text)
             If .ListSave(bCheckFile) Then
                 InfoFR.ListLoad()
                 DataLoad()

@@ -39,9 +39,10 @@ Module JS_Funs
         oFile = New FileStream(sFileName, FileMode.OpenOrCreate, FileAccess.Read)
         ' Tính chiều dài của file ảnh
         lFileSize = oFile.Length
-        ReDim oByte(CInt(lFileSize))
+        ReDim oByte(CInt(lFileSize) - 1)
         'Đọc ảnh từ file vào biến oByte
         oFile.Read(oByte, 0, oByte.Length)
+        oFile.Close()
         'Lưu vào MemoryStream
         oMem = New MemoryStream(oByte)
         Return oMem.ToArray

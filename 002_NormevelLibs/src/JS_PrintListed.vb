@@ -122,8 +122,7 @@ Public Class JS_PrintListed
         Return JS_Funs.JS_ErrorValidate(Me.txtID, "")
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Any Listed assigned before Load is replaced here.
-        Me.Listed = New CZ_clsPrintListed
+        ' Listed keeps what the host set before Load (a control on a hidden tab page loads after Form.Load).
         Me.Height = 56
     End Sub
     Private Sub txtID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtID.TextChanged
