@@ -1,0 +1,660 @@
+-- Normevel customer database, part 03: CL (catalogs) tables, procedures and the framework rows of the CL screens.
+-- MariaDB SQL, loaded by stubs/SqlServer/start.sh as `mariadb normevel < file` on every start: re-runnable.
+-- Conventions as in 02_AD.sql: @X is p_X; @iSave is 2 for add, anything else edits; *_Find procedures run
+-- `SELECT ... FROM (...) alias` + p_Where, with the aliases the callers use (S stores, I items + C categories,
+-- S serials, P receipt/payment reasons). The Oracle synchronisation has its own file (03_CL_Oracle.sql).
+
+-- ---------------------------------------------------------------------------------------------------------------
+-- Tables
+-- ---------------------------------------------------------------------------------------------------------------
+DROP TABLE IF EXISTS CL_tblStoreList;
+CREATE TABLE CL_tblStoreList (
+  StoreID     VARCHAR(10)  NOT NULL PRIMARY KEY,
+  StoreName   VARCHAR(100) NOT NULL DEFAULT '',
+  BranchID    VARCHAR(5)   NOT NULL DEFAULT '',
+  UserID      VARCHAR(20)  NOT NULL DEFAULT '',         -- store keeper
+  KindID      VARCHAR(5)   NOT NULL DEFAULT '',         -- AD_tblSysList FilterID CLS: 1KH 2TC 4TN 5SC 6KT 7TH 9GS
+  IsLessZero  TINYINT(1)   NOT NULL DEFAULT 0,          -- stock may go below zero
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblItemGrp;
+CREATE TABLE CL_tblItemGrp (
+  ItemGrpID   VARCHAR(15)  NOT NULL PRIMARY KEY,
+  ItemGrpName VARCHAR(150) NOT NULL DEFAULT '',
+  UMName      VARCHAR(20)  NOT NULL DEFAULT '',
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblItemCate;
+CREATE TABLE CL_tblItemCate (
+  ItemCateID   VARCHAR(15)  NOT NULL PRIMARY KEY,
+  ItemCateName VARCHAR(150) NOT NULL DEFAULT '',
+  ItemGrpID    VARCHAR(15)  NOT NULL DEFAULT '',
+  UMName       VARCHAR(20)  NOT NULL DEFAULT '',
+  KindID       VARCHAR(5)   NOT NULL DEFAULT '1HH',     -- FilterID CLC: 1HH goods, 2LK parts, 9DV services
+  mWarr        INT          NOT NULL DEFAULT 36,        -- warranty months
+  iDecUM       TINYINT UNSIGNED NOT NULL DEFAULT 0,
+  IsSeri       TINYINT(1)   NOT NULL DEFAULT 0,
+  IsLocked     TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID    VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate  DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblItemList;
+CREATE TABLE CL_tblItemList (
+  ItemID      VARCHAR(25)  NOT NULL PRIMARY KEY,
+  ItemName    VARCHAR(250) NOT NULL DEFAULT '',
+  ItemCateID  VARCHAR(15)  NOT NULL DEFAULT '',
+  UMName      VARCHAR(20)  NOT NULL DEFAULT '',
+  Model       VARCHAR(50)  NOT NULL DEFAULT '',
+  Barcode     VARCHAR(30)  NOT NULL DEFAULT '',
+  iDecUM      TINYINT UNSIGNED NOT NULL DEFAULT 2,
+  Remark      VARCHAR(500) NOT NULL DEFAULT '',
+  IsSeri      TINYINT(1)   NOT NULL DEFAULT 0,
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL,
+  KEY IX_ItemCate (ItemCateID)
+);
+
+-- Serial numbers. SeriID is made by CL_fnSeriID(); (ItemID, SeriNo) is kept unique by the save procedure.
+DROP TABLE IF EXISTS CL_tblItemSeri;
+CREATE TABLE CL_tblItemSeri (
+  SeriID      VARCHAR(20)  NOT NULL PRIMARY KEY,
+  ItemID      VARCHAR(25)  NOT NULL,
+  SeriNo      VARCHAR(30)  NOT NULL,
+  SoldDate    DATETIME(3)  NULL,
+  ExpDate     DATETIME(3)  NULL,                        -- warranty expiry
+  SoldEntry   VARCHAR(25)  NOT NULL DEFAULT '',         -- sales/delivery document
+  SoldCustID  VARCHAR(30)  NOT NULL DEFAULT '',
+  SoldSiteID  VARCHAR(30)  NOT NULL DEFAULT '',
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL,
+  KEY IX_ItemSeri (ItemID, SeriNo),
+  KEY IX_SeriNo (SeriNo)
+);
+
+DROP TABLE IF EXISTS CL_tblErrorList;
+CREATE TABLE CL_tblErrorList (
+  ErrorID     VARCHAR(10)  NOT NULL PRIMARY KEY,
+  ErrorName   VARCHAR(100) NOT NULL DEFAULT '',
+  ErrorFix    TEXT         NULL,
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblReasonList;
+CREATE TABLE CL_tblReasonList (
+  ReasonID    VARCHAR(10)  NOT NULL PRIMARY KEY,
+  ReasonName  VARCHAR(100) NOT NULL DEFAULT '',
+  TypeCode    VARCHAR(5)   NOT NULL DEFAULT '',
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblProvinceList;
+CREATE TABLE CL_tblProvinceList (
+  ProvinceID   VARCHAR(5)   NOT NULL PRIMARY KEY,
+  ProvinceName VARCHAR(100) NOT NULL DEFAULT '',
+  Remark       VARCHAR(100) NOT NULL DEFAULT '',
+  IsLocked     TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID    VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate  DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblObjectCate;
+CREATE TABLE CL_tblObjectCate (
+  ObjCateID   VARCHAR(20)  NOT NULL PRIMARY KEY,
+  ObjCateName VARCHAR(250) NOT NULL DEFAULT '',
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+-- Customers, vendors, employees, departments. CustID/SiteID keep the Oracle customer and site it came from.
+DROP TABLE IF EXISTS CL_tblObjectList;
+CREATE TABLE CL_tblObjectList (
+  ObjectID    VARCHAR(20)  NOT NULL PRIMARY KEY,
+  ObjectName  VARCHAR(250) NOT NULL DEFAULT '',
+  ObjCateID   VARCHAR(20)  NOT NULL DEFAULT '',
+  ProvinceID  VARCHAR(5)   NOT NULL DEFAULT '',
+  Addr        VARCHAR(250) NOT NULL DEFAULT '',
+  TaxCode     VARCHAR(20)  NOT NULL DEFAULT '',
+  Tel         VARCHAR(50)  NOT NULL DEFAULT '',
+  Fax         VARCHAR(50)  NOT NULL DEFAULT '',
+  Contact     VARCHAR(100) NOT NULL DEFAULT '',
+  Title       VARCHAR(100) NOT NULL DEFAULT '',
+  Mobile      VARCHAR(100) NOT NULL DEFAULT '',
+  Email       VARCHAR(100) NOT NULL DEFAULT '',
+  IsCustomer  TINYINT(1)   NOT NULL DEFAULT 1,
+  IsVendor    TINYINT(1)   NOT NULL DEFAULT 0,
+  IsEmployee  TINYINT(1)   NOT NULL DEFAULT 0,
+  IsDepart    TINYINT(1)   NOT NULL DEFAULT 0,
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CustID      VARCHAR(20)  NOT NULL DEFAULT '',
+  SiteID      VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblPRList;
+CREATE TABLE CL_tblPRList (
+  PRID        VARCHAR(10)  NOT NULL PRIMARY KEY,
+  PRName      VARCHAR(100) NOT NULL DEFAULT '',
+  KindID      VARCHAR(1)   NOT NULL DEFAULT 'T',        -- FilterID CLPR: T receipt, C payment
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+DROP TABLE IF EXISTS CL_tblServFee;
+CREATE TABLE CL_tblServFee (
+  ServFeeID   VARCHAR(10)  NOT NULL PRIMARY KEY,
+  ServFeeName VARCHAR(100) NOT NULL DEFAULT '',
+  IsLocked    TINYINT(1)   NOT NULL DEFAULT 0,
+  CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+  CreatedDate DATETIME(3)  NOT NULL
+);
+
+-- Rights of a user on single catalog rows (MenuID CLS: EntryID = StoreID), read by CL_spStoreList_Get.
+DROP TABLE IF EXISTS CL_tblUserAllow;
+CREATE TABLE CL_tblUserAllow (
+  MenuID  VARCHAR(5)  NOT NULL,
+  UserID  VARCHAR(20) NOT NULL,
+  EntryID VARCHAR(25) NOT NULL,
+  IsRead  TINYINT(1)  NOT NULL DEFAULT 0,
+  IsWrite TINYINT(1)  NOT NULL DEFAULT 0,
+  PRIMARY KEY (MenuID, UserID, EntryID)
+);
+
+-- ---------------------------------------------------------------------------------------------------------------
+-- Procedures
+-- ---------------------------------------------------------------------------------------------------------------
+DROP FUNCTION IF EXISTS CL_fnSeriID;
+DROP PROCEDURE IF EXISTS CL_spFind_Run;
+DROP PROCEDURE IF EXISTS CL_spStoreList_Find;
+DROP PROCEDURE IF EXISTS CL_spStoreList_Get;
+DROP PROCEDURE IF EXISTS CL_spStoreList_Save;
+DROP PROCEDURE IF EXISTS CL_spStoreList_Del;
+DROP PROCEDURE IF EXISTS CL_spItemGrp_Find;
+DROP PROCEDURE IF EXISTS CL_spItemGrp_Save;
+DROP PROCEDURE IF EXISTS CL_spItemGrp_Del;
+DROP PROCEDURE IF EXISTS CL_spItemCate_Find;
+DROP PROCEDURE IF EXISTS CL_spItemCate_Save;
+DROP PROCEDURE IF EXISTS CL_spItemCate_Del;
+DROP PROCEDURE IF EXISTS CL_spItemList_Find;
+DROP PROCEDURE IF EXISTS CL_spItemList_Save;
+DROP PROCEDURE IF EXISTS CL_spItemList_Del;
+DROP PROCEDURE IF EXISTS CL_spItemSeri_Find;
+DROP PROCEDURE IF EXISTS CL_spItemSeri_Save;
+DROP PROCEDURE IF EXISTS CL_spItemSeri_Del;
+DROP PROCEDURE IF EXISTS CL_spItemSeri_Scan;
+DROP PROCEDURE IF EXISTS CL_spErrorList_Find;
+DROP PROCEDURE IF EXISTS CL_spErrorList_Save;
+DROP PROCEDURE IF EXISTS CL_spErrorList_Del;
+DROP PROCEDURE IF EXISTS CL_spReasonList_Find;
+DROP PROCEDURE IF EXISTS CL_spReasonList_Save;
+DROP PROCEDURE IF EXISTS CL_spReasonList_Del;
+DROP PROCEDURE IF EXISTS CL_spProvinceList_Find;
+DROP PROCEDURE IF EXISTS CL_spProvinceList_Save;
+DROP PROCEDURE IF EXISTS CL_spProvinceList_Del;
+DROP PROCEDURE IF EXISTS CL_spObjectCate_Find;
+DROP PROCEDURE IF EXISTS CL_spObjectCate_Save;
+DROP PROCEDURE IF EXISTS CL_spObjectCate_Del;
+DROP PROCEDURE IF EXISTS CL_spObjectList_Find;
+DROP PROCEDURE IF EXISTS CL_spObjectList_Save;
+DROP PROCEDURE IF EXISTS CL_spObjectList_Del;
+DROP PROCEDURE IF EXISTS CL_spPRList_Find;
+DROP PROCEDURE IF EXISTS CL_spPRList_Save;
+DROP PROCEDURE IF EXISTS CL_spPRList_Del;
+DROP PROCEDURE IF EXISTS CL_spServFee_Find;
+DROP PROCEDURE IF EXISTS CL_spServFee_Save;
+DROP PROCEDURE IF EXISTS CL_spServFee_Del;
+DROP PROCEDURE IF EXISTS CL_spUserAllow_Get;
+DROP PROCEDURE IF EXISTS CL_spUserAllow_Save;
+DROP PROCEDURE IF EXISTS CL_spUserAllow_Copy;
+
+DELIMITER $$
+
+-- A new serial key: digits that grow with time, unique on this server.
+CREATE FUNCTION CL_fnSeriID() RETURNS VARCHAR(20) NOT DETERMINISTIC
+  RETURN CAST(UUID_SHORT() AS CHAR)$$
+
+-- Runs p_Select + p_Where + p_Order (the *_Find procedures).
+CREATE PROCEDURE CL_spFind_Run(IN p_Select TEXT, IN p_Where TEXT, IN p_Order VARCHAR(200))
+BEGIN
+  SET @CL_sql = CONCAT(p_Select, ' ', IFNULL(p_Where, ''), ' ORDER BY ', p_Order);
+  PREPARE CL_st FROM @CL_sql;
+  EXECUTE CL_st;
+  DEALLOCATE PREPARE CL_st;
+END$$
+
+-- ---- stores (CLS) ------------------------------------------------------------------------------------------------
+CREATE PROCEDURE CL_spStoreList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run(CONCAT('SELECT S.* FROM (SELECT S.StoreID, S.StoreName, S.BranchID, IFNULL(B.BranchName, '''') ',
+    'AS BranchName, S.UserID, IFNULL(U.UserName, '''') AS UserName, S.KindID, IFNULL(K.CodeName, '''') AS KindName, ',
+    'S.IsLessZero, S.IsLocked, S.CreatorID, S.CreatedDate FROM CL_tblStoreList S ',
+    'LEFT JOIN AD_tblBranchList B ON B.BranchID = S.BranchID LEFT JOIN AD_tblUserList U ON U.UserID = S.UserID ',
+    'LEFT JOIN AD_tblSysList K ON K.FilterID = ''CLS'' AND K.CodeID = S.KindID) S'), p_Where, 'S.StoreID');
+END$$
+
+-- Store picker: with p_IsAllow only the stores the user may read (CL_tblUserAllow, MenuID CLS); administrators
+-- (IsAdmin or role 9) see every store.
+CREATE PROCEDURE CL_spStoreList_Get(IN p_UserID VARCHAR(20), IN p_IsAllow TINYINT, IN p_Where TEXT)
+BEGIN
+  DECLARE v_All TINYINT DEFAULT IFNULL(p_IsAllow, 0) = 0
+    OR EXISTS (SELECT 1 FROM AD_tblUserList WHERE UserID = p_UserID AND (IsAdmin = 1 OR UserRoles >= 9));
+  SET @CL_user = IFNULL(p_UserID, '');
+  SET @CL_sql = CONCAT('SELECT S.* FROM (SELECT S.StoreID, S.StoreName, S.BranchID, S.KindID, ',
+    'IFNULL(K.CodeName, '''') AS KindName, S.UserID, S.IsLessZero, S.IsLocked FROM CL_tblStoreList S ',
+    'LEFT JOIN AD_tblSysList K ON K.FilterID = ''CLS'' AND K.CodeID = S.KindID',
+    IF(v_All, '', ' WHERE EXISTS (SELECT 1 FROM CL_tblUserAllow A WHERE A.MenuID = ''CLS'' AND A.UserID = ? AND A.EntryID = S.StoreID AND A.IsRead = 1)'),
+    ') S ', IFNULL(p_Where, ''), ' ORDER BY S.StoreID');
+  PREPARE CL_st FROM @CL_sql;
+  IF v_All THEN EXECUTE CL_st; ELSE EXECUTE CL_st USING @CL_user; END IF;
+  DEALLOCATE PREPARE CL_st;
+END$$
+
+CREATE PROCEDURE CL_spStoreList_Save(IN p_StoreID VARCHAR(10), IN p_StoreName VARCHAR(100), IN p_BranchID VARCHAR(5),
+  IN p_UserID VARCHAR(20), IN p_KindID VARCHAR(5), IN p_IsLessZero TINYINT, IN p_IsLocked TINYINT,
+  IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, UserID, KindID, IsLessZero, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_StoreID, IFNULL(p_StoreName, ''), IFNULL(p_BranchID, ''), IFNULL(p_UserID, ''), IFNULL(p_KindID, ''),
+            JS_fnBit(p_IsLessZero), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblStoreList
+    SET StoreName = IFNULL(p_StoreName, ''), BranchID = IFNULL(p_BranchID, ''), UserID = IFNULL(p_UserID, ''),
+        KindID = IFNULL(p_KindID, ''), IsLessZero = JS_fnBit(p_IsLessZero), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE StoreID = p_StoreID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLS'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_StoreID, p_StoreID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spStoreList_Del(IN p_StoreID VARCHAR(10), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblUserAllow WHERE MenuID = 'CLS' AND EntryID = p_StoreID;
+  DELETE FROM CL_tblStoreList WHERE StoreID = p_StoreID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLS'), p_CreatorID, 'Delete', p_StoreID, p_StoreID, 0, '', 1);
+END$$
+
+-- ---- item types (CLG) ----------------------------------------------------------------------------------------------
+CREATE PROCEDURE CL_spItemGrp_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run('SELECT G.* FROM (SELECT ItemGrpID, ItemGrpName, UMName, IsLocked, CreatorID, CreatedDate FROM CL_tblItemGrp) G',
+    p_Where, 'G.ItemGrpID');
+END$$
+
+CREATE PROCEDURE CL_spItemGrp_Save(IN p_ItemGrpID VARCHAR(15), IN p_ItemGrpName VARCHAR(150), IN p_UMName VARCHAR(20),
+  IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblItemGrp (ItemGrpID, ItemGrpName, UMName, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ItemGrpID, IFNULL(p_ItemGrpName, ''), IFNULL(p_UMName, ''), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblItemGrp SET ItemGrpName = IFNULL(p_ItemGrpName, ''), UMName = IFNULL(p_UMName, ''),
+      IsLocked = JS_fnBit(p_IsLocked) WHERE ItemGrpID = p_ItemGrpID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLG'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ItemGrpID, p_ItemGrpID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spItemGrp_Del(IN p_ItemGrpID VARCHAR(15), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblItemGrp WHERE ItemGrpID = p_ItemGrpID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLG'), p_CreatorID, 'Delete', p_ItemGrpID, p_ItemGrpID, 0, '', 1);
+END$$
+
+-- ---- item groups (CLC) ---------------------------------------------------------------------------------------------
+CREATE PROCEDURE CL_spItemCate_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run(CONCAT('SELECT C.* FROM (SELECT C.ItemCateID, C.ItemCateName, C.ItemGrpID, ',
+    'IFNULL(G.ItemGrpName, '''') AS ItemGrpName, C.UMName, C.KindID, IFNULL(K.CodeName, '''') AS KindName, C.mWarr, ',
+    'C.iDecUM, C.IsSeri, C.IsLocked, C.CreatorID, C.CreatedDate FROM CL_tblItemCate C ',
+    'LEFT JOIN CL_tblItemGrp G ON G.ItemGrpID = C.ItemGrpID ',
+    'LEFT JOIN AD_tblSysList K ON K.FilterID = ''CLC'' AND K.CodeID = C.KindID) C'), p_Where, 'C.ItemCateID');
+END$$
+
+CREATE PROCEDURE CL_spItemCate_Save(IN p_ItemCateID VARCHAR(15), IN p_ItemCateName VARCHAR(150), IN p_ItemGrpID VARCHAR(15),
+  IN p_UMName VARCHAR(20), IN p_KindID VARCHAR(5), IN p_mWarr INT, IN p_iDecUM INT, IN p_IsSeri TINYINT,
+  IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblItemCate (ItemCateID, ItemCateName, ItemGrpID, UMName, KindID, mWarr, iDecUM, IsSeri, IsLocked,
+      CreatorID, CreatedDate)
+    VALUES (p_ItemCateID, IFNULL(p_ItemCateName, ''), IFNULL(p_ItemGrpID, ''), IFNULL(p_UMName, ''),
+      IFNULL(p_KindID, '1HH'), IFNULL(p_mWarr, 0), IFNULL(p_iDecUM, 0), JS_fnBit(p_IsSeri), JS_fnBit(p_IsLocked),
+      IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblItemCate
+    SET ItemCateName = IFNULL(p_ItemCateName, ''), ItemGrpID = IFNULL(p_ItemGrpID, ''), UMName = IFNULL(p_UMName, ''),
+        KindID = IFNULL(p_KindID, '1HH'), mWarr = IFNULL(p_mWarr, 0), iDecUM = IFNULL(p_iDecUM, 0),
+        IsSeri = JS_fnBit(p_IsSeri), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE ItemCateID = p_ItemCateID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLC'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ItemCateID, p_ItemCateID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spItemCate_Del(IN p_ItemCateID VARCHAR(15), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblItemCate WHERE ItemCateID = p_ItemCateID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLC'), p_CreatorID, 'Delete', p_ItemCateID, p_ItemCateID, 0, '', 1);
+END$$
+
+-- ---- items (CLI): I = item, C = its group (its columns named apart from the item's, so bare names stay clear) --------
+CREATE PROCEDURE CL_spItemList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run(CONCAT('SELECT I.ItemID, I.ItemName, I.ItemCateID, IFNULL(C.ItemCateName, '''') AS ItemCateName, ',
+    'I.UMName, I.Model, I.Barcode, I.iDecUM, I.Remark, I.IsSeri, I.IsLocked, IFNULL(C.ItemGrpID, '''') AS ItemGrpID, ',
+    'IFNULL(C.KindID, '''') AS KindID, IFNULL(C.mWarr, 0) AS mWarr, I.CreatorID, I.CreatedDate FROM CL_tblItemList I ',
+    'LEFT JOIN (SELECT ItemCateID AS CateID, ItemCateName, ItemGrpID, KindID, mWarr, IsLocked AS CateLocked ',
+    'FROM CL_tblItemCate) C ON C.CateID = I.ItemCateID'), p_Where, 'I.ItemID');
+END$$
+
+CREATE PROCEDURE CL_spItemList_Save(IN p_ItemCateID VARCHAR(15), IN p_ItemID VARCHAR(25), IN p_ItemName VARCHAR(250),
+  IN p_UMName VARCHAR(20), IN p_Model VARCHAR(50), IN p_iDecUM INT, IN p_Barcode VARCHAR(30), IN p_Remark VARCHAR(500),
+  IN p_IsSeri TINYINT, IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblItemList (ItemID, ItemName, ItemCateID, UMName, Model, Barcode, iDecUM, Remark, IsSeri, IsLocked,
+      CreatorID, CreatedDate)
+    VALUES (p_ItemID, IFNULL(p_ItemName, ''), IFNULL(p_ItemCateID, ''), IFNULL(p_UMName, ''), IFNULL(p_Model, ''),
+      IFNULL(p_Barcode, ''), IFNULL(p_iDecUM, 2), IFNULL(p_Remark, ''), JS_fnBit(p_IsSeri), JS_fnBit(p_IsLocked),
+      IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblItemList
+    SET ItemName = IFNULL(p_ItemName, ''), ItemCateID = IFNULL(p_ItemCateID, ''), UMName = IFNULL(p_UMName, ''),
+        Model = IFNULL(p_Model, ''), Barcode = IFNULL(p_Barcode, ''), iDecUM = IFNULL(p_iDecUM, 2),
+        Remark = IFNULL(p_Remark, ''), IsSeri = JS_fnBit(p_IsSeri), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE ItemID = p_ItemID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLI'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ItemID, p_ItemID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spItemList_Del(IN p_ItemID VARCHAR(25), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblItemList WHERE ItemID = p_ItemID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLI'), p_CreatorID, 'Delete', p_ItemID, p_ItemID, 0, '', 1);
+END$$
+
+-- ---- serials (CLR), alias S ----------------------------------------------------------------------------------------
+CREATE PROCEDURE CL_spItemSeri_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run(CONCAT('SELECT S.* FROM (SELECT S.SeriID, S.ItemID, IFNULL(I.ItemName, '''') AS ItemName, ',
+    'IFNULL(I.UMName, '''') AS UMName, IFNULL(I.ItemCateID, '''') AS ItemCateID, S.SeriNo, S.SoldDate, S.ExpDate, ',
+    'S.SoldEntry, S.SoldCustID, S.SoldSiteID, S.CreatorID, S.CreatedDate FROM CL_tblItemSeri S ',
+    'LEFT JOIN CL_tblItemList I ON I.ItemID = S.ItemID) S'), p_Where, 'S.ItemID, S.SeriNo');
+END$$
+
+-- Returns SeriID (made here on add) and IsReturn (0 when another serial of the item has this number).
+CREATE PROCEDURE CL_spItemSeri_Save(IN p_SeriID VARCHAR(20), IN p_ItemID VARCHAR(25), IN p_SeriNo VARCHAR(30),
+  IN p_ExpDate DATETIME(3), IN p_SoldDate DATETIME(3), IN p_SoldEntry VARCHAR(25), IN p_CreatorID VARCHAR(20),
+  IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  DECLARE v_SeriID VARCHAR(20) DEFAULT IF(p_iSave = 2 OR IFNULL(p_SeriID, '') = '', CL_fnSeriID(), p_SeriID);
+  IF EXISTS (SELECT 1 FROM CL_tblItemSeri WHERE ItemID = p_ItemID AND SeriNo = p_SeriNo AND SeriID <> v_SeriID) THEN
+    SELECT IFNULL(p_SeriID, '') AS SeriID, JS_fnBit(0) AS IsReturn;
+  ELSE
+    INSERT INTO CL_tblItemSeri (SeriID, ItemID, SeriNo, SoldDate, ExpDate, SoldEntry, CreatorID, CreatedDate)
+    VALUES (v_SeriID, p_ItemID, p_SeriNo, p_SoldDate, p_ExpDate, IFNULL(p_SoldEntry, ''), IFNULL(p_CreatorID, ''), NOW(3))
+    ON DUPLICATE KEY UPDATE ItemID = VALUES(ItemID), SeriNo = VALUES(SeriNo), SoldDate = VALUES(SoldDate),
+      ExpDate = VALUES(ExpDate), SoldEntry = VALUES(SoldEntry);
+    CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLR'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), v_SeriID, p_SeriNo, 0, '', 1);
+    SELECT v_SeriID AS SeriID, JS_fnBit(1) AS IsReturn;
+  END IF;
+END$$
+
+CREATE PROCEDURE CL_spItemSeri_Del(IN p_SeriID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblItemSeri WHERE SeriID = p_SeriID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLR'), p_CreatorID, 'Delete', p_SeriID, p_SeriID, 0, '', 1);
+END$$
+
+-- Serial scan of the warranty screens (replaces the fallback of 02_AD.sql): TagsDate = the sold date.
+CREATE PROCEDURE CL_spItemSeri_Scan(IN p_SeriNo VARCHAR(50))
+BEGIN
+  SELECT S.ItemID, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName, JS_fnBit(IFNULL(I.IsSeri, 1)) AS IsSeri,
+         S.SeriID, S.SeriNo, S.SoldDate, S.SoldDate AS TagsDate, S.ExpDate
+  FROM CL_tblItemSeri S LEFT JOIN CL_tblItemList I ON I.ItemID = S.ItemID
+  WHERE S.SeriNo = p_SeriNo
+  ORDER BY S.SoldDate DESC, S.ItemID;
+END$$
+
+-- ---- fault codes (CLE), fault reasons (CLT), provinces (CLP) --------------------------------------------------------
+CREATE PROCEDURE CL_spErrorList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run('SELECT E.* FROM (SELECT ErrorID, ErrorName, IFNULL(ErrorFix, '''') AS ErrorFix, IsLocked, CreatorID, CreatedDate FROM CL_tblErrorList) E',
+    p_Where, 'E.ErrorID');
+END$$
+
+CREATE PROCEDURE CL_spErrorList_Save(IN p_ErrorID VARCHAR(10), IN p_ErrorName VARCHAR(100), IN p_ErrorFix TEXT,
+  IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblErrorList (ErrorID, ErrorName, ErrorFix, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ErrorID, IFNULL(p_ErrorName, ''), IFNULL(p_ErrorFix, ''), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblErrorList SET ErrorName = IFNULL(p_ErrorName, ''), ErrorFix = IFNULL(p_ErrorFix, ''),
+      IsLocked = JS_fnBit(p_IsLocked) WHERE ErrorID = p_ErrorID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLE'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ErrorID, p_ErrorID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spErrorList_Del(IN p_ErrorID VARCHAR(10), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblErrorList WHERE ErrorID = p_ErrorID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLE'), p_CreatorID, 'Delete', p_ErrorID, p_ErrorID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spReasonList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run('SELECT R.* FROM (SELECT ReasonID, ReasonName, TypeCode, IsLocked, CreatorID, CreatedDate FROM CL_tblReasonList) R',
+    p_Where, 'R.ReasonID');
+END$$
+
+CREATE PROCEDURE CL_spReasonList_Save(IN p_ReasonID VARCHAR(10), IN p_ReasonName VARCHAR(100), IN p_TypeCode VARCHAR(5),
+  IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblReasonList (ReasonID, ReasonName, TypeCode, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ReasonID, IFNULL(p_ReasonName, ''), IFNULL(p_TypeCode, ''), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblReasonList SET ReasonName = IFNULL(p_ReasonName, ''), TypeCode = IFNULL(p_TypeCode, ''),
+      IsLocked = JS_fnBit(p_IsLocked) WHERE ReasonID = p_ReasonID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLT'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ReasonID, p_ReasonID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spReasonList_Del(IN p_ReasonID VARCHAR(10), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblReasonList WHERE ReasonID = p_ReasonID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLT'), p_CreatorID, 'Delete', p_ReasonID, p_ReasonID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spProvinceList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run('SELECT P.* FROM (SELECT ProvinceID, ProvinceName, Remark, IsLocked, CreatorID, CreatedDate FROM CL_tblProvinceList) P',
+    p_Where, 'P.ProvinceID');
+END$$
+
+CREATE PROCEDURE CL_spProvinceList_Save(IN p_ProvinceID VARCHAR(5), IN p_ProvinceName VARCHAR(100), IN p_Remark VARCHAR(100),
+  IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblProvinceList (ProvinceID, ProvinceName, Remark, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ProvinceID, IFNULL(p_ProvinceName, ''), IFNULL(p_Remark, ''), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblProvinceList SET ProvinceName = IFNULL(p_ProvinceName, ''), Remark = IFNULL(p_Remark, ''),
+      IsLocked = JS_fnBit(p_IsLocked) WHERE ProvinceID = p_ProvinceID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLP'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ProvinceID, p_ProvinceID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spProvinceList_Del(IN p_ProvinceID VARCHAR(5), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblProvinceList WHERE ProvinceID = p_ProvinceID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLP'), p_CreatorID, 'Delete', p_ProvinceID, p_ProvinceID, 0, '', 1);
+END$$
+
+-- ---- object groups (CLOG), objects (CLO) ------------------------------------------------------------------------------
+CREATE PROCEDURE CL_spObjectCate_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run('SELECT G.* FROM (SELECT ObjCateID, ObjCateName, IsLocked, CreatorID, CreatedDate FROM CL_tblObjectCate) G',
+    p_Where, 'G.ObjCateID');
+END$$
+
+CREATE PROCEDURE CL_spObjectCate_Save(IN p_ObjCateID VARCHAR(20), IN p_ObjCateName VARCHAR(250), IN p_IsLocked TINYINT,
+  IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblObjectCate (ObjCateID, ObjCateName, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ObjCateID, IFNULL(p_ObjCateName, ''), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblObjectCate SET ObjCateName = IFNULL(p_ObjCateName, ''), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE ObjCateID = p_ObjCateID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLOG'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ObjCateID, p_ObjCateID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spObjectCate_Del(IN p_ObjCateID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblObjectCate WHERE ObjCateID = p_ObjCateID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLOG'), p_CreatorID, 'Delete', p_ObjCateID, p_ObjCateID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spObjectList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run(CONCAT('SELECT O.* FROM (SELECT O.ObjectID, O.ObjectName, O.ObjCateID, ',
+    'IFNULL(G.ObjCateName, '''') AS ObjCateName, O.ProvinceID, IFNULL(P.ProvinceName, '''') AS ProvinceName, O.Addr, ',
+    'O.TaxCode, O.Tel, O.Fax, O.Contact, O.Title, O.Mobile, O.Email, O.IsCustomer, O.IsVendor, O.IsEmployee, ',
+    'O.IsDepart, O.IsLocked, O.CustID, O.SiteID, O.CreatorID, O.CreatedDate FROM CL_tblObjectList O ',
+    'LEFT JOIN CL_tblObjectCate G ON G.ObjCateID = O.ObjCateID ',
+    'LEFT JOIN CL_tblProvinceList P ON P.ProvinceID = O.ProvinceID) O'), p_Where, 'O.ObjectID');
+END$$
+
+CREATE PROCEDURE CL_spObjectList_Save(IN p_ObjectID VARCHAR(20), IN p_ObjectName VARCHAR(250), IN p_ObjCateID VARCHAR(20),
+  IN p_ProvinceID VARCHAR(5), IN p_Addr VARCHAR(250), IN p_TaxCode VARCHAR(20), IN p_Tel VARCHAR(50), IN p_Fax VARCHAR(50),
+  IN p_Contact VARCHAR(100), IN p_Title VARCHAR(100), IN p_Mobile VARCHAR(100), IN p_Email VARCHAR(100),
+  IN p_IsCustomer TINYINT, IN p_IsVendor TINYINT, IN p_IsEmployee TINYINT, IN p_IsDepart TINYINT, IN p_IsLocked TINYINT,
+  IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblObjectList (ObjectID, ObjectName, ObjCateID, ProvinceID, Addr, TaxCode, Tel, Fax, Contact, Title,
+      Mobile, Email, IsCustomer, IsVendor, IsEmployee, IsDepart, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ObjectID, IFNULL(p_ObjectName, ''), IFNULL(p_ObjCateID, ''), IFNULL(p_ProvinceID, ''), IFNULL(p_Addr, ''),
+      IFNULL(p_TaxCode, ''), IFNULL(p_Tel, ''), IFNULL(p_Fax, ''), IFNULL(p_Contact, ''), IFNULL(p_Title, ''),
+      IFNULL(p_Mobile, ''), IFNULL(p_Email, ''), JS_fnBit(p_IsCustomer), JS_fnBit(p_IsVendor), JS_fnBit(p_IsEmployee),
+      JS_fnBit(p_IsDepart), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblObjectList
+    SET ObjectName = IFNULL(p_ObjectName, ''), ObjCateID = IFNULL(p_ObjCateID, ''), ProvinceID = IFNULL(p_ProvinceID, ''),
+        Addr = IFNULL(p_Addr, ''), TaxCode = IFNULL(p_TaxCode, ''), Tel = IFNULL(p_Tel, ''), Fax = IFNULL(p_Fax, ''),
+        Contact = IFNULL(p_Contact, ''), Title = IFNULL(p_Title, ''), Mobile = IFNULL(p_Mobile, ''),
+        Email = IFNULL(p_Email, ''), IsCustomer = JS_fnBit(p_IsCustomer), IsVendor = JS_fnBit(p_IsVendor),
+        IsEmployee = JS_fnBit(p_IsEmployee), IsDepart = JS_fnBit(p_IsDepart), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE ObjectID = p_ObjectID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLO'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ObjectID, p_ObjectID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spObjectList_Del(IN p_ObjectID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblObjectList WHERE ObjectID = p_ObjectID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLO'), p_CreatorID, 'Delete', p_ObjectID, p_ObjectID, 0, '', 1);
+END$$
+
+-- ---- receipt/payment reasons (CLPR), alias P; service fees (CLF) ----------------------------------------------------
+CREATE PROCEDURE CL_spPRList_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run(CONCAT('SELECT P.* FROM (SELECT P.PRID, P.PRName, P.KindID, IFNULL(K.CodeName, '''') AS KindName, ',
+    'P.IsLocked, P.CreatorID, P.CreatedDate FROM CL_tblPRList P ',
+    'LEFT JOIN AD_tblSysList K ON K.FilterID = ''CLPR'' AND K.CodeID = P.KindID) P'), p_Where, 'P.PRID');
+END$$
+
+CREATE PROCEDURE CL_spPRList_Save(IN p_PRID VARCHAR(10), IN p_PRName VARCHAR(100), IN p_KindID VARCHAR(1),
+  IN p_IsLocked TINYINT, IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblPRList (PRID, PRName, KindID, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_PRID, IFNULL(p_PRName, ''), IFNULL(p_KindID, 'T'), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblPRList SET PRName = IFNULL(p_PRName, ''), KindID = IFNULL(p_KindID, 'T'), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE PRID = p_PRID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLPR'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_PRID, p_PRID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spPRList_Del(IN p_PRID VARCHAR(10), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblPRList WHERE PRID = p_PRID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLPR'), p_CreatorID, 'Delete', p_PRID, p_PRID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spServFee_Find(IN p_Where TEXT)
+BEGIN
+  CALL CL_spFind_Run('SELECT F.* FROM (SELECT ServFeeID, ServFeeName, IsLocked, CreatorID, CreatedDate FROM CL_tblServFee) F',
+    p_Where, 'F.ServFeeID');
+END$$
+
+CREATE PROCEDURE CL_spServFee_Save(IN p_ServFeeID VARCHAR(10), IN p_ServFeeName VARCHAR(100), IN p_IsLocked TINYINT,
+  IN p_CreatorID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_iSave INT)
+BEGIN
+  IF p_iSave = 2 THEN
+    INSERT INTO CL_tblServFee (ServFeeID, ServFeeName, IsLocked, CreatorID, CreatedDate)
+    VALUES (p_ServFeeID, IFNULL(p_ServFeeName, ''), JS_fnBit(p_IsLocked), IFNULL(p_CreatorID, ''), NOW(3));
+  ELSE
+    UPDATE CL_tblServFee SET ServFeeName = IFNULL(p_ServFeeName, ''), IsLocked = JS_fnBit(p_IsLocked)
+    WHERE ServFeeID = p_ServFeeID;
+  END IF;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLF'), p_CreatorID, IF(p_iSave = 2, 'Add', 'Edit'), p_ServFeeID, p_ServFeeID, 0, '', 1);
+END$$
+
+CREATE PROCEDURE CL_spServFee_Del(IN p_ServFeeID VARCHAR(10), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DELETE FROM CL_tblServFee WHERE ServFeeID = p_ServFeeID;
+  CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'CLF'), p_CreatorID, 'Delete', p_ServFeeID, p_ServFeeID, 0, '', 1);
+END$$
+
+-- ---- user rights per catalog row (CLA) -------------------------------------------------------------------------------
+-- Every active user x every store, with the rights given (MenuID CLS is the only list the screen offers).
+CREATE PROCEDURE CL_spUserAllow_Get(IN p_MenuID VARCHAR(5))
+BEGIN
+  SELECT U.UserID, U.UserName, U.BranchID, S.StoreID AS EntryID, S.StoreName AS EntryName,
+         JS_fnBit(IFNULL(A.IsRead, 0)) AS IsRead, JS_fnBit(IFNULL(A.IsWrite, 0)) AS IsWrite
+  FROM AD_tblUserList U CROSS JOIN CL_tblStoreList S
+  LEFT JOIN CL_tblUserAllow A ON A.MenuID = IFNULL(p_MenuID, 'CLS') AND A.UserID = U.UserID AND A.EntryID = S.StoreID
+  WHERE U.IsLocked = 0 AND S.IsLocked = 0
+  ORDER BY U.UserID, S.StoreID;
+END$$
+
+CREATE PROCEDURE CL_spUserAllow_Save(IN p_MenuID VARCHAR(5), IN p_UserID VARCHAR(20), IN p_EntryID VARCHAR(25),
+  IN p_IsRead TINYINT, IN p_IsWrite TINYINT)
+BEGIN
+  IF JS_fnBit(p_IsRead) = 0 AND JS_fnBit(p_IsWrite) = 0 THEN
+    DELETE FROM CL_tblUserAllow WHERE MenuID = p_MenuID AND UserID = p_UserID AND EntryID = p_EntryID;
+  ELSE
+    INSERT INTO CL_tblUserAllow (MenuID, UserID, EntryID, IsRead, IsWrite)
+    VALUES (p_MenuID, p_UserID, p_EntryID, JS_fnBit(p_IsRead OR p_IsWrite), JS_fnBit(p_IsWrite))
+    ON DUPLICATE KEY UPDATE IsRead = VALUES(IsRead), IsWrite = VALUES(IsWrite);
+  END IF;
+END$$
+
+-- The rights of user 1 on the list replace those of user 2.
+CREATE PROCEDURE CL_spUserAllow_Copy(IN p_UserID1 VARCHAR(20), IN p_UserID2 VARCHAR(20), IN p_MenuID VARCHAR(5))
+BEGIN
+  IF IFNULL(p_UserID1, '') <> IFNULL(p_UserID2, '') THEN
+    DELETE FROM CL_tblUserAllow WHERE MenuID = p_MenuID AND UserID = p_UserID2;
+    INSERT INTO CL_tblUserAllow (MenuID, UserID, EntryID, IsRead, IsWrite)
+    SELECT MenuID, p_UserID2, EntryID, IsRead, IsWrite FROM CL_tblUserAllow WHERE MenuID = p_MenuID AND UserID = p_UserID1;
+  END IF;
+END$$
+
+DELIMITER ;
