@@ -220,6 +220,20 @@ DROP PROCEDURE IF EXISTS CL_spServFee_Del;
 DROP PROCEDURE IF EXISTS CL_spUserAllow_Get;
 DROP PROCEDURE IF EXISTS CL_spUserAllow_Save;
 DROP PROCEDURE IF EXISTS CL_spUserAllow_Copy;
+DROP PROCEDURE IF EXISTS CL_spImport_Run;
+DROP PROCEDURE IF EXISTS CL_spChangeKey_Run;
+DROP PROCEDURE IF EXISTS CL_spStoreList_Imp;
+DROP PROCEDURE IF EXISTS CL_spItemGrp_Imp;
+DROP PROCEDURE IF EXISTS CL_spItemCate_Imp;
+DROP PROCEDURE IF EXISTS CL_spItemList_Imp;
+DROP PROCEDURE IF EXISTS CL_spItemSeri_Imp;
+DROP PROCEDURE IF EXISTS CL_spErrorList_Imp;
+DROP PROCEDURE IF EXISTS CL_spReasonList_Imp;
+DROP PROCEDURE IF EXISTS CL_spProvinceList_Imp;
+DROP PROCEDURE IF EXISTS CL_spObjectCate_Imp;
+DROP PROCEDURE IF EXISTS CL_spObjectList_Imp;
+DROP PROCEDURE IF EXISTS CL_spPRList_Imp;
+DROP PROCEDURE IF EXISTS CL_spServFee_Imp;
 
 DELIMITER $$
 
@@ -657,4 +671,210 @@ BEGIN
   END IF;
 END$$
 
+-- ---- import from the import tables (issue 17 fills z<OutputName>_<sheet> from Excel, every column as text) ---------
+-- Every import table of the workstation (z<OutputName>_<sheet> of the user's sheets in YX_tblExcelField) that has the key column(s) p_Key1[, p_Key2] goes into p_Target: rows whose key
+-- exists are updated, the others inserted (p_NewKey, if given, gets a new CL_fnSeriID()); only columns that both
+-- tables have are copied. The rows imported are then shown through p_Find (its alias p_Alias) and the import tables
+-- dropped, so a later import of another catalog can't read them again.
+CREATE PROCEDURE CL_spImport_Run(IN p_OutputName VARCHAR(50), IN p_CreatorID VARCHAR(20), IN p_Target VARCHAR(64),
+  IN p_Key1 VARCHAR(64), IN p_Key2 VARCHAR(64), IN p_NewKey VARCHAR(64), IN p_Find VARCHAR(64), IN p_Alias VARCHAR(5))
+BEGIN
+  DECLARE v_Done TINYINT DEFAULT 0;
+  DECLARE v_Tbl VARCHAR(150);
+  DECLARE v_Cols, v_Set, v_On, v_In, v_Drop TEXT DEFAULT '';
+  DECLARE cTbl CURSOR FOR
+    SELECT T.TABLE_NAME FROM information_schema.TABLES T
+    WHERE T.TABLE_SCHEMA = DATABASE() AND T.TABLE_NAME IN (SELECT CONCAT('z', p_OutputName, '_', X.SheetName)
+                                                           FROM YX_tblExcelField X WHERE X.LoginID = p_CreatorID)
+      AND (SELECT COUNT(*) FROM information_schema.COLUMNS C WHERE C.TABLE_SCHEMA = T.TABLE_SCHEMA
+           AND C.TABLE_NAME = T.TABLE_NAME AND C.COLUMN_NAME IN (p_Key1, IFNULL(NULLIF(p_Key2, ''), p_Key1)))
+          = IF(IFNULL(p_Key2, '') = '', 1, 2);
+  DECLARE CONTINUE HANDLER FOR NOT FOUND SET v_Done = 1;
+  SET v_On = CONCAT('T.`', p_Key1, '` = Z.`', p_Key1, '`', IF(IFNULL(p_Key2, '') = '', '', CONCAT(' AND T.`', p_Key2, '` = Z.`', p_Key2, '`')));
+  OPEN cTbl;
+  read_loop: LOOP
+    FETCH cTbl INTO v_Tbl;
+    IF v_Done THEN LEAVE read_loop; END IF;
+    SELECT GROUP_CONCAT(CONCAT('`', Z.COLUMN_NAME, '`') ORDER BY T.ORDINAL_POSITION),
+           GROUP_CONCAT(CONCAT('T.`', Z.COLUMN_NAME, '` = Z.`', Z.COLUMN_NAME, '`') ORDER BY T.ORDINAL_POSITION)
+      INTO v_Cols, v_Set
+    FROM information_schema.COLUMNS Z JOIN information_schema.COLUMNS T
+      ON T.TABLE_SCHEMA = Z.TABLE_SCHEMA AND T.TABLE_NAME = p_Target AND T.COLUMN_NAME = Z.COLUMN_NAME
+    WHERE Z.TABLE_SCHEMA = DATABASE() AND Z.TABLE_NAME = v_Tbl
+      AND Z.COLUMN_NAME NOT IN ('CreatorID', 'CreatedDate', IFNULL(p_NewKey, ''));
+    SET @CL_sql = CONCAT('UPDATE ', p_Target, ' T JOIN `', v_Tbl, '` Z ON ', v_On, ' SET ', v_Set);
+    PREPARE CL_st FROM @CL_sql; EXECUTE CL_st; DEALLOCATE PREPARE CL_st;
+    SET @CL_sql = CONCAT('INSERT INTO ', p_Target, ' (', IF(IFNULL(p_NewKey, '') = '', '', CONCAT(p_NewKey, ', ')), v_Cols,
+      ', CreatorID, CreatedDate) SELECT ', IF(IFNULL(p_NewKey, '') = '', '', 'CL_fnSeriID(), '),
+      'Z.', REPLACE(v_Cols, '`,`', '`, Z.`'), ', ?, NOW(3) FROM `', v_Tbl, '` Z WHERE IFNULL(Z.`', p_Key1,
+      '`, '''') <> '''' AND NOT EXISTS (SELECT 1 FROM ', p_Target, ' T WHERE ', v_On, ')');
+    SET @CL_user = IFNULL(p_CreatorID, '');
+    PREPARE CL_st FROM @CL_sql; EXECUTE CL_st USING @CL_user; DEALLOCATE PREPARE CL_st;
+    SET v_In = CONCAT(v_In, IF(v_In = '', '', ' UNION '), 'SELECT `', p_Key1, '` FROM `', v_Tbl, '`'),
+        v_Drop = CONCAT(v_Drop, IF(v_Drop = '', '', ', '), '`', v_Tbl, '`');
+  END LOOP;
+  CLOSE cTbl;
+  SET @CL_sql = CONCAT('CALL ', p_Find, '(?)'),
+      @CL_where = CONCAT(' WHERE (', p_Alias, '.', p_Key1, ' IN (', IF(v_In = '', 'NULL', v_In), '))');
+  PREPARE CL_imp FROM @CL_sql; EXECUTE CL_imp USING @CL_where; DEALLOCATE PREPARE CL_imp;
+  IF v_Drop <> '' THEN
+    SET @CL_sql = CONCAT('DROP TABLE IF EXISTS ', v_Drop);
+    PREPARE CL_st FROM @CL_sql; EXECUTE CL_st; DEALLOCATE PREPARE CL_st;
+  END IF;
+END$$
+
+CREATE PROCEDURE CL_spStoreList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblStoreList', 'StoreID', '', '', 'CL_spStoreList_Find', 'S')$$
+CREATE PROCEDURE CL_spItemGrp_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblItemGrp', 'ItemGrpID', '', '', 'CL_spItemGrp_Find', 'G')$$
+CREATE PROCEDURE CL_spItemCate_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblItemCate', 'ItemCateID', '', '', 'CL_spItemCate_Find', 'C')$$
+CREATE PROCEDURE CL_spItemList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblItemList', 'ItemID', '', '', 'CL_spItemList_Find', 'I')$$
+CREATE PROCEDURE CL_spItemSeri_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblItemSeri', 'ItemID', 'SeriNo', 'SeriID', 'CL_spItemSeri_Find', 'S')$$
+CREATE PROCEDURE CL_spErrorList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblErrorList', 'ErrorID', '', '', 'CL_spErrorList_Find', 'E')$$
+CREATE PROCEDURE CL_spReasonList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblReasonList', 'ReasonID', '', '', 'CL_spReasonList_Find', 'R')$$
+CREATE PROCEDURE CL_spProvinceList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblProvinceList', 'ProvinceID', '', '', 'CL_spProvinceList_Find', 'P')$$
+CREATE PROCEDURE CL_spObjectCate_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblObjectCate', 'ObjCateID', '', '', 'CL_spObjectCate_Find', 'G')$$
+CREATE PROCEDURE CL_spObjectList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblObjectList', 'ObjectID', '', '', 'CL_spObjectList_Find', 'O')$$
+CREATE PROCEDURE CL_spPRList_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblPRList', 'PRID', '', '', 'CL_spPRList_Find', 'P')$$
+CREATE PROCEDURE CL_spServFee_Imp(IN p_CreatorID VARCHAR(20), IN p_OutputName VARCHAR(50))
+  CALL CL_spImport_Run(p_OutputName, p_CreatorID, 'CL_tblServFee', 'ServFeeID', '', '', 'CL_spServFee_Find', 'F')$$
+
 DELIMITER ;
+
+-- ---------------------------------------------------------------------------------------------------------------
+-- Framework rows of the CL screens (module rows: 90_seed.sql leaves these keys alone)
+-- ---------------------------------------------------------------------------------------------------------------
+-- Grid layouts. Flags: H hidden, E editable, F fixed left, W fixed width. ColType 1 int, 3 date, 4 text; ColEditor 5 check.
+CREATE OR REPLACE TEMPORARY TABLE tmp_CLGrid (
+  n INT NOT NULL AUTO_INCREMENT PRIMARY KEY, GridID VARCHAR(20), ColName VARCHAR(50), ColCaption VARCHAR(100),
+  ColWidth INT, ColType INT, ColEditor INT, ColFormat VARCHAR(30), Flags VARCHAR(10));
+INSERT INTO tmp_CLGrid (GridID, ColName, ColCaption, ColWidth, ColType, ColEditor, ColFormat, Flags) VALUES
+  ('CLS', 'StoreID', 'Mã kho', 80, 4, 0, '', 'F'), ('CLS', 'StoreName', 'Tên kho', 200, 4, 0, '', ''),
+  ('CLS', 'BranchID', 'Đơn vị', 70, 4, 0, '', ''), ('CLS', 'KindID', 'Loại kho', 60, 4, 0, '', ''),
+  ('CLS', 'KindName', 'Tên loại kho', 120, 4, 0, '', ''), ('CLS', 'UserID', 'Thủ kho', 90, 4, 0, '', ''),
+  ('CLS', 'IsLessZero', 'Cho âm', 55, 4, 5, '', 'W'), ('CLS', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLG', 'ItemGrpID', 'Mã loại', 90, 4, 0, '', 'F'), ('CLG', 'ItemGrpName', 'Tên loại hàng', 250, 4, 0, '', ''),
+  ('CLG', 'UMName', 'ĐVT', 70, 4, 0, '', ''), ('CLG', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLC', 'ItemCateID', 'Mã nhóm', 90, 4, 0, '', 'F'), ('CLC', 'ItemCateName', 'Tên nhóm hàng', 220, 4, 0, '', ''),
+  ('CLC', 'ItemGrpID', 'Loại hàng', 80, 4, 0, '', ''), ('CLC', 'ItemGrpName', 'Tên loại hàng', 150, 4, 0, '', ''),
+  ('CLC', 'KindID', 'Kiểu', 50, 4, 0, '', ''), ('CLC', 'UMName', 'ĐVT', 60, 4, 0, '', ''),
+  ('CLC', 'mWarr', 'Bảo hành (tháng)', 80, 1, 0, 'N0', ''), ('CLC', 'IsSeri', 'Serial', 50, 4, 5, '', 'W'),
+  ('CLC', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLI', 'ItemID', 'Mã hàng', 110, 4, 0, '', 'F'), ('CLI', 'ItemName', 'Tên hàng', 250, 4, 0, '', ''),
+  ('CLI', 'ItemCateID', 'Nhóm hàng', 80, 4, 0, '', ''), ('CLI', 'ItemCateName', 'Tên nhóm hàng', 150, 4, 0, '', ''),
+  ('CLI', 'UMName', 'ĐVT', 60, 4, 0, '', ''), ('CLI', 'Model', 'Model', 100, 4, 0, '', ''),
+  ('CLI', 'Barcode', 'Mã vạch', 100, 4, 0, '', ''), ('CLI', 'IsSeri', 'Serial', 50, 4, 5, '', 'W'),
+  ('CLI', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'), ('CLI', 'Remark', 'Ghi chú', 150, 4, 0, '', ''),
+  ('CLR', 'SeriNo', 'Số serial', 130, 4, 0, '', 'F'), ('CLR', 'ItemID', 'Mã hàng', 110, 4, 0, '', ''),
+  ('CLR', 'ItemName', 'Tên hàng', 220, 4, 0, '', ''), ('CLR', 'SoldDate', 'Ngày bán', 90, 3, 0, 'dd/MM/yyyy', ''),
+  ('CLR', 'ExpDate', 'Hạn bảo hành', 90, 3, 0, 'dd/MM/yyyy', ''), ('CLR', 'SoldEntry', 'Chứng từ bán', 110, 4, 0, '', ''),
+  ('CLR', 'SeriID', 'SeriID', 80, 4, 0, '', 'H'),
+  ('CLE', 'ErrorID', 'Mã lỗi', 80, 4, 0, '', 'F'), ('CLE', 'ErrorName', 'Tên lỗi', 250, 4, 0, '', ''),
+  ('CLE', 'ErrorFix', 'Ghi chú', 250, 4, 0, '', ''), ('CLE', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLT', 'ReasonID', 'Mã lý do', 80, 4, 0, '', 'F'), ('CLT', 'ReasonName', 'Lý do lỗi', 250, 4, 0, '', ''),
+  ('CLT', 'TypeCode', 'Kiểu', 60, 4, 0, '', ''), ('CLT', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLP', 'ProvinceID', 'Mã tỉnh', 70, 4, 0, '', 'F'), ('CLP', 'ProvinceName', 'Tên tỉnh thành', 220, 4, 0, '', ''),
+  ('CLP', 'Remark', 'Ghi chú', 200, 4, 0, '', ''), ('CLP', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLO', 'ObjectID', 'Mã đối tượng', 100, 4, 0, '', 'F'), ('CLO', 'ObjectName', 'Tên đối tượng', 250, 4, 0, '', ''),
+  ('CLO', 'ObjCateID', 'Nhóm', 70, 4, 0, '', ''), ('CLO', 'ProvinceID', 'Tỉnh', 50, 4, 0, '', ''),
+  ('CLO', 'Addr', 'Địa chỉ', 250, 4, 0, '', ''), ('CLO', 'TaxCode', 'Mã số thuế', 100, 4, 0, '', ''),
+  ('CLO', 'Tel', 'Điện thoại', 100, 4, 0, '', ''), ('CLO', 'Contact', 'Người liên hệ', 130, 4, 0, '', ''),
+  ('CLO', 'Mobile', 'Di động', 100, 4, 0, '', ''), ('CLO', 'Email', 'Email', 130, 4, 0, '', ''),
+  ('CLO', 'IsCustomer', 'Khách hàng', 55, 4, 5, '', 'W'), ('CLO', 'IsVendor', 'Nhà cung cấp', 55, 4, 5, '', 'W'),
+  ('CLO', 'IsEmployee', 'Nhân viên', 55, 4, 5, '', 'W'), ('CLO', 'IsDepart', 'Bộ phận', 55, 4, 5, '', 'W'),
+  ('CLO', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLOG', 'ObjCateID', 'Mã nhóm', 90, 4, 0, '', 'F'), ('CLOG', 'ObjCateName', 'Tên nhóm đối tượng', 250, 4, 0, '', ''),
+  ('CLOG', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLPR', 'PRID', 'Mã lý do', 80, 4, 0, '', 'F'), ('CLPR', 'PRName', 'Lý do thu/chi', 250, 4, 0, '', ''),
+  ('CLPR', 'KindID', 'Loại', 50, 4, 0, '', ''), ('CLPR', 'KindName', 'Thu/chi', 80, 4, 0, '', ''),
+  ('CLPR', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLF', 'ServFeeID', 'Mã phí', 80, 4, 0, '', 'F'), ('CLF', 'ServFeeName', 'Phí dịch vụ', 250, 4, 0, '', ''),
+  ('CLF', 'IsLocked', 'Ngưng', 50, 4, 5, '', 'W'),
+  ('CLA', 'UserID', 'Tài khoản', 90, 4, 0, '', 'F'), ('CLA', 'UserName', 'Họ tên', 150, 4, 0, '', 'F'),
+  ('CLA', 'EntryID', 'Mã kho', 80, 4, 0, '', ''), ('CLA', 'EntryName', 'Tên kho', 200, 4, 0, '', ''),
+  ('CLA', 'IsRead', 'Xem', 50, 4, 5, '', 'EW'), ('CLA', 'IsWrite', 'Ghi', 50, 4, 5, '', 'EW');
+DELETE FROM AD_tblGridDetail WHERE GridID IN ('CLS','CLG','CLC','CLI','CLR','CLE','CLT','CLP','CLO','CLOG','CLPR','CLF','CLA');
+INSERT INTO AD_tblGridDetail (GridID, ColName, ColField, ColCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex,
+  ColTips, IsFixed, IsFixedWidth, IsAllowEdit, IsVisible)
+SELECT GridID, ColName, ColName, ColCaption, ColWidth, ColType, ColEditor, ColFormat,
+  ROW_NUMBER() OVER (PARTITION BY GridID ORDER BY n) - 1, ColCaption, LOCATE('F', Flags) > 0, LOCATE('W', Flags) > 0,
+  LOCATE('E', Flags) > 0, LOCATE('H', Flags) = 0
+FROM tmp_CLGrid ORDER BY n;
+DROP TEMPORARY TABLE tmp_CLGrid;
+REPLACE INTO AD_tblGrid (GridID, GridName, IsReadOnly, IsCount, ColCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+  ('CLS', 'Danh mục kho hàng', 1, 1, 'StoreID', 0, 0, 1), ('CLG', 'Danh mục loại hàng', 1, 1, 'ItemGrpID', 0, 0, 1),
+  ('CLC', 'Danh mục nhóm hàng', 1, 1, 'ItemCateID', 0, 0, 1), ('CLI', 'Danh mục mặt hàng', 1, 1, 'ItemID', 0, 0, 1),
+  ('CLR', 'Danh mục số serial', 1, 1, 'SeriNo', 0, 0, 1), ('CLE', 'Danh mục mã lỗi', 1, 1, 'ErrorID', 0, 0, 1),
+  ('CLT', 'Danh mục lý do lỗi', 1, 1, 'ReasonID', 0, 0, 1), ('CLP', 'Danh mục tỉnh thành', 1, 1, 'ProvinceID', 0, 0, 1),
+  ('CLO', 'Danh mục đối tượng', 1, 1, 'ObjectID', 0, 0, 1), ('CLOG', 'Danh mục nhóm đối tượng', 1, 1, 'ObjCateID', 0, 0, 1),
+  ('CLPR', 'Danh mục lý do thu/chi', 1, 1, 'PRID', 0, 0, 1), ('CLF', 'Phân loại phí dịch vụ', 1, 1, 'ServFeeID', 0, 0, 1),
+  ('CLA', 'Cấp quyền danh mục', 0, 0, '', 1, 0, 0);
+
+-- Find bars of the screens (alias of their *_Find) and of the print-list pickers (CZ + FilterID, alias of the source).
+DELETE FROM AD_tblFindBar WHERE FindID IN ('CLS','CLG','CLC','CLI','CLR','CLE','CLT','CLP','CLO','CLOG','CLPR','CLF',
+  'CZCLS','CZCLG','CZCLC','CZCLI','CZCLE','CZCLT','CZCLP','CZCLO','CZCLOG','CZCLPR','CZCLF');
+INSERT INTO AD_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption, DataFunc, DataValue, iRow) VALUES
+  ('CLS', 'S.StoreID', 'StoreID', 4, 'Mã kho', 'Like', '', 1), ('CLS', 'S.StoreName', 'StoreName', 4, 'Tên kho', 'Like', '', 2),
+  ('CLS', 'S.BranchID', 'BranchID', 4, 'Đơn vị', 'Like', '', 3), ('CLS', 'S.KindID', 'KindID', 4, 'Loại kho', 'Like', '', 4),
+  ('CLS', 'S.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 5),
+  ('CLG', 'G.ItemGrpID', 'ItemGrpID', 4, 'Mã loại', 'Like', '', 1), ('CLG', 'G.ItemGrpName', 'ItemGrpName', 4, 'Tên loại hàng', 'Like', '', 2),
+  ('CLG', 'G.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 3),
+  ('CLC', 'C.ItemCateID', 'ItemCateID', 4, 'Mã nhóm', 'Like', '', 1), ('CLC', 'C.ItemCateName', 'ItemCateName', 4, 'Tên nhóm hàng', 'Like', '', 2),
+  ('CLC', 'C.ItemGrpID', 'ItemGrpID', 4, 'Loại hàng', 'Like', '', 3), ('CLC', 'C.KindID', 'KindID', 4, 'Kiểu', 'Like', '', 4),
+  ('CLC', 'C.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 5),
+  ('CLI', 'I.ItemID', 'ItemID', 4, 'Mã hàng', 'Like', '', 1), ('CLI', 'I.ItemName', 'ItemName', 4, 'Tên hàng', 'Like', '', 2),
+  ('CLI', 'I.ItemCateID', 'ItemCateID', 4, 'Nhóm hàng', 'Like', '', 3), ('CLI', 'I.Model', 'Model', 4, 'Model', 'Like', '', 4),
+  ('CLI', 'C.KindID', 'KindID', 4, 'Kiểu nhóm', 'Like', '', 5), ('CLI', 'I.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 6),
+  ('CLR', 'DATE(S.SoldDate)', 'SoldDate', 3, 'Ngày bán', '=', '', 1), ('CLR', 'S.SeriNo', 'SeriNo', 4, 'Số serial', 'Like', '', 2),
+  ('CLR', 'S.ItemID', 'ItemID', 4, 'Mã hàng', 'Like', '', 3), ('CLR', 'S.SoldEntry', 'SoldEntry', 4, 'Chứng từ bán', 'Like', '', 4),
+  ('CLE', 'E.ErrorID', 'ErrorID', 4, 'Mã lỗi', 'Like', '', 1), ('CLE', 'E.ErrorName', 'ErrorName', 4, 'Tên lỗi', 'Like', '', 2),
+  ('CLE', 'E.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 3),
+  ('CLT', 'R.ReasonID', 'ReasonID', 4, 'Mã lý do', 'Like', '', 1), ('CLT', 'R.ReasonName', 'ReasonName', 4, 'Lý do lỗi', 'Like', '', 2),
+  ('CLT', 'R.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 3),
+  ('CLP', 'P.ProvinceID', 'ProvinceID', 4, 'Mã tỉnh', 'Like', '', 1), ('CLP', 'P.ProvinceName', 'ProvinceName', 4, 'Tên tỉnh thành', 'Like', '', 2),
+  ('CLP', 'P.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 3),
+  ('CLO', 'O.ObjectID', 'ObjectID', 4, 'Mã đối tượng', 'Like', '', 1), ('CLO', 'O.ObjectName', 'ObjectName', 4, 'Tên đối tượng', 'Like', '', 2),
+  ('CLO', 'O.ObjCateID', 'ObjCateID', 4, 'Nhóm', 'Like', '', 3), ('CLO', 'O.ProvinceID', 'ProvinceID', 4, 'Tỉnh thành', 'Like', '', 4),
+  ('CLO', 'O.Mobile', 'Mobile', 4, 'Di động', 'Like', '', 5), ('CLO', 'O.IsCustomer', 'IsCustomer', 5, 'Khách hàng', '=', '', 6),
+  ('CLO', 'O.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 7),
+  ('CLOG', 'G.ObjCateID', 'ObjCateID', 4, 'Mã nhóm', 'Like', '', 1), ('CLOG', 'G.ObjCateName', 'ObjCateName', 4, 'Tên nhóm', 'Like', '', 2),
+  ('CLOG', 'G.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 3),
+  ('CLPR', 'P.PRID', 'PRID', 4, 'Mã lý do', 'Like', '', 1), ('CLPR', 'P.PRName', 'PRName', 4, 'Lý do thu/chi', 'Like', '', 2),
+  ('CLPR', 'P.KindID', 'KindID', 4, 'Thu (T) / chi (C)', 'Like', '', 3), ('CLPR', 'P.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 4),
+  ('CLF', 'F.ServFeeID', 'ServFeeID', 4, 'Mã phí', 'Like', '', 1), ('CLF', 'F.ServFeeName', 'ServFeeName', 4, 'Phí dịch vụ', 'Like', '', 2),
+  ('CLF', 'F.IsLocked', 'IsLocked', 5, 'Ngưng sử dụng', '=', '', 3),
+  ('CZCLS', 'S.StoreID', 'StoreID', 4, 'Mã kho', 'Like', '', 1), ('CZCLS', 'S.StoreName', 'StoreName', 4, 'Tên kho', 'Like', '', 2),
+  ('CZCLG', 'G.ItemGrpID', 'ItemGrpID', 4, 'Mã loại', 'Like', '', 1), ('CZCLG', 'G.ItemGrpName', 'ItemGrpName', 4, 'Tên loại', 'Like', '', 2),
+  ('CZCLC', 'C.ItemCateID', 'ItemCateID', 4, 'Mã nhóm', 'Like', '', 1), ('CZCLC', 'C.ItemCateName', 'ItemCateName', 4, 'Tên nhóm', 'Like', '', 2),
+  ('CZCLI', 'I.ItemID', 'ItemID', 4, 'Mã hàng', 'Like', '', 1), ('CZCLI', 'I.ItemName', 'ItemName', 4, 'Tên hàng', 'Like', '', 2),
+  ('CZCLE', 'E.ErrorID', 'ErrorID', 4, 'Mã lỗi', 'Like', '', 1), ('CZCLE', 'E.ErrorName', 'ErrorName', 4, 'Tên lỗi', 'Like', '', 2),
+  ('CZCLT', 'R.ReasonID', 'ReasonID', 4, 'Mã lý do', 'Like', '', 1), ('CZCLT', 'R.ReasonName', 'ReasonName', 4, 'Lý do', 'Like', '', 2),
+  ('CZCLP', 'P.ProvinceID', 'ProvinceID', 4, 'Mã tỉnh', 'Like', '', 1), ('CZCLP', 'P.ProvinceName', 'ProvinceName', 4, 'Tên tỉnh', 'Like', '', 2),
+  ('CZCLO', 'O.ObjectID', 'ObjectID', 4, 'Mã đối tượng', 'Like', '', 1), ('CZCLO', 'O.ObjectName', 'ObjectName', 4, 'Tên đối tượng', 'Like', '', 2),
+  ('CZCLOG', 'G.ObjCateID', 'ObjCateID', 4, 'Mã nhóm', 'Like', '', 1), ('CZCLOG', 'G.ObjCateName', 'ObjCateName', 4, 'Tên nhóm', 'Like', '', 2),
+  ('CZCLPR', 'P.PRID', 'PRID', 4, 'Mã lý do', 'Like', '', 1), ('CZCLPR', 'P.PRName', 'PRName', 4, 'Lý do thu/chi', 'Like', '', 2),
+  ('CZCLF', 'F.ServFeeID', 'ServFeeID', 4, 'Mã phí', 'Like', '', 1), ('CZCLF', 'F.ServFeeName', 'ServFeeName', 4, 'Phí dịch vụ', 'Like', '', 2);
+
+-- Print-list picker sources (CZ_spPrintListed_Find appends the WHERE; the Except strings of the callers use these
+-- aliases or bare names).
+REPLACE INTO CZ_tblPrintSource (FilterID, SqlText, OrderBy) VALUES
+  ('CLS', 'SELECT S.StoreID AS PrintID, S.StoreName AS PrintName FROM CL_tblStoreList S', 'PrintID'),
+  ('CLG', 'SELECT G.ItemGrpID AS PrintID, G.ItemGrpName AS PrintName FROM CL_tblItemGrp G', 'PrintID'),
+  ('CLC', 'SELECT C.ItemCateID AS PrintID, C.ItemCateName AS PrintName FROM CL_tblItemCate C', 'PrintID'),
+  ('CLI', 'SELECT I.ItemID AS PrintID, I.ItemName AS PrintName FROM CL_tblItemList I LEFT JOIN (SELECT ItemCateID AS CateID, KindID FROM CL_tblItemCate) C ON C.CateID = I.ItemCateID', 'PrintID'),
+  ('CLE', 'SELECT E.ErrorID AS PrintID, E.ErrorName AS PrintName FROM CL_tblErrorList E', 'PrintID'),
+  ('CLT', 'SELECT R.ReasonID AS PrintID, R.ReasonName AS PrintName FROM CL_tblReasonList R', 'PrintID'),
+  ('CLP', 'SELECT P.ProvinceID AS PrintID, P.ProvinceName AS PrintName FROM CL_tblProvinceList P', 'PrintID'),
+  ('CLO', 'SELECT O.ObjectID AS PrintID, O.ObjectName AS PrintName FROM CL_tblObjectList O', 'PrintID'),
+  ('CLOG', 'SELECT G.ObjCateID AS PrintID, G.ObjCateName AS PrintName FROM CL_tblObjectCate G', 'PrintID'),
+  ('CLPR', 'SELECT P.PRID AS PrintID, P.PRName AS PrintName FROM CL_tblPRList P', 'PrintID'),
+  ('CLF', 'SELECT F.ServFeeID AS PrintID, F.ServFeeName AS PrintName FROM CL_tblServFee F', 'PrintID');
