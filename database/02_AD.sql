@@ -542,7 +542,7 @@ END$$
 CREATE PROCEDURE AD_spPeriodList_Get(IN p_iPeriodic INT)
 BEGIN
   SELECT PeriodID, PeriodName, Date1, Date2, iPeriodic
-  FROM AD_tblPeriodList WHERE iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;
+  FROM AD_tblPeriodList WHERE p_iPeriodic = 0 OR iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;  -- 0: every period (report pickers)
 END$$
 
 CREATE PROCEDURE AD_spSetup_Load(IN p_BranchID VARCHAR(5))
