@@ -70,6 +70,11 @@ Public Class CashTests
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreNotEqual(first, f.txtEntryID.Text)
+        Dim slip = PageText(Preview(main, Sub() f.JS_ActionBar1.btnPrint.PerformClick()))
+        StringAssert.Contains("PHIẾU THU", slip)
+        StringAssert.Contains("Số: " & f.txtEntryID.Text, slip)
+        StringAssert.Contains("120.000", slip)
+        StringAssert.Contains("Một trăm hai mươi ngàn đồng", slip, "the amount in words")
         Assert.AreEqual(180000D, CDec(Scalar("SELECT BalAmt FROM (SELECT 1) X JOIN (SELECT * FROM CD_tblDebt) D ON 1=1 JOIN (SELECT WRowID, SUM(Amount) AS BalAmt FROM CD_vwDebtMove GROUP BY WRowID) M ON M.WRowID = D.WRowID WHERE D.WRowID = 'CDTW1'")))
 
         ' Closed, the voucher can't be edited until it is reopened.
@@ -98,6 +103,61 @@ Public Class CashTests
         Assert.AreEqual(vouchers, CInt(Scalar("SELECT COUNT(*) FROM AD_tblEntry WHERE ObjectID = 'CDT01' AND TransID = 'CR'")))
     End Sub
 
+    <Test> Public Sub PaymentNumbering()
+        Dim main = AppSession.OpenMain()
+        Dim f = Open(Of CD_frmCash)(main, "CP")
+        Assert.AreEqual("PHIẾU CHI", f.grbList.Text)
+        ' Last month's payment is numbered in last month's series.
+        Dim lastMonth = Today.AddMonths(-1)
+        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTC", 80000D)}, lastMonth)
+        Dim first = f.txtEntryID.Text
+        StringAssert.StartsWith("PC01" & lastMonth.ToString("yyMM"), first)
+        ' A number that is taken meanwhile is replaced by the next free one on save.
+        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {}, lastMonth)
+        f.txtEntryID.Text = first
+        AddLine(f, "CDTC", 20000D)
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, f.iStatus)
+        Assert.AreEqual(first.Substring(0, 8) & (CInt(first.Substring(8)) + 1).ToString("0000"), f.txtEntryID.Text)
+    End Sub
+
+    <Test> Public Sub ReportScreensShowTheVouchers()
+        Dim main = AppSession.OpenMain()
+        ' Two receipts and one payment this month for two customers; one receipt line settles part of CDT01's debt.
+        SaveVoucher("CR", "CDT01", Today, ("CDTT", 100000D, ""))
+        SaveVoucher("CR", "CDT01", Today, ("CDTT", 120000D, "CDTW1"), ("CDTT", 30000D, ""))
+        SaveVoucher("CR", "CDT02", Today, ("CDTT", 50000D, ""))
+        SaveVoucher("CP", "CDT02", Today, ("CDTC", 80000D, "CDTW2"))
+        Dim grids As New Dictionary(Of String, DataTable)
+        For Each id In {"CD11", "CD12", "CD13", "CD14", "CD51", "CD52", "CD53"}
+            JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = id})
+            Dim r = main.MdiChildren.OfType(Of JS_Form).Single(Function(c) c.MenuAllow.MenuID = id)
+            Dim period = CType(Field(r, "JS_PeriodDate1"), JS_PeriodDate)
+            Assert.AreEqual(New Date(Today.Year, Today.Month, 1), period.Date1.Date, id & " starts on this month")
+            If Field(r, "JS_ObjectList") IsNot Nothing Then CType(Field(r, "JS_ObjectList"), JS_PrintListed).Text = "CDT0*"
+            AppSession.CallPrivate(r, "Print", CByte(2))
+            grids(id) = CType(CType(Field(r, "dgcGrid"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+        Next
+        Dim rows = Function(id As String, where As String) grids(id).Select(where)
+        Assert.AreEqual(300000D, Sum(rows("CD13", "ObjectID LIKE 'CDT0*'"), "Amount"))
+        Assert.AreEqual("SN-CDT-1", rows("CD13", "Amount = 120000")(0)("Serial"))
+        Assert.AreEqual(80000D, Sum(rows("CD14", "ObjectID LIKE 'CDT0*'"), "Amount"))
+        Assert.AreEqual(5, rows("CD12", "ObjectID LIKE 'CDT0*'").Length, "the cash book lists every line")
+        Dim branch = rows("CD11", "BranchID = 'CN01'")(0)
+        Assert.AreEqual(CDec(branch("AmountA")) + CDec(branch("AmountB")) - CDec(branch("AmountC")), CDec(branch("AmountD")))
+        Dim debt1 = rows("CD51", "ObjectID = 'CDT01'")(0), debt2 = rows("CD51", "ObjectID = 'CDT02'")(0)
+        Assert.AreEqual({300000D, 0D, 120000D, 180000D}, {debt1("DebtA"), debt1("DebtB"), debt1("DebtC"), debt1("DebtD")}.Select(Function(v) CDec(v)))
+        Assert.AreEqual({0D, 80000D, 80000D, 0D}, {debt2("DebtA"), debt2("DebtB"), debt2("DebtC"), debt2("DebtD")}.Select(Function(v) CDec(v)))
+        Assert.AreEqual(180000D, CDec(rows("CD52", "ObjectID = 'CDT01'").Single()("BalAmt")))
+        Assert.IsEmpty(rows("CD52", "ObjectID = 'CDT02'"), "the refund is paid")
+        Assert.AreEqual({300000D, 180000D}, rows("CD53", "ObjectID = 'CDT01'").Select(Function(x) CDec(x("Balance"))))
+        ' Printed, the debt trial shows the same balances.
+        Dim trial = main.MdiChildren.OfType(Of CD_rptDebtTrial).Single
+        Dim sheet = PageText(Preview(main, Sub() AppSession.CallPrivate(trial, "Print", CByte(1))))
+        StringAssert.Contains("CÂN ĐỐI CÔNG NỢ", sheet)
+        StringAssert.Contains("Khách thu chi 1" & vbLf & "300.000" & vbLf & "0" & vbLf & "120.000" & vbLf & "180.000", sheet)
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
     Private Shared Function Open(Of T As Form)(main As AD_frmMain, menuID As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menuID})
@@ -107,20 +167,73 @@ Public Class CashTests
 
     ''' <summary>Add, fills the header and lines as the user types them, then Save.</summary>
     Private Shared Sub AddVoucher(f As CD_frmCash, objectID As String, contact As String, memo As String,
-                                  lines As (PRID As String, Amount As Decimal)())
+                                  lines As (PRID As String, Amount As Decimal)(), Optional day As Date = Nothing)
         f.JS_ActionBar1.btnAdd.PerformClick()
+        If day <> Nothing Then f.cldEntryDate.DateTime = day
         f.cmbObjectID.Text = objectID
         f.txtContact.Text = contact
         f.txtMemo1.Text = memo
         For Each l In lines
-            AppSession.CallPrivate(f, "DetailAdd")
-            Dim h = f.dgvDetail.RowCount - 1
-            f.dgvDetail.FocusedRowHandle = h
-            f.dgvDetail.SetRowCellValue(h, "PRID", l.PRID)
-            f.dgvDetail.SetRowCellValue(h, "Amount", l.Amount)
+            AddLine(f, l.PRID, l.Amount)
         Next
         If lines.Length > 0 Then f.JS_ActionBar1.btnSave.PerformClick()
     End Sub
+
+    ''' <summary>A line typed in the detail grid: the reason (its name follows) and the amount.</summary>
+    Private Shared Sub AddLine(f As CD_frmCash, prID As String, amount As Decimal)
+        AppSession.CallPrivate(f, "DetailAdd")
+        Dim h = f.dgvDetail.RowCount - 1
+        f.dgvDetail.FocusedRowHandle = h
+        f.dgvDetail.SetRowCellValue(h, "PRID", prID)
+        f.dgvDetail.SetRowCellValue(h, "Amount", amount)
+    End Sub
+
+    ''' <summary>A voucher saved through the program's own CD_clsCash (lines: reason, amount, warranty line).</summary>
+    Private Shared Function SaveVoucher(trans As String, objectID As String, day As Date, ParamArray lines() As (PRID As String, Amount As Decimal, WRowID As String)) As String
+        Dim c As New CD_clsCash With {.TransID = trans}
+        c.ListLoad(" WHERE (1=0)")
+        Dim row = c.ListAdd()
+        row("ObjectID") = objectID : row("EntryDate") = day : row("Contact") = "Khách" : row("Memo1") = "Thu chi " & objectID
+        row("EntryID") = New AD_clsTransAuto With {.TransID = trans, .EntryDate = day, .BranchID = "CN01", .ObjectID = ""}.GetNextID()
+        c.DetailLoad()
+        For Each l In lines
+            Dim d = c.DetailNew()
+            d("PRID") = l.PRID : d("Amount") = l.Amount : d("WRowID") = l.WRowID
+        Next
+        c.iSave = 2
+        c.SessionID = JS_Funs.JS_NewID()
+        Assert.IsTrue(c.DetailSave() AndAlso c.ListSave())
+        Return CStr(row("EntryID"))
+    End Function
+
+    ''' <summary>Prints and returns the preview once it shows a report.</summary>
+    Private Shared Function Preview(main As AD_frmMain, print As Action) As FR_frmPreview
+        Dim before = main.MdiChildren.OfType(Of FR_frmPreview).ToList
+        print()
+        Assert.IsTrue(AppSession.Pump(Function() main.MdiChildren.OfType(Of FR_frmPreview).Any(Function(p) Not before.Contains(p) AndAlso p.Text <> ""), 20), "the preview shows a report")
+        Return main.MdiChildren.OfType(Of FR_frmPreview).First(Function(p) Not before.Contains(p))
+    End Function
+
+    ''' <summary>The text of every object on the prepared pages, one line per object.</summary>
+    Private Shared Function PageText(preview As FR_frmPreview) As String
+        Dim report = Field(Field(preview, "PrintFR"), "ReportFR")
+        Dim lines As New List(Of String)
+        For Each p In CType(Field(report, "PreparedPages"), IEnumerable)
+            For Each o In CType(Field(p, "Objects"), IEnumerable)
+                lines.Add(CStr(Field(o, "Text")))
+            Next
+        Next
+        Return String.Join(vbLf, lines)
+    End Function
+
+    Private Shared Function Sum(rows As DataRow(), col As String) As Decimal
+        Return rows.Sum(Function(r) CDec(r(col)))
+    End Function
+
+    Private Shared Function Field(target As Object, name As String) As Object
+        Dim p = target.GetType().GetProperty(name, Flags)
+        Return If(p IsNot Nothing, p.GetValue(target), target.GetType().GetField(name, Flags)?.GetValue(target))
+    End Function
 
     Private Shared Function Detail(f As CD_frmCash) As DataTable
         Return CType(f.GetType().GetProperty("List", Flags).GetValue(f), CD_clsCash).DetailData
