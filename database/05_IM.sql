@@ -46,20 +46,20 @@ ALTER TABLE IM_tblItemTmp DROP PRIMARY KEY, DROP KEY IX_ItemDetail, ADD COLUMN i
 
 -- Every stock move: one row per line and store side (QtyIn / QtyOut, ItemQty signed).
 CREATE OR REPLACE VIEW IM_vwStock AS
-SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.BranchID, E.ObjectID, D.RowID, D.iRow, D.ItemID, D.SeriID,
+SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.CreatedDate, E.BranchID, E.ObjectID, D.RowID, D.iRow, D.ItemID, D.SeriID,
        D.SeriNo, M.StoreID1 AS StoreID, M.OwnerID1 AS OwnerID, -D.ItemQty AS ItemQty, 0 AS QtyIn, D.ItemQty AS QtyOut,
        M.Memo1
 FROM IM_tblItemDetail D JOIN IM_tblItem M ON M.MRowID = D.MRowID JOIN AD_tblEntry E ON E.MRowID = D.MRowID
 WHERE M.StoreID1 <> '' AND E.TransID NOT IN ('II', 'ID')
 UNION ALL
-SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.BranchID, E.ObjectID, D.RowID, D.iRow, D.ItemID, D.SeriID,
+SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.CreatedDate, E.BranchID, E.ObjectID, D.RowID, D.iRow, D.ItemID, D.SeriID,
        D.SeriNo, M.StoreID2, M.OwnerID2, D.ItemQty, D.ItemQty, 0, M.Memo1
 FROM IM_tblItemDetail D JOIN IM_tblItem M ON M.MRowID = D.MRowID JOIN AD_tblEntry E ON E.MRowID = D.MRowID
 WHERE M.StoreID2 <> '' AND E.TransID NOT IN ('IE', 'ID');
 
 -- Every goods-debt move (ItemQty > 0 raises what the debtor owes).
 CREATE OR REPLACE VIEW IM_vwDebt AS
-SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.BranchID, M.DebtCode, M.DebtorID, D.RowID, D.iRow, D.ItemID,
+SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.CreatedDate, E.BranchID, M.DebtCode, M.DebtorID, D.RowID, D.iRow, D.ItemID,
        D.SeriID, D.SeriNo, M.Memo1,
        D.ItemQty * CASE WHEN E.TransID IN ('IE', 'MO') OR (E.TransID = 'ID' AND M.DebtCode = 'D2') THEN 1 ELSE -1 END AS ItemQty
 FROM IM_tblItemDetail D JOIN IM_tblItem M ON M.MRowID = D.MRowID JOIN AD_tblEntry E ON E.MRowID = D.MRowID
@@ -374,16 +374,16 @@ BEGIN
   ELSE
     CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
     SELECT X.*, SUM(X.ItemQtyA + X.ItemQtyB - X.ItemQtyC) OVER (PARTITION BY X.StoreID, X.OwnerID, X.ItemID, X.SeriID
-             ORDER BY X.iSort, X.EntryDate, X.EntryID, X.iRow) AS ItemQtyD
+             ORDER BY X.iSort, X.EntryDate, X.CreatedDate, X.EntryID, X.iRow) AS ItemQtyD
     FROM (SELECT 0 AS iSort, StoreID, StoreName, OwnerID, UserName, ItemCateID, ItemCateName, ItemID, ItemName, UMName,
-                 Model, SeriID, Serial, SoldEntry, SoldDate, ExpDate, '' AS TransID, '' AS EntryID, p_Date1 AS EntryDate,
+                 Model, SeriID, Serial, SoldEntry, SoldDate, ExpDate, '' AS TransID, '' AS EntryID, p_Date1 AS EntryDate, p_Date1 AS CreatedDate,
                  0 AS iRow, 'Tồn đầu kỳ' AS Memo1, SUM(ItemQty) AS ItemQtyA, 0 AS ItemQtyB, 0 AS ItemQtyC
           FROM IM_tmpMove WHERE EntryDate < p_Date1 GROUP BY StoreID, OwnerID, ItemID, SeriID HAVING SUM(ItemQty) <> 0
           UNION ALL
           SELECT 1, StoreID, StoreName, OwnerID, UserName, ItemCateID, ItemCateName, ItemID, ItemName, UMName, Model, SeriID,
-                 Serial, SoldEntry, SoldDate, ExpDate, TransID, EntryID, EntryDate, iRow, Memo1, 0, QtyIn, QtyOut
+                 Serial, SoldEntry, SoldDate, ExpDate, TransID, EntryID, EntryDate, CreatedDate, iRow, Memo1, 0, QtyIn, QtyOut
           FROM IM_tmpMove WHERE EntryDate >= p_Date1) X
-    ORDER BY X.StoreID, X.OwnerID, X.ItemID, X.Serial, X.iSort, X.EntryDate, X.EntryID, X.iRow;
+    ORDER BY X.StoreID, X.OwnerID, X.ItemID, X.Serial, X.iSort, X.EntryDate, X.CreatedDate, X.EntryID, X.iRow;
     CALL IM_spReport_Out(p_OutputName, 'IM_tmpStoreCard2', v_Return);
   END IF;
   DROP TEMPORARY TABLE IM_tmpMove;
@@ -436,16 +436,16 @@ BEGIN
   IF v_Card THEN
     CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
     SELECT X.*, SUM(X.ItemQtyA + X.ItemQtyB - X.ItemQtyC) OVER (PARTITION BY X.DebtorID, X.ItemID, X.SeriID
-             ORDER BY X.iSort, X.EntryDate, X.EntryID, X.iRow) AS ItemQtyD
+             ORDER BY X.iSort, X.EntryDate, X.CreatedDate, X.EntryID, X.iRow) AS ItemQtyD
     FROM (SELECT 0 AS iSort, DebtorID, DebtorName, ItemCateID, ItemCateName, ItemID, ItemName, UMName, SeriID, Serial,
-                 '' AS TransID, '' AS EntryID, p_Date1 AS EntryDate, 0 AS iRow, 'Số dư đầu kỳ' AS Memo1,
+                 '' AS TransID, '' AS EntryID, p_Date1 AS EntryDate, p_Date1 AS CreatedDate, 0 AS iRow, 'Số dư đầu kỳ' AS Memo1,
                  SUM(ItemQty) AS ItemQtyA, 0 AS ItemQtyB, 0 AS ItemQtyC
           FROM IM_tmpMove WHERE EntryDate < p_Date1 GROUP BY DebtorID, ItemID, SeriID HAVING SUM(ItemQty) <> 0
           UNION ALL
           SELECT 1, DebtorID, DebtorName, ItemCateID, ItemCateName, ItemID, ItemName, UMName, SeriID, Serial, TransID,
-                 EntryID, EntryDate, iRow, Memo1, 0, QtyIn, QtyOut
+                 EntryID, EntryDate, CreatedDate, iRow, Memo1, 0, QtyIn, QtyOut
           FROM IM_tmpMove WHERE EntryDate >= p_Date1) X
-    ORDER BY X.DebtorID, X.ItemID, X.Serial, X.iSort, X.EntryDate, X.EntryID, X.iRow;
+    ORDER BY X.DebtorID, X.ItemID, X.Serial, X.iSort, X.EntryDate, X.CreatedDate, X.EntryID, X.iRow;
     CALL IM_spReport_Out(p_OutputName, 'IM_tmpDebtCard', v_Return);
   ELSE
     CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
@@ -492,7 +492,7 @@ BEGIN
   LEFT JOIN (SELECT StoreID, OwnerID, SUM(ItemQty) AS QtyBal FROM IM_vwStock WHERE SeriID = p_SeriID
              GROUP BY StoreID, OwnerID HAVING SUM(ItemQty) > 0 ORDER BY MAX(EntryDate) DESC LIMIT 1) W ON 1 = 1
   WHERE B.SeriID = p_SeriID
-  ORDER BY B.EntryDate, B.EntryID, B.QtyIn;
+  ORDER BY B.EntryDate, B.CreatedDate, B.EntryID, B.QtyIn;
   CALL IM_spReport_Out(p_OutputName, 'IM_tmpSeriInfo', p_IsReturn);
 END$$
 
@@ -522,172 +522,151 @@ DELIMITER ;
 -- the shared pickers CLIS, CZMO, CZCLS/CZCLC/CZCLI and WCS go in only where no other module file laid them out).
 -- ---------------------------------------------------------------------------------------------------------------
 DELETE FROM AD_tblGrid WHERE GridID IN ('II', 'IE', 'IT', 'MO', 'MI', 'ID', 'ITI', 'MOI', 'MII', 'IMVB', 'IMVD', 'IM11',
-  'IM12', 'IM13', 'IM31', 'IM32', 'IM33', 'IM192');
+  'IM12', 'IM13', 'IM31', 'IM32', 'IM33', 'IM191', 'IM192');
 DELETE FROM AD_tblGridDetail WHERE GridID IN ('II', 'IE', 'IT', 'MO', 'MI', 'ID', 'ITI', 'MOI', 'MII', 'IMVB', 'IMVD',
-  'IM11', 'IM12', 'IM13', 'IM31', 'IM32', 'IM33', 'IM192');
-DROP PROCEDURE IF EXISTS IM_zzGrid;
-DROP PROCEDURE IF EXISTS IM_zzCol;
-DELIMITER $$
--- p_Like: a grid laid out already to copy (its columns), else the columns follow from IM_zzCol.
-CREATE PROCEDURE IM_zzGrid(IN p_GridID VARCHAR(20), IN p_GridName VARCHAR(100), IN p_IsReadOnly TINYINT,
-  IN p_IsFilterRow TINYINT, IN p_ColCount VARCHAR(50), IN p_Like VARCHAR(20))
-BEGIN
-  SET @IM_Skip = EXISTS (SELECT 1 FROM AD_tblGridDetail WHERE GridID = p_GridID);
-  IF NOT @IM_Skip THEN
-    REPLACE INTO AD_tblGrid (GridID, GridName, IsReadOnly, IsCount, ColCount, IsFilterRow, IsGroupPanel, IsShowFooter)
-    VALUES (p_GridID, p_GridName, p_IsReadOnly, p_ColCount <> '', p_ColCount, p_IsFilterRow, 0, 1);
-    INSERT INTO AD_tblGridDetail (GridID, ColName, ColField, ColCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex,
-      ColTips, IsSum, IsGroup, IsMerge, IsFixed, IsFixedWidth, IsAllowEdit, IsVisible)
-    SELECT p_GridID, ColName, ColField, ColCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColTips, IsSum,
-      IsGroup, IsMerge, IsFixed, IsFixedWidth, IsAllowEdit, IsVisible FROM AD_tblGridDetail WHERE GridID = p_Like;
-  END IF;
-END$$
--- flags: H hidden, E editable, S sum, F fixed left, W fixed width, G group, M merge
-CREATE PROCEDURE IM_zzCol(IN p_GridID VARCHAR(20), IN p_ColName VARCHAR(50), IN p_Caption VARCHAR(100), IN p_Width INT,
-  IN p_ColType INT, IN p_ColEditor INT, IN p_Format VARCHAR(30), IN p_Flags VARCHAR(10))
-BEGIN
-  IF NOT @IM_Skip THEN
-    INSERT INTO AD_tblGridDetail (GridID, ColName, ColField, ColCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex,
-      ColTips, IsSum, IsGroup, IsMerge, IsFixed, IsFixedWidth, IsAllowEdit, IsVisible)
-    SELECT p_GridID, p_ColName, p_ColName, p_Caption, p_Width, p_ColType, p_ColEditor, p_Format, COUNT(*), p_Caption,
-      LOCATE('S', p_Flags) > 0, LOCATE('G', p_Flags) > 0, LOCATE('M', p_Flags) > 0, LOCATE('F', p_Flags) > 0,
-      LOCATE('W', p_Flags) > 0, LOCATE('E', p_Flags) > 0, LOCATE('H', p_Flags) = 0
-    FROM AD_tblGridDetail WHERE GridID = p_GridID;
-  END IF;
-END$$
-DELIMITER ;
-
--- voucher lists
-CALL IM_zzGrid('II', 'Phiếu nhập kho', 1, 1, 'EntryID', '');
-CALL IM_zzCol('II', 'EntryID',    'Số phiếu',   110, 4, 0, '', 'F');
-CALL IM_zzCol('II', 'EntryDate',  'Ngày',       85,  3, 0, 'dd/MM/yyyy', 'F');
-CALL IM_zzCol('II', 'ObjectID',   'Đối tượng',  90,  4, 0, '', '');
-CALL IM_zzCol('II', 'ObjectName', 'Tên đối tượng', 200, 4, 0, '', '');
-CALL IM_zzCol('II', 'StoreID1',   'Kho xuất',   70,  4, 0, '', '');
-CALL IM_zzCol('II', 'StoreID2',   'Kho nhập',   70,  4, 0, '', '');
-CALL IM_zzCol('II', 'DebtCode',   'Công nợ',    60,  4, 0, '', '');
-CALL IM_zzCol('II', 'DebtorID',   'Người nợ',   80,  4, 0, '', '');
-CALL IM_zzCol('II', 'ItemQty',    'Số lượng',   80,  2, 0, 'N0', 'S');
-CALL IM_zzCol('II', 'Memo1',      'Diễn giải',  250, 4, 0, '', '');
-CALL IM_zzCol('II', 'Memo2',      'Ghi chú',    150, 4, 0, '', '');
-CALL IM_zzCol('II', 'BranchID',   'Đơn vị',     60,  4, 0, '', '');
-CALL IM_zzCol('II', 'CreatorID',  'Người lập',  80,  4, 0, '', '');
-CALL IM_zzCol('II', 'MRowID',     'MRowID',     80,  4, 0, '', 'H');
-CALL IM_zzGrid('IE', 'Phiếu xuất kho', 1, 1, 'EntryID', 'II');
-CALL IM_zzGrid('IT', 'Phiếu chuyển kho', 1, 1, 'EntryID', 'II');
-CALL IM_zzGrid('MO', 'Phiếu xuất mượn hàng', 1, 1, 'EntryID', 'II');
-CALL IM_zzGrid('MI', 'Phiếu nhập trả hàng mượn', 1, 1, 'EntryID', 'II');
-CALL IM_zzGrid('ID', 'Phiếu đ/c công nợ hàng', 1, 1, 'EntryID', 'II');
-
--- voucher lines (ItemID a combo, SeriNo a button: the screens look both up)
-CALL IM_zzGrid('ITI', 'Chi tiết phiếu kho', 0, 0, 'ItemID', '');
-CALL IM_zzCol('ITI', 'ItemID',   'Mã hàng',    120, 4, 6, '', 'E');
-CALL IM_zzCol('ITI', 'ItemName', 'Tên hàng',   250, 4, 0, '', '');
-CALL IM_zzCol('ITI', 'UMName',   'ĐVT',        50,  4, 0, '', '');
-CALL IM_zzCol('ITI', 'Model',    'Model',      90,  4, 0, '', '');
-CALL IM_zzCol('ITI', 'SeriNo',   'Số serial',  140, 4, 7, '', 'E');
-CALL IM_zzCol('ITI', 'ItemQty',  'Số lượng',   80,  2, 1, 'N0', 'ES');
-CALL IM_zzCol('ITI', 'Remark',   'Ghi chú',    200, 4, 0, '', 'E');
-CALL IM_zzCol('ITI', 'SeriID',   'SeriID',     80,  4, 0, '', 'H');
-CALL IM_zzCol('ITI', 'IsSeri',   'Serial',     50,  4, 5, '', 'H');
-CALL IM_zzGrid('MOI', 'Chi tiết xuất mượn', 0, 0, 'ItemID', 'ITI');
-CALL IM_zzGrid('MII', 'Chi tiết nhập trả mượn', 0, 0, 'ItemID', 'ITI');
-
--- pickers: stock on hand, goods owed, vouchers to copy from, serials, sold serial
-CALL IM_zzGrid('IMVB', 'Số dư tồn kho', 0, 1, 'ItemID', '');
-CALL IM_zzCol('IMVB', 'IsSelected', 'Chọn',      45,  4, 5, '', 'EW');
-CALL IM_zzCol('IMVB', 'ItemID',     'Mã hàng',   110, 4, 0, '', '');
-CALL IM_zzCol('IMVB', 'ItemName',   'Tên hàng',  250, 4, 0, '', '');
-CALL IM_zzCol('IMVB', 'UMName',     'ĐVT',       50,  4, 0, '', '');
-CALL IM_zzCol('IMVB', 'SeriNo',     'Số serial', 130, 4, 0, '', '');
-CALL IM_zzCol('IMVB', 'ItemQty',    'Cần xuất',  80,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IMVB', 'QtyBal',     'Tồn',       80,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IMVB', 'SeriID',     'SeriID',    80,  4, 0, '', 'H');
-CALL IM_zzGrid('IMVD', 'Số dư công nợ hàng', 0, 1, 'ItemID', 'IMVB');
-CALL IM_zzGrid('CZMO', 'Chọn phiếu', 0, 1, 'PrintID', '');
-CALL IM_zzCol('CZMO', 'IsSelected', 'Chọn',      45,  4, 5, '', 'EW');
-CALL IM_zzCol('CZMO', 'PrintID',    'Số phiếu',  110, 4, 0, '', '');
-CALL IM_zzCol('CZMO', 'EntryDate',  'Ngày',      85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('CZMO', 'TransID',    'Loại',      45,  4, 0, '', '');
-CALL IM_zzCol('CZMO', 'PrintName',  'Diễn giải', 260, 4, 0, '', '');
-CALL IM_zzGrid('CLIS', 'Số serial', 1, 1, 'SeriNo', '');
-CALL IM_zzCol('CLIS', 'SeriNo',   'Số serial', 150, 4, 0, '', '');
-CALL IM_zzCol('CLIS', 'ItemID',   'Mã hàng',   110, 4, 0, '', '');
-CALL IM_zzCol('CLIS', 'ItemName', 'Tên hàng',  250, 4, 0, '', '');
-CALL IM_zzCol('CLIS', 'SeriID',   'SeriID',    80,  4, 0, '', 'H');
-CALL IM_zzGrid('WCS', 'Thông tin bán hàng', 1, 0, '', '');
-CALL IM_zzCol('WCS', 'SeriNo',    'Số serial',  140, 4, 0, '', '');
-CALL IM_zzCol('WCS', 'ItemID',    'Mã hàng',    110, 4, 0, '', '');
-CALL IM_zzCol('WCS', 'ItemName',  'Tên hàng',   220, 4, 0, '', '');
-CALL IM_zzCol('WCS', 'SoldEntry', 'Phiếu bán',  110, 4, 0, '', '');
-CALL IM_zzCol('WCS', 'SoldDate',  'Ngày bán',   85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('WCS', 'ExpDate',   'Hết bảo hành', 85, 3, 0, 'dd/MM/yyyy', '');
-
--- reports (fixed band: store and owner or debtor; the band columns the report screens name)
-CALL IM_zzGrid('IM11', 'Cân đối tồn kho', 1, 1, 'ItemID', '');
-CALL IM_zzCol('IM11', 'StoreID',      'Kho',          60,  4, 0, '', 'FG');
-CALL IM_zzCol('IM11', 'OwnerID',      'Thủ kho',      80,  4, 0, '', 'F');
-CALL IM_zzCol('IM11', 'ItemID',       'Mã hàng',      110, 4, 0, '', '');
-CALL IM_zzCol('IM11', 'ItemName',     'Tên hàng',     220, 4, 0, '', '');
-CALL IM_zzCol('IM11', 'UMName',       'ĐVT',          50,  4, 0, '', '');
-CALL IM_zzCol('IM11', 'Serial',       'Số serial',    130, 4, 0, '', '');
-CALL IM_zzCol('IM11', 'ItemQtyA',     'Đầu kỳ',       70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM11', 'ItemQtyB',     'Nhập',         70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM11', 'ItemQtyC',     'Xuất',         70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM11', 'ItemQtyD',     'Cuối kỳ',      70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM11', 'SoldEntry',    'Phiếu bán',    100, 4, 0, '', '');
-CALL IM_zzCol('IM11', 'SoldDate',     'Ngày bán',     85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('IM11', 'ExpDate',      'Hết bảo hành', 85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('IM11', 'ItemCateName', 'Nhóm hàng',    150, 4, 0, '', '');
-CALL IM_zzCol('IM11', 'UserName',     'Tên thủ kho',  150, 4, 0, '', '');
-CALL IM_zzCol('IM11', 'SeriID',       'SeriID',       80,  4, 0, '', 'H');
-CALL IM_zzGrid('IM12', 'Báo cáo tồn kho', 1, 1, 'ItemID', 'IM11');
-DELETE FROM AD_tblGridDetail WHERE GridID = 'IM12' AND ColName IN ('ItemQtyA', 'ItemQtyB', 'ItemQtyC', 'SoldEntry', 'UserName');
-CALL IM_zzCol('IM12', 'QtyWM',        'Bảo hành',     70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM12', 'QtyIM',        'Kho',          70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM12', 'ObjectName',   'Đối tượng',    180, 4, 0, '', '');
-CALL IM_zzCol('IM12', 'ReasonName',   'Lý do',        120, 4, 0, '', '');
-CALL IM_zzGrid('IM13', 'Thẻ kho chi tiết', 1, 1, 'ItemID', 'IM11');
-DELETE FROM AD_tblGridDetail WHERE GridID = 'IM13' AND ColName IN ('UserName');
-CALL IM_zzCol('IM13', 'TransID',      'Loại',         45,  4, 0, '', '');
-CALL IM_zzCol('IM13', 'EntryID',      'Số phiếu',     110, 4, 0, '', '');
-CALL IM_zzCol('IM13', 'EntryDate',    'Ngày',         85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('IM13', 'Memo1',        'Diễn giải',    200, 4, 0, '', '');
-CALL IM_zzGrid('IM31', 'Cân đối công nợ hàng', 1, 1, 'ItemID', '');
-CALL IM_zzCol('IM31', 'DebtorID',     'Người nợ',     80,  4, 0, '', 'FG');
-CALL IM_zzCol('IM31', 'DebtorName',   'Tên người nợ', 150, 4, 0, '', 'F');
-CALL IM_zzCol('IM31', 'ItemID',       'Mã hàng',      110, 4, 0, '', '');
-CALL IM_zzCol('IM31', 'ItemName',     'Tên hàng',     220, 4, 0, '', '');
-CALL IM_zzCol('IM31', 'UMName',       'ĐVT',          50,  4, 0, '', '');
-CALL IM_zzCol('IM31', 'Serial',       'Số serial',    130, 4, 0, '', '');
-CALL IM_zzCol('IM31', 'ItemQtyA',     'Đầu kỳ',       70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM31', 'ItemQtyB',     'Phát sinh nợ', 70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM31', 'ItemQtyC',     'Đã trả',       70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM31', 'ItemQtyD',     'Cuối kỳ',      70,  2, 0, 'N0', 'S');
-CALL IM_zzCol('IM31', 'ItemCateName', 'Nhóm hàng',    150, 4, 0, '', '');
-CALL IM_zzCol('IM31', 'SeriID',       'SeriID',       80,  4, 0, '', 'H');
-CALL IM_zzGrid('IM32', 'Số dư công nợ hàng', 1, 1, 'ItemID', 'IM31');
-CALL IM_zzGrid('IM33', 'Sổ chi tiết công nợ hàng', 1, 1, 'ItemID', 'IM31');
-CALL IM_zzCol('IM33', 'TransID',      'Loại',         45,  4, 0, '', '');
-CALL IM_zzCol('IM33', 'EntryID',      'Số phiếu',     110, 4, 0, '', '');
-CALL IM_zzCol('IM33', 'EntryDate',    'Ngày',         85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('IM33', 'Memo1',        'Diễn giải',    200, 4, 0, '', '');
-CALL IM_zzGrid('IM192', 'Nhập xuất của serial', 1, 0, 'EntryID', '');
-CALL IM_zzCol('IM192', 'EntryDate', 'Ngày',       85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('IM192', 'TransID',   'Loại',       45,  4, 0, '', '');
-CALL IM_zzCol('IM192', 'EntryID',   'Số phiếu',   110, 4, 0, '', '');
-CALL IM_zzCol('IM192', 'StoreID',   'Kho',        60,  4, 0, '', '');
-CALL IM_zzCol('IM192', 'OwnerID',   'Thủ kho',    80,  4, 0, '', '');
-CALL IM_zzCol('IM192', 'QtyIn',     'Nhập',       60,  2, 0, 'N0', '');
-CALL IM_zzCol('IM192', 'QtyOut',    'Xuất',       60,  2, 0, 'N0', '');
-CALL IM_zzCol('IM192', 'Memo1',     'Diễn giải',  220, 4, 0, '', '');
-CALL IM_zzGrid('IM191', 'Bảo hành của serial', 1, 0, 'EntryID', '');
-CALL IM_zzCol('IM191', 'EntryID',   'Số phiếu',   110, 4, 0, '', '');
-CALL IM_zzCol('IM191', 'EntryDate', 'Ngày',       85,  3, 0, 'dd/MM/yyyy', '');
-CALL IM_zzCol('IM191', 'Memo1',     'Diễn giải',  220, 4, 0, '', '');
-CALL IM_zzCol('IM191', 'WRowID',    'WRowID',     80,  4, 0, '', 'H');
-DROP PROCEDURE IM_zzGrid;
-DROP PROCEDURE IM_zzCol;
+  'IM11', 'IM12', 'IM13', 'IM31', 'IM32', 'IM33', 'IM191', 'IM192');
+-- A grid takes the columns of Src1 and then those of Src2 (grids laid out already are left as they are).
+CREATE OR REPLACE TEMPORARY TABLE IM_zzGrid (GridID VARCHAR(20), GridName VARCHAR(100), IsReadOnly TINYINT,
+  IsFilterRow TINYINT, ColCount VARCHAR(50), Src1 VARCHAR(20), Src2 VARCHAR(20));
+-- flags: H hidden, E editable, S sum, F fixed left, G group
+CREATE OR REPLACE TEMPORARY TABLE IM_zzCol (iRow INT AUTO_INCREMENT PRIMARY KEY, Src VARCHAR(20), ColName VARCHAR(50),
+  Caption VARCHAR(100), Width INT, ColType INT, ColEditor INT, ColFormat VARCHAR(30), Flags VARCHAR(10));
+INSERT INTO IM_zzGrid VALUES
+  ('II', 'Phiếu nhập kho', 1, 1, 'EntryID', 'II', ''),
+  ('IE', 'Phiếu xuất kho', 1, 1, 'EntryID', 'II', 'IE'),
+  ('IT', 'Phiếu chuyển kho', 1, 1, 'EntryID', 'II', 'IT'),
+  ('MO', 'Phiếu xuất mượn hàng', 1, 1, 'EntryID', 'II', 'MO'),
+  ('MI', 'Phiếu nhập trả hàng mượn', 1, 1, 'EntryID', 'II', 'MI'),
+  ('ID', 'Phiếu đ/c công nợ hàng', 1, 1, 'EntryID', 'II', 'ID'),
+  ('ITI', 'Chi tiết phiếu kho', 0, 0, 'ItemID', 'ITI', ''),
+  ('MOI', 'Chi tiết xuất mượn', 0, 0, 'ItemID', 'ITI', 'MOI'),
+  ('MII', 'Chi tiết nhập trả mượn', 0, 0, 'ItemID', 'ITI', 'MII'),
+  ('IMVB', 'Số dư tồn kho', 0, 1, 'ItemID', 'IMVB', ''),
+  ('IMVD', 'Số dư công nợ hàng', 0, 1, 'ItemID', 'IMVB', 'IMVD'),
+  ('CZMO', 'Chọn phiếu', 0, 1, 'PrintID', 'CZMO', ''),
+  ('CLIS', 'Số serial', 1, 1, 'SeriNo', 'CLIS', ''),
+  ('WCS', 'Thông tin bán hàng', 1, 0, '', 'WCS', ''),
+  ('IM11', 'Cân đối tồn kho', 1, 1, 'ItemID', 'IM11', ''),
+  ('IM12', 'Báo cáo tồn kho', 1, 1, 'ItemID', 'IM11', 'IM12'),
+  ('IM13', 'Thẻ kho chi tiết', 1, 1, 'ItemID', 'IM11', 'IM13'),
+  ('IM31', 'Cân đối công nợ hàng', 1, 1, 'ItemID', 'IM31', ''),
+  ('IM32', 'Số dư công nợ hàng', 1, 1, 'ItemID', 'IM31', 'IM32'),
+  ('IM33', 'Sổ chi tiết công nợ hàng', 1, 1, 'ItemID', 'IM31', 'IM33'),
+  ('IM192', 'Nhập xuất của serial', 1, 0, 'EntryID', 'IM192', ''),
+  ('IM191', 'Bảo hành của serial', 1, 0, 'EntryID', 'IM191', '');
+INSERT INTO IM_zzCol (Src, ColName, Caption, Width, ColType, ColEditor, ColFormat, Flags) VALUES
+  ('II', 'EntryID',    'Số phiếu',   110, 4, 0, '', 'F'),
+  ('II', 'EntryDate',  'Ngày',       85,  3, 0, 'dd/MM/yyyy', 'F'),
+  ('II', 'ObjectID',   'Đối tượng',  90,  4, 0, '', ''),
+  ('II', 'ObjectName', 'Tên đối tượng', 200, 4, 0, '', ''),
+  ('II', 'StoreID1',   'Kho xuất',   70,  4, 0, '', ''),
+  ('II', 'StoreID2',   'Kho nhập',   70,  4, 0, '', ''),
+  ('II', 'DebtCode',   'Công nợ',    60,  4, 0, '', ''),
+  ('II', 'DebtorID',   'Người nợ',   80,  4, 0, '', ''),
+  ('II', 'ItemQty',    'Số lượng',   80,  2, 0, 'N0', 'S'),
+  ('II', 'Memo1',      'Diễn giải',  250, 4, 0, '', ''),
+  ('II', 'Memo2',      'Ghi chú',    150, 4, 0, '', ''),
+  ('II', 'BranchID',   'Đơn vị',     60,  4, 0, '', ''),
+  ('II', 'CreatorID',  'Người lập',  80,  4, 0, '', ''),
+  ('II', 'MRowID',     'MRowID',     80,  4, 0, '', 'H'),
+  ('ITI', 'ItemID',   'Mã hàng',    120, 4, 6, '', 'E'),
+  ('ITI', 'ItemName', 'Tên hàng',   250, 4, 0, '', ''),
+  ('ITI', 'UMName',   'ĐVT',        50,  4, 0, '', ''),
+  ('ITI', 'Model',    'Model',      90,  4, 0, '', ''),
+  ('ITI', 'SeriNo',   'Số serial',  140, 4, 7, '', 'E'),
+  ('ITI', 'ItemQty',  'Số lượng',   80,  2, 1, 'N0', 'ES'),
+  ('ITI', 'Remark',   'Ghi chú',    200, 4, 0, '', 'E'),
+  ('ITI', 'SeriID',   'SeriID',     80,  4, 0, '', 'H'),
+  ('ITI', 'IsSeri',   'Serial',     50,  4, 5, '', 'H'),
+  ('IMVB', 'IsSelected', 'Chọn',      45,  4, 5, '', 'EW'),
+  ('IMVB', 'ItemID',     'Mã hàng',   110, 4, 0, '', ''),
+  ('IMVB', 'ItemName',   'Tên hàng',  250, 4, 0, '', ''),
+  ('IMVB', 'UMName',     'ĐVT',       50,  4, 0, '', ''),
+  ('IMVB', 'SeriNo',     'Số serial', 130, 4, 0, '', ''),
+  ('IMVB', 'ItemQty',    'Cần xuất',  80,  2, 0, 'N0', 'S'),
+  ('IMVB', 'QtyBal',     'Tồn',       80,  2, 0, 'N0', 'S'),
+  ('IMVB', 'SeriID',     'SeriID',    80,  4, 0, '', 'H'),
+  ('CZMO', 'IsSelected', 'Chọn',      45,  4, 5, '', 'EW'),
+  ('CZMO', 'PrintID',    'Số phiếu',  110, 4, 0, '', ''),
+  ('CZMO', 'EntryDate',  'Ngày',      85,  3, 0, 'dd/MM/yyyy', ''),
+  ('CZMO', 'TransID',    'Loại',      45,  4, 0, '', ''),
+  ('CZMO', 'PrintName',  'Diễn giải', 260, 4, 0, '', ''),
+  ('CLIS', 'SeriNo',   'Số serial', 150, 4, 0, '', ''),
+  ('CLIS', 'ItemID',   'Mã hàng',   110, 4, 0, '', ''),
+  ('CLIS', 'ItemName', 'Tên hàng',  250, 4, 0, '', ''),
+  ('CLIS', 'SeriID',   'SeriID',    80,  4, 0, '', 'H'),
+  ('WCS', 'SeriNo',    'Số serial',  140, 4, 0, '', ''),
+  ('WCS', 'ItemID',    'Mã hàng',    110, 4, 0, '', ''),
+  ('WCS', 'ItemName',  'Tên hàng',   220, 4, 0, '', ''),
+  ('WCS', 'SoldEntry', 'Phiếu bán',  110, 4, 0, '', ''),
+  ('WCS', 'SoldDate',  'Ngày bán',   85,  3, 0, 'dd/MM/yyyy', ''),
+  ('WCS', 'ExpDate',   'Hết bảo hành', 85, 3, 0, 'dd/MM/yyyy', ''),
+  ('IM11', 'StoreID',      'Kho',          60,  4, 0, '', 'FG'),
+  ('IM11', 'OwnerID',      'Thủ kho',      80,  4, 0, '', 'F'),
+  ('IM11', 'ItemID',       'Mã hàng',      110, 4, 0, '', ''),
+  ('IM11', 'ItemName',     'Tên hàng',     220, 4, 0, '', ''),
+  ('IM11', 'UMName',       'ĐVT',          50,  4, 0, '', ''),
+  ('IM11', 'Serial',       'Số serial',    130, 4, 0, '', ''),
+  ('IM11', 'ItemQtyA',     'Đầu kỳ',       70,  2, 0, 'N0', 'S'),
+  ('IM11', 'ItemQtyB',     'Nhập',         70,  2, 0, 'N0', 'S'),
+  ('IM11', 'ItemQtyC',     'Xuất',         70,  2, 0, 'N0', 'S'),
+  ('IM11', 'ItemQtyD',     'Cuối kỳ',      70,  2, 0, 'N0', 'S'),
+  ('IM11', 'SoldEntry',    'Phiếu bán',    100, 4, 0, '', ''),
+  ('IM11', 'SoldDate',     'Ngày bán',     85,  3, 0, 'dd/MM/yyyy', ''),
+  ('IM11', 'ExpDate',      'Hết bảo hành', 85,  3, 0, 'dd/MM/yyyy', ''),
+  ('IM11', 'ItemCateName', 'Nhóm hàng',    150, 4, 0, '', ''),
+  ('IM11', 'UserName',     'Tên thủ kho',  150, 4, 0, '', ''),
+  ('IM11', 'SeriID',       'SeriID',       80,  4, 0, '', 'H'),
+  ('IM12', 'QtyWM',        'Bảo hành',     70,  2, 0, 'N0', 'S'),
+  ('IM12', 'QtyIM',        'Kho',          70,  2, 0, 'N0', 'S'),
+  ('IM12', 'ObjectName',   'Đối tượng',    180, 4, 0, '', ''),
+  ('IM12', 'ReasonName',   'Lý do',        120, 4, 0, '', ''),
+  ('IM13', 'TransID',      'Loại',         45,  4, 0, '', ''),
+  ('IM13', 'EntryID',      'Số phiếu',     110, 4, 0, '', ''),
+  ('IM13', 'EntryDate',    'Ngày',         85,  3, 0, 'dd/MM/yyyy', ''),
+  ('IM13', 'Memo1',        'Diễn giải',    200, 4, 0, '', ''),
+  ('IM31', 'DebtorID',     'Người nợ',     80,  4, 0, '', 'FG'),
+  ('IM31', 'DebtorName',   'Tên người nợ', 150, 4, 0, '', 'F'),
+  ('IM31', 'ItemID',       'Mã hàng',      110, 4, 0, '', ''),
+  ('IM31', 'ItemName',     'Tên hàng',     220, 4, 0, '', ''),
+  ('IM31', 'UMName',       'ĐVT',          50,  4, 0, '', ''),
+  ('IM31', 'Serial',       'Số serial',    130, 4, 0, '', ''),
+  ('IM31', 'ItemQtyA',     'Đầu kỳ',       70,  2, 0, 'N0', 'S'),
+  ('IM31', 'ItemQtyB',     'Phát sinh nợ', 70,  2, 0, 'N0', 'S'),
+  ('IM31', 'ItemQtyC',     'Đã trả',       70,  2, 0, 'N0', 'S'),
+  ('IM31', 'ItemQtyD',     'Cuối kỳ',      70,  2, 0, 'N0', 'S'),
+  ('IM31', 'ItemCateName', 'Nhóm hàng',    150, 4, 0, '', ''),
+  ('IM31', 'SeriID',       'SeriID',       80,  4, 0, '', 'H'),
+  ('IM33', 'TransID',      'Loại',         45,  4, 0, '', ''),
+  ('IM33', 'EntryID',      'Số phiếu',     110, 4, 0, '', ''),
+  ('IM33', 'EntryDate',    'Ngày',         85,  3, 0, 'dd/MM/yyyy', ''),
+  ('IM33', 'Memo1',        'Diễn giải',    200, 4, 0, '', ''),
+  ('IM192', 'EntryDate', 'Ngày',       85,  3, 0, 'dd/MM/yyyy', ''),
+  ('IM192', 'TransID',   'Loại',       45,  4, 0, '', ''),
+  ('IM192', 'EntryID',   'Số phiếu',   110, 4, 0, '', ''),
+  ('IM192', 'StoreID',   'Kho',        60,  4, 0, '', ''),
+  ('IM192', 'OwnerID',   'Thủ kho',    80,  4, 0, '', ''),
+  ('IM192', 'QtyIn',     'Nhập',       60,  2, 0, 'N0', ''),
+  ('IM192', 'QtyOut',    'Xuất',       60,  2, 0, 'N0', ''),
+  ('IM192', 'Memo1',     'Diễn giải',  220, 4, 0, '', ''),
+  ('IM191', 'EntryID',   'Số phiếu',   110, 4, 0, '', ''),
+  ('IM191', 'EntryDate', 'Ngày',       85,  3, 0, 'dd/MM/yyyy', ''),
+  ('IM191', 'Memo1',     'Diễn giải',  220, 4, 0, '', ''),
+  ('IM191', 'WRowID',    'WRowID',     80,  4, 0, '', 'H');
+DELETE FROM IM_zzGrid WHERE GridID IN (SELECT GridID FROM AD_tblGridDetail);
+REPLACE INTO AD_tblGrid (GridID, GridName, IsReadOnly, IsCount, ColCount, IsFilterRow, IsGroupPanel, IsShowFooter)
+SELECT GridID, GridName, IsReadOnly, ColCount <> '', ColCount, IsFilterRow, 0, 1 FROM IM_zzGrid;
+INSERT INTO AD_tblGridDetail (GridID, ColName, ColField, ColCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex,
+  ColTips, IsSum, IsGroup, IsMerge, IsFixed, IsFixedWidth, IsAllowEdit, IsVisible)
+SELECT G.GridID, C.ColName, C.ColName, C.Caption, C.Width, C.ColType, C.ColEditor, C.ColFormat,
+  ROW_NUMBER() OVER (PARTITION BY G.GridID ORDER BY C.iRow) - 1, C.Caption, LOCATE('S', C.Flags) > 0,
+  LOCATE('G', C.Flags) > 0, 0, LOCATE('F', C.Flags) > 0, LOCATE('W', C.Flags) > 0, LOCATE('E', C.Flags) > 0,
+  LOCATE('H', C.Flags) = 0
+FROM IM_zzGrid G JOIN IM_zzCol C ON C.Src IN (G.Src1, G.Src2);
+DELETE FROM AD_tblGridDetail WHERE (GridID = 'IM12' AND ColName IN ('ItemQtyA', 'ItemQtyB', 'ItemQtyC', 'SoldEntry', 'UserName'))
+  OR (GridID = 'IM13' AND ColName = 'UserName');
+DROP TEMPORARY TABLE IM_zzGrid;
+DROP TEMPORARY TABLE IM_zzCol;
 
 -- find bars (aliases: G voucher list, I item, C category, V balance, R serial)
 DELETE FROM AD_tblFindBar WHERE FindID IN ('II', 'IE', 'IT', 'MO', 'MI', 'ID', 'IMVB', 'IMVD', 'CZMO');
