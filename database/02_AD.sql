@@ -320,7 +320,9 @@ END$$
 -- Branches where the user may run the menu.
 CREATE PROCEDURE AD_spBranchList_Allow(IN p_UserID VARCHAR(20), IN p_MenuID VARCHAR(10))
 BEGIN
-  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked
+  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked,
+         JS_fnBit((SELECT MAX(A.IsEdit) FROM AD_tblMenuAllow A WHERE A.UserID = p_UserID AND A.BranchID = B.BranchID
+                   AND (IFNULL(p_MenuID, '') = '' OR A.MenuID = p_MenuID))) AS IsEdit
   FROM AD_tblBranchList B
   WHERE B.IsLocked = 0
     AND EXISTS (SELECT 1 FROM AD_tblMenuAllow A

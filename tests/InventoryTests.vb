@@ -75,22 +75,123 @@ Public Class InventoryTests
         Assert.IsEmpty(AppSession.Messages)
     End Sub
 
+    ' Saving without a store marks the field; an issue over the balance is refused by the stock check with the short
+    ' items listed, and saves once it fits; a receipt whose stock has gone out can't be deleted.
+    <Test> Public Sub StockChecksRefuseWhatTheStoreCannotGive()
+        Dim main = AppSession.OpenMain()
+        Dim shortage As DataTable = Nothing
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is JS_ShowData Then shortage = CType(f, JS_ShowData).Data : f.Close()
+                              Return True
+                          End Function)
+        Dim ii = Voucher(Of IM_frmInside)(main, "II")
+        ii.cmbObjectID.EditValue = "IMTO"
+        AddLine(ii, "IMTA", "", 2)
+        Press(ii, "btnSave_Click")
+        Assert.AreEqual(2, ii.iStatus)
+        Assert.IsNotEmpty(JS_Common.JS_ErrorPro.GetError(ii.cmbStoreID), "the store field tells what is missing")
+        ii.cmbStoreID.EditValue = "IMK1"
+        Save(ii)
+
+        Dim ie = Voucher(Of IM_frmInside)(main, "IE")
+        ie.cmbObjectID.EditValue = "IMTO"
+        ie.cmbStoreID.EditValue = "IMK1"
+        AddLine(ie, "IMTA", "", 3)
+        Press(ie, "btnSave_Click")
+        Assert.AreEqual(2, ie.iStatus, "refused")
+        Assert.AreEqual("IMTA 2", String.Join(";", shortage.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyBal")).ToString("0"))))
+        Assert.AreEqual("", Scalar("SELECT MRowID FROM IM_tblItemDetail WHERE ItemID = 'IMTA' AND ItemQty = 3"))
+        CType(Member(ie, "List"), IM_clsItem).ItemData.Rows(0)("ItemQty") = 2
+        Save(ie)
+        shortage = Nothing
+        CallPrivate(ie, "Copy")
+        Press(ie, "btnSave_Click")
+        Assert.AreEqual("IMTA 0", String.Join(";", shortage.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyBal")).ToString("0"))), "a copy is checked too")
+        Press(ie, "btnUndo_Click")
+
+        shortage = Nothing
+        ii.Activate()
+        Press(ii, "btnDel_Click")
+        Assert.IsNotNull(shortage, "deleting the receipt would leave IMK1 below zero")
+        Assert.AreEqual(ii.txtEntryID.Text, Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
+    End Sub
+
+    ' One voucher through its life: edit, undo, copy, close (no edit) and reopen, renumber, delete.
+    <Test> Public Sub VoucherIsEditedCopiedClosedRenumberedAndDeleted()
+        Dim main = AppSession.OpenMain()
+        Dim ii = Voucher(Of IM_frmInside)(main, "II")
+        ii.cmbObjectID.EditValue = "IMTO"
+        ii.cmbStoreID.EditValue = "IMK1"
+        AddLine(ii, "IMTA", "", 3)
+        Save(ii)
+        Dim key = ii.txtMRowID.Text
+        Dim lines = Function() Scalar("SELECT CONCAT(COUNT(*), ' ', CAST(SUM(ItemQty) AS INT)) FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
+        Dim List = CType(Member(ii, "List"), IM_clsItem)
+
+        Press(ii, "btnEdit_Click")
+        Assert.AreEqual(3, ii.iStatus)
+        List.ItemData.Rows(0)("ItemQty") = 4
+        Save(ii)
+        Assert.AreEqual(key, ii.txtMRowID.Text)
+        Assert.AreEqual("1 4", lines(), "the edit replaced the line")
+        Press(ii, "btnEdit_Click")
+        List.ItemData.Rows(0)("ItemQty") = 9
+        Press(ii, "btnUndo_Click")
+        Assert.AreEqual(1, ii.iStatus)
+        Assert.AreEqual(4D, CDec(List.ItemData.Rows(0)("ItemQty")), "undo shows the saved line again")
+
+        CallPrivate(ii, "Copy")
+        Assert.AreEqual(2, ii.iStatus)
+        Save(ii)
+        Assert.AreNotEqual(key, ii.txtMRowID.Text)
+        Assert.AreEqual("2 8", lines(), "the copy has its own line")
+
+        Dim status = ii.grbList.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag))
+        ii.grbList.PerformButtonClick(status)
+        CallPrivate(ii.JS_EntryBar1, "btnCL_Click", ii, EventArgs.Empty)
+        Press(ii, "btnEdit_Click")
+        Assert.AreEqual(1, ii.iStatus, "a closed voucher is not edited")
+        CallPrivate(ii.JS_EntryBar1, "btnOP_Click", ii, EventArgs.Empty)
+        Press(ii, "btnEdit_Click")
+        Assert.AreEqual(3, ii.iStatus, "reopened")
+        Press(ii, "btnUndo_Click")
+
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is AD_frmChangeKey Then
+                                  CType(f, AD_frmChangeKey).txtEntryID2.Text = "IMT-R1"
+                                  CallPrivate(f, "JS_ActionBar1_ClickSave", f, EventArgs.Empty)
+                              End If
+                              Return True
+                          End Function)
+        ii.btnAutoID.PerformClick()
+        Assert.AreEqual("IMT-R1", ii.txtEntryID.Text)
+        Assert.AreEqual("IMT-R1", Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
+
+        Press(ii, "btnDel_Click")
+        Assert.AreEqual("", Scalar("SELECT EntryID FROM AD_tblEntry WHERE EntryID = 'IMT-R1'"))
+        Assert.AreEqual("1 4", lines())
+    End Sub
+
     ''' <summary>Opens the voucher screen from the menu and presses Add.</summary>
     Private Function Voucher(Of T As JS_Form)(main As AD_frmMain, menu As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menu})
         AppSession.Pump(Function() False, 1)
         Dim f = main.MdiChildren.OfType(Of T).Single(Function(x) x.MenuAllow.MenuID = menu)
-        Dim bar As JS_ActionBar = Member(f, "JS_ActionBar1")
-        CallPrivate(bar, "btnAdd_Click", bar, EventArgs.Empty)
+        Press(f, "btnAdd_Click")
         Assert.AreEqual(2, f.iStatus)
         Return f
     End Function
 
     ''' <summary>Presses Save; the voucher is then shown saved.</summary>
     Private Sub Save(f As JS_Form)
-        Dim bar As JS_ActionBar = Member(f, "JS_ActionBar1")
-        CallPrivate(bar, "btnSave_Click", bar, EventArgs.Empty)
+        Press(f, "btnSave_Click")
         Assert.AreEqual(1, f.iStatus, f.MenuAllow.MenuID & " saved " & String.Join("|", AppSession.Messages))
+    End Sub
+
+    ''' <summary>Presses a button of the screen's action bar.</summary>
+    Private Shared Sub Press(f As JS_Form, handler As String)
+        Dim bar As JS_ActionBar = Member(f, "JS_ActionBar1")
+        CallPrivate(bar, handler, bar, EventArgs.Empty)
     End Sub
 
     ''' <summary>Adds a line as the grid does: a new row, then the item picked in its cell.</summary>

@@ -88,7 +88,7 @@ Public Class IM_clsItem
     End Function
     ''' <summary>
     ''' Copies the header only. EntryID, EntryDate, iClosed and CreatorID are reset, MOMRowID is not
-    ''' copied, ListSet is not applied, and no item lines are copied.
+    ''' copied (left empty), ListSet is not applied, and no item lines are copied.
     ''' </summary>
     Public Function ListCopy() As DataRow
         Dim mRow As DataRow = ListPosition()
@@ -104,6 +104,7 @@ Public Class IM_clsItem
             .Item("OwnerID2") = mRow("OwnerID2")
             .Item("DebtCode") = mRow("DebtCode")
             .Item("DebtorID") = mRow("DebtorID")
+            .Item("MOMRowID") = ""
             .Item("BranchID") = mRow("BranchID")
             .Item("TransID") = mRow("TransID")
             .Item("Memo1") = mRow("Memo1")
