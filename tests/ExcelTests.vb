@@ -10,8 +10,12 @@ Imports System.Reflection
 Imports NUnit.Framework
 Imports Normevel.Libs
 
-<TestFixture>
+<TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class ExcelTests
+    <TearDown> Public Sub CloseForms()
+        Call New AdminScreensTests().CloseForms() ' the screens opened by a test
+    End Sub
+
     ''' <summary>Writes a one-sheet workbook "Items": a header row and two data rows, the second without a Qty.</summary>
     Private Shared Sub WriteXlsx(file As String)
         Dim parts As New Dictionary(Of String, String) From {
@@ -54,5 +58,32 @@ Public Class ExcelTests
         ' An empty cell becomes DBNull (Jx_Excel turns ConvertEmptyCells on).
         Assert.AreEqual("SP02", data.Rows(1)("ItemID"))
         Assert.IsTrue(IsDBNull(data.Rows(1)("Qty")))
+    End Sub
+
+    ''' <summary>The print bar's Pivot on the audit-log report: the workbook is written under the form's name
+    ''' with the report's rows and a pivot of them; JS_OpenExcel opens it.</summary>
+    <Test>
+    Public Sub PivotWorkbookHoldsTheReportRows()
+        Dim main = AppSession.OpenMain()
+        Dim file = Path.Combine(Environment.CurrentDirectory, "AD_rptAuditLogs.xlsx")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADL"})
+        AppSession.Pump(Function() main.MdiChildren.OfType(Of AD_rptAuditLogs).Any, 5)
+        Dim report = main.MdiChildren.OfType(Of AD_rptAuditLogs).Single
+        AppSession.CallPrivate(report, "ClickPivot", report, EventArgs.Empty)
+        Dim rows = JS_Common.Js_Svr.ReturnDataTable("SELECT COUNT(*) AS N, SUM(iRowID) AS S FROM zADMIN1_AD_tmpAuditLogs", CommandType.Text).Rows(0)
+        Dim count = CInt(rows("N"))
+        Assert.That(count, [Is].GreaterThan(0))
+
+        Using wb As New ClosedXML.Excel.XLWorkbook(file)
+            Dim data = wb.Worksheet("Data")
+            Assert.AreEqual(report.Text, data.Cell(1, 1).GetString())
+            Assert.AreEqual("UserID", data.Cell(4, 2).GetString())
+            Assert.AreEqual(count, data.RangeUsed().RowCount() - 4)
+            Assert.AreEqual(CDbl(rows("S")), Enumerable.Range(5, count).Sum(Function(r) data.Cell(r, 1).GetDouble()))
+            Assert.AreEqual(1, wb.Worksheet("Pivot").PivotTables.Count())
+        End Using
+        Dim excel = JS_OpenExcel(file)
+        Assert.AreEqual("Arial", excel.Selection.Font.Name)
     End Sub
 End Class
