@@ -327,7 +327,9 @@ END$$
 -- Branches where the user may run the menu.
 CREATE PROCEDURE AD_spBranchList_Allow(IN p_UserID VARCHAR(20), IN p_MenuID VARCHAR(10))
 BEGIN
-  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked
+  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked,
+         JS_fnBit((SELECT MAX(A.IsEdit) FROM AD_tblMenuAllow A WHERE A.UserID = p_UserID AND A.BranchID = B.BranchID
+                   AND (IFNULL(p_MenuID, '') = '' OR A.MenuID = p_MenuID))) AS IsEdit
   FROM AD_tblBranchList B
   WHERE B.IsLocked = 0
     AND EXISTS (SELECT 1 FROM AD_tblMenuAllow A
@@ -553,7 +555,7 @@ END$$
 CREATE PROCEDURE AD_spPeriodList_Get(IN p_iPeriodic INT)
 BEGIN
   SELECT PeriodID, PeriodName, Date1, Date2, iPeriodic
-  FROM AD_tblPeriodList WHERE iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;
+  FROM AD_tblPeriodList WHERE p_iPeriodic = 0 OR iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;  -- 0: every period (report pickers)
 END$$
 
 CREATE PROCEDURE AD_spSetup_Load(IN p_BranchID VARCHAR(5))
