@@ -31,6 +31,7 @@ Public Class AdminActionsTests
         Exec("DELETE FROM AD_tblBranchList WHERE BranchID LIKE 'TB%'")
         Exec("DELETE FROM AD_tblSetup WHERE BranchID LIKE 'TB%'")
         Exec("DELETE FROM AD_tblEntry WHERE MRowID LIKE 'TEST-%'")
+        Exec("DELETE FROM AD_tblGridHide WHERE UserID='ADMIN' AND GridID='ADB'")
     End Sub
 
     <Test> Public Sub BranchAddEditDuplicateAndDelete()
@@ -66,6 +67,12 @@ Public Class AdminActionsTests
         f.JS_ActionBar1.btnDel.PerformClick()
         Assert.That(AppSession.Messages, Has.Some.Contain("muốn xóa"))
         Assert.AreEqual(0, Count("SELECT * FROM AD_tblBranchList WHERE BranchID='TB1'"))
+
+        ' Today's audit log shows the actions.
+        Dim l = Screen(Of AD_rptAuditLogs)("ADL")
+        Dim acts = Enumerable.Range(0, l.dgvList.RowCount).Where(Function(i) l.dgvList.GetRowCellValue(i, "EntryID") = "TB1") _
+                             .Select(Function(i) CStr(l.dgvList.GetRowCellValue(i, "ActionID"))).ToList
+        Assert.That(acts, [Is].SupersetOf({"Add", "Edit", "Delete"}))
     End Sub
 
     <Test> Public Sub GroupUsersRightsCopyResetAndSignIn()
@@ -188,6 +195,35 @@ Public Class AdminActionsTests
         g.JS_ActionBar1.btnDel.PerformClick()
         Assert.AreEqual(1, Count("SELECT * FROM AD_tblUserGrp WHERE UserGrpID='TG1'"), "a group in use is kept")
         Assert.IsTrue(g.dgvList.RowCount > 0 AndAlso g.txtUserGrpID.Text = "TG1", "the screen keeps its row")
+    End Sub
+
+    <Test> Public Sub HiddenColumnIsGoneAfterReload()
+        Dim f = Screen(Of AD_frmBranchList)("ADB")
+        Assert.IsTrue(f.dgvList.Columns("Tel").Visible)
+        Dialog(Of AD_frmGridHide)(Sub() Call New AD_frmGridHide With {.GridID = "ADB"}.ShowDialog(),
+            Sub(h)
+                Assert.AreEqual("ADMIN", h.cmbUserID.Text)
+                h.JS_ActionBar1.btnEdit.PerformClick()
+                h.dgvList.SetRowCellValue(Enumerable.Range(0, h.dgvList.RowCount).Single(Function(i) h.dgvList.GetRowCellValue(i, "ColName") = "Tel"), "IsVisible", False)
+                h.JS_ActionBar1.btnSave.PerformClick()
+                Assert.IsTrue(h.IsSaved)
+            End Sub)
+        f.Close()
+        AppSession.CallPrivate(Main, "btnReload_Click", Main, Nothing)
+        f = Screen(Of AD_frmBranchList)("ADB")
+        Assert.IsFalse(f.dgvList.Columns("Tel").Visible, "the hidden column is gone")
+        Assert.IsTrue(f.dgvList.Columns("Email").Visible)
+    End Sub
+
+    <Test> Public Sub NextDocumentNumberPerBranchAndPeriod()
+        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CodeID, CreatedDate) VALUES ('TB1', 'Thử', 'T1', NOW(3))")
+        Exec("INSERT INTO AD_tblEntry (MRowID, TransID, BranchID, EntryID, EntryDate, CreatorID, CreatedDate) VALUES " &
+             "('TEST-1', 'CR', 'CN01', 'PT0126120001', '2026-12-15', 'ADMIN', NOW(3)), ('TEST-2', 'CR', 'CN01', 'PT0126120002', '2026-12-15', 'ADMIN', NOW(3))")
+        Dim nextID = Function(branch As String, day As Date) New AD_clsTransAuto With {.TransID = "CR", .BranchID = branch, .EntryDate = day}.GetNextID()
+        Assert.AreEqual("PT0126120003", nextID("CN01", #12/15/2026#))
+        Assert.AreEqual("PTT126120001", nextID("TB1", #12/15/2026#), "each branch counts on its own")
+        Assert.AreEqual("PT0127010001", nextID("CN01", #1/3/2027#), "each period counts on its own")
+        Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "CN01", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
     End Sub
 
     ' ---- helpers -------------------------------------------------------------------------------------------------
