@@ -226,7 +226,63 @@ Public Class AdminActionsTests
         Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "CN01", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
     End Sub
 
+    <Test> Public Sub EditorChangesShowOnTheirScreens()
+        Dim b = Screen(Of AD_frmBranchList)("ADB")
+        Try
+            Dialog(Of AD_frmGridEditor)(Sub() Call New AD_frmGridEditor With {.GridID = "ADB", .GridView = b.dgvList}.ShowDialog(),
+                Sub(f) EditRow(f.JS_ActionBar1, "ColName", "BranchName", Sub() f.txtColCaption.Text = "Tên thử"))
+            Dialog(Of AD_frmComboEditor)(Sub() Call New AD_frmComboEditor With {.ComboID = "BranchID"}.ShowDialog(),
+                Sub(f) EditRow(f.JS_ActionBar1, "ColField", "BranchName", Sub() f.txtColCaption.Text = "Tên thử"))
+            Dialog(Of AD_frmFindBarEditor)(Sub() Call New AD_frmFindBarEditor With {.FindID = "ADU"}.ShowDialog(),
+                Sub(f) EditRow(f.JS_ActionBar1, "DataField", "UserName", Sub() f.txtDataCaption.Text = "Tên thử"))
+            Dialog(Of AD_frmDefaultValue)(Sub() Call New AD_frmDefaultValue With {.TransID = "CR"}.ShowDialog(),
+                Sub(f)
+                    f.JS_ActionBar1.btnEdit.PerformClick()
+                    f.dgvList.SetRowCellValue(Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "ColumnID") = "ObjectID"), "DefaultValue", "KH-THU")
+                    f.JS_ActionBar1.btnSave.PerformClick()
+                End Sub)
+            Main.btnMenu1.PerformClick()
+            AppSession.Pump(Function() Main.MdiChildren.OfType(Of AD_frmMenuEditor).Any, 5)
+            Dim m = Main.MdiChildren.OfType(Of AD_frmMenuEditor).Single
+            EditRow(m.JS_ActionBar1, "MenuID", "ADL", Sub() m.txtMenuName.Text = "Nhật ký thử")
+
+            Dim entry As New DataTable
+            entry.Columns.Add("ObjectID")
+            Dim row = entry.Rows.Add("")
+            JS_Common.JS_Defaults.ListSet(row, "CR", "List")
+            Assert.AreEqual("KH-THU", row("ObjectID"), "a new entry takes the default value")
+            AppSession.CallPrivate(Main, "btnMenu2_Click", Main, Nothing)
+            Dim tree = CType(Main.AD_ucMenu1.navMenuERP.Groups.Cast(Of Object).First(Function(x) x.Name = "AD").ControlContainer.Controls(0), TreeView)
+            Assert.AreEqual("Nhật ký thử", tree.Nodes.Find("ADL", True).First.Text)
+            CloseForms()
+            Main = AppSession.OpenMain()
+            b = Screen(Of AD_frmBranchList)("ADB")
+            Assert.AreEqual("Tên thử", b.dgvList.Columns("BranchName").Caption, "grid column caption")
+            Dim u = Screen(Of AD_frmUserList)("ADU")
+            Assert.AreEqual("Tên thử", u.cmbBranchID.Properties.Columns("BranchName").Caption, "combo column caption")
+            With u.JS_FindBar1.dgvList
+                Assert.AreEqual("Tên thử", .GetRowCellValue(Enumerable.Range(0, .RowCount).Single(Function(i) .GetRowCellValue(i, "DataField") = "UserName"), "DataCaption"), "find bar caption")
+            End With
+        Finally
+            Exec("UPDATE AD_tblGridDetail SET ColCaption='Tên đơn vị' WHERE GridID='ADB' AND ColName='BranchName'")
+            Exec("UPDATE AD_tblCombo SET ColCaption='Tên đơn vị' WHERE ComboID='BranchID' AND ColField='BranchName'")
+            Exec("UPDATE AD_tblFindBar SET DataCaption='Họ tên' WHERE FindID='ADU' AND DataField='UserName'")
+            Exec("UPDATE AD_tblMenuList SET MenuName='Nhật ký sử dụng' WHERE MenuID='ADL'")
+            Exec("DELETE FROM AD_tblDefaultValue WHERE UserID='ADMIN' AND MRowID='CR01'")
+        End Try
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
+    ''' <summary>Moves an editor to the row whose column holds the value, edits it and saves.</summary>
+    Private Shared Sub EditRow(bar As JS_ActionBar, col As String, value As String, change As Action)
+        Dim bind = CType(bar.DataSource, BindingSource)
+        bind.Position = bind.Find(col, value)
+        Assert.That(bind.Position, [Is].GreaterThanOrEqualTo(0), value & " is listed")
+        bar.btnEdit.PerformClick()
+        change()
+        bar.btnSave.PerformClick()
+    End Sub
+
     Private Shared Sub FillUser(u As AD_frmUserList, name As String, pass As String)
         u.txtUserName.Text = name
         u.txtEmailAddr.Text = "thu@example.com"

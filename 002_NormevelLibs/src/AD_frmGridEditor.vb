@@ -56,7 +56,7 @@ Public Class AD_frmGridEditor : Inherits JS_Form
         chkIsShowFooter.DataBindings.Add(New Binding("Checked", List.ListBind, "IsShowFooter", True))
         txtColCount.DataBindings.Add(New Binding("Text", List.ListBind, "ColCount", True))
 
-        nudiRowID.DataBindings.Add(New Binding("Text", List.ListBind, "iRowID", True))
+        nudiRowID.DataBindings.Add(New Binding("Value", List.ListBind, "iRowID", True))
         txtColName.DataBindings.Add(New Binding("Text", List.ListBind, "ColName", True))
         txtColField.DataBindings.Add(New Binding("Text", List.ListBind, "ColField", True))
         txtColCaption.DataBindings.Add(New Binding("Text", List.ListBind, "ColCaption", True))
