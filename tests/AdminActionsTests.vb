@@ -272,6 +272,64 @@ Public Class AdminActionsTests
         End Try
     End Sub
 
+    <Test> Public Sub SetupLinesPickersAndRefresh()
+        Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG1', 'Nhóm thử', NOW(3))")
+        Exec("INSERT INTO AD_tblUserList (UserID, UserName, BranchID, UserGrpID, CreatedDate) VALUES ('TU1', 'An thử', 'CN01', 'TG1', NOW(3)), ('TU2', 'Bình thử', 'CN01', 'TG1', NOW(3))")
+        Try
+            ' ADS: the branch parameters are saved.
+            Dialog(Of AD_frmSetup)(Sub() JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADS"}),
+                Sub(f)
+                    f.JS_ActionBar1.btnEdit.PerformClick()
+                    f.cmbMStoreID.EditValue = "IMKT"
+                    f.nudReturnDay.Value = 5
+                    f.JS_ActionBar1.btnSave.PerformClick()
+                End Sub)
+            Assert.AreEqual("IMKT|5", Value("SELECT CONCAT(MStoreID,'|',ReturnDay) FROM AD_tblSetup WHERE BranchID='CN01'"))
+        Finally
+            Exec("UPDATE AD_tblSetup SET MStoreID='', ReturnDay=3 WHERE BranchID='CN01'")
+        End Try
+
+        ' Connection lines per user, from the user screen's header button.
+        Dim u = Screen(Of AD_frmUserList)("ADU")
+        Dialog(Of AD_frmUserLine)(Sub() AppSession.CallPrivate(u, "CustomButtonClick", u.grbList, New DevExpress.XtraBars.Docking2010.BaseButtonEventArgs(u.grbList.CustomHeaderButtons(1))),
+            Sub(f)
+                f.JS_ActionBar1.btnEdit.PerformClick()
+                f.dgvList.SetRowCellValue(Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "UserID") = "TU1"), "LineID1", "L2")
+                f.JS_ActionBar1.btnSave.PerformClick()
+            End Sub)
+        Assert.AreEqual("L2", Value("SELECT LineID1 FROM AD_tblUserList WHERE UserID='TU1'"))
+
+        ' F5 on a picker reloads its list.
+        Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG2', 'Nhóm mới', NOW(3))")
+        Dim groups = Function() CType(u.cmbUserGrpID.DataSource, DataTable).Select("UserGrpID='TG2'").Length
+        Assert.AreEqual(0, groups())
+        AppSession.CallPrivate(u.cmbUserGrpID, "OnKeyDown", New KeyEventArgs(Keys.F5))
+        Assert.AreEqual(1, groups(), "F5 brings the new group")
+
+        ' Codes picked from a list: several ticked, or the focused one.
+        Dim picked As DataTable = Nothing, one As String = Nothing
+        Dim listed As New CZ_clsPrintListed With {.FilterID = "ADU"}
+        Dialog(Of AD_frmPrintListed)(Sub() Call New AD_frmPrintListed With {.Listed = listed}.ShowDialog(),
+            Sub(f)
+                f.JS_FindBar1.btnFind.PerformClick()
+                For Each id In {"TU1", "TU2"}
+                    f.dgvList.SelectRow(Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "PrintID") = id))
+                Next
+                f.JS_ActionBar1.btnSave.PerformClick()
+                Assert.AreEqual(DialogResult.OK, f.DialogResult)
+                Assert.AreEqual("", f.MenuAllow.ParaFR.EntryID, "several codes")
+            End Sub)
+        Assert.AreEqual({"TU1", "TU2"}, listed.ListData.Select("IsSelected=1").Select(Function(r) r("PrintID")).ToArray)
+        Dialog(Of AD_frmPrintListed)(Sub() Call New AD_frmPrintListed With {.Listed = New CZ_clsPrintListed With {.FilterID = "ADU"}, .IsMultiSelect = False}.ShowDialog(),
+            Sub(f)
+                f.JS_FindBar1.btnFind.PerformClick()
+                f.dgvList.FocusedRowHandle = Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "PrintID") = "TU2")
+                f.JS_ActionBar1.btnSave.PerformClick()
+                one = f.MenuAllow.ParaFR.EntryID
+            End Sub)
+        Assert.AreEqual("TU2", one)
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
     ''' <summary>Moves an editor to the row whose column holds the value, edits it and saves.</summary>
     Private Shared Sub EditRow(bar As JS_ActionBar, col As String, value As String, change As Action)

@@ -3,7 +3,7 @@ Public Class AD_frmUserLine
 
 #Region "Khai báo các biến cục bộ truy suất trong các hàm, đối tượng trên form"
     Private Property ListData As DataTable
-    Private Property IsConnected As Boolean = False
+    Private ReadOnly Property IsConnected As Boolean = JS_Common.Js_Svr IsNot Nothing AndAlso JS_Common.Js_Svr.IsConnected
 #End Region
 
 #Region "Các hàm dùng chung: Xử lý lưới, xử lý table, tạo store thao tác dữ liệu"

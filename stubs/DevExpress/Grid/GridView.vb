@@ -108,7 +108,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler g.RowValidating, AddressOf Dgv_RowValidating
             AddHandler g.DataError, Sub(s, e) e.ThrowException = False
             ' Check-box row selection starts with no row ticked (the inner grid selects its first row on binding).
-            AddHandler g.DataBindingComplete, Sub(s, e) If OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect Then g.ClearSelection()
             AddHandler g.VisibleChanged, Sub(s, e) If OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect Then g.ClearSelection()
             AddHandler g.SelectionChanged, Sub(s, e) If Active() Then RaiseSelectionChanged(New DevExpress.Data.SelectionChangedEventArgs())
             AddHandler g.CurrentCellChanged, Sub(s, e) If Active() AndAlso g.CurrentCell IsNot Nothing Then fFocusedColumn = ColumnAt(g.CurrentCell.ColumnIndex)
@@ -303,6 +302,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             ApplySort()
             LayoutChanged()
             If g IsNot Nothing Then g.DataSource = fBs
+            If g IsNot Nothing AndAlso OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect Then g.ClearSelection()
             fLastPos = FocusedRowHandle
             UpdateTotalSummary()
         End Sub
