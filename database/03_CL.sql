@@ -222,6 +222,8 @@ DROP PROCEDURE IF EXISTS CL_spUserAllow_Save;
 DROP PROCEDURE IF EXISTS CL_spUserAllow_Copy;
 DROP PROCEDURE IF EXISTS CL_spImport_Run;
 DROP PROCEDURE IF EXISTS CL_spChangeKey_Run;
+DROP PROCEDURE IF EXISTS CL_spChangeKey_Chk;
+DROP FUNCTION IF EXISTS CL_fnKeyCol;
 DROP PROCEDURE IF EXISTS CL_spStoreList_Imp;
 DROP PROCEDURE IF EXISTS CL_spItemGrp_Imp;
 DROP PROCEDURE IF EXISTS CL_spItemCate_Imp;
@@ -669,6 +671,49 @@ BEGIN
     INSERT INTO CL_tblUserAllow (MenuID, UserID, EntryID, IsRead, IsWrite)
     SELECT MenuID, p_UserID2, EntryID, IsRead, IsWrite FROM CL_tblUserAllow WHERE MenuID = p_MenuID AND UserID = p_UserID1;
   END IF;
+END$$
+
+-- ---- "Đổi mã" (AD_frmChangeKey through AD_spChangeKey_Chk/_Run): the key column of each catalog menu ------------------
+CREATE FUNCTION CL_fnKeyCol(p_MenuID VARCHAR(10)) RETURNS VARCHAR(64) DETERMINISTIC
+  RETURN CASE UPPER(p_MenuID) WHEN 'CLS' THEN 'StoreID' WHEN 'CLG' THEN 'ItemGrpID' WHEN 'CLC' THEN 'ItemCateID'
+    WHEN 'CLI' THEN 'ItemID' WHEN 'CLE' THEN 'ErrorID' WHEN 'CLT' THEN 'ReasonID' WHEN 'CLP' THEN 'ProvinceID'
+    WHEN 'CLO' THEN 'ObjectID' WHEN 'CLOG' THEN 'ObjCateID' WHEN 'CLPR' THEN 'PRID' WHEN 'CLF' THEN 'ServFeeID' END$$
+
+-- iCount = rows of the menu's catalog that already have the new code.
+CREATE PROCEDURE CL_spChangeKey_Chk(IN p_MenuID VARCHAR(10), IN p_MRowID VARCHAR(25), IN p_EntryID2 VARCHAR(30))
+BEGIN
+  DECLARE v_Table VARCHAR(64) DEFAULT (SELECT TABLE_NAME FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE()
+    AND TABLE_NAME LIKE 'CL\_tbl%' AND COLUMN_NAME = CL_fnKeyCol(p_MenuID) AND COLUMN_KEY = 'PRI' LIMIT 1);
+  IF v_Table IS NULL THEN
+    SELECT CAST(0 AS INT) AS iCount;
+  ELSE
+    SET @CL_sql = CONCAT('SELECT CAST(COUNT(*) AS INT) AS iCount FROM ', v_Table, ' WHERE ', CL_fnKeyCol(p_MenuID), ' = ?'),
+        @CL_p = p_EntryID2;
+    PREPARE CL_st FROM @CL_sql; EXECUTE CL_st USING @CL_p; DEALLOCATE PREPARE CL_st;
+  END IF;
+END$$
+
+-- Renames the code in every table of the database that has the key column (catalogs and documents alike).
+CREATE PROCEDURE CL_spChangeKey_Run(IN p_UserID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_MRowID VARCHAR(25),
+  IN p_EntryID1 VARCHAR(30), IN p_EntryID2 VARCHAR(30), IN p_OutputName VARCHAR(50))
+BEGIN
+  DECLARE v_Done TINYINT DEFAULT 0;
+  DECLARE v_Tbl VARCHAR(64);
+  DECLARE cTbl CURSOR FOR
+    SELECT C.TABLE_NAME FROM information_schema.COLUMNS C JOIN information_schema.TABLES T
+      ON T.TABLE_SCHEMA = C.TABLE_SCHEMA AND T.TABLE_NAME = C.TABLE_NAME AND T.TABLE_TYPE = 'BASE TABLE'
+    WHERE C.TABLE_SCHEMA = DATABASE() AND C.COLUMN_NAME = CL_fnKeyCol(p_MenuID) AND C.TABLE_NAME NOT LIKE 'z%';
+  DECLARE CONTINUE HANDLER FOR NOT FOUND SET v_Done = 1;
+  SET @CL_p1 = p_EntryID2, @CL_p2 = p_EntryID1;
+  OPEN cTbl;
+  read_loop: LOOP
+    FETCH cTbl INTO v_Tbl;
+    IF v_Done THEN LEAVE read_loop; END IF;
+    SET @CL_sql = CONCAT('UPDATE IGNORE `', v_Tbl, '` SET ', CL_fnKeyCol(p_MenuID), ' = ? WHERE ', CL_fnKeyCol(p_MenuID), ' = ?');
+    PREPARE CL_st FROM @CL_sql; EXECUTE CL_st USING @CL_p1, @CL_p2; DEALLOCATE PREPARE CL_st;
+  END LOOP;
+  CLOSE cTbl;
+  UPDATE IGNORE CL_tblUserAllow SET EntryID = p_EntryID2 WHERE MenuID = UPPER(p_MenuID) AND EntryID = p_EntryID1;
 END$$
 
 -- ---- import from the import tables (issue 17 fills z<OutputName>_<sheet> from Excel, every column as text) ---------

@@ -203,7 +203,7 @@ Public Class CL_cmbObjectCate
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmObjectList
+            Dim frm As New CL_frmObjectCate
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -318,7 +318,7 @@ Public Class CL_cmbProvinceList
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmObjectList
+            Dim frm As New CL_frmProvinceList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -432,7 +432,7 @@ Public Class CL_cmbErrorList
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmObjectList
+            Dim frm As New CL_frmErrorList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -546,7 +546,7 @@ Public Class CL_cmbReasonList
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmObjectList
+            Dim frm As New CL_frmReasonList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then

@@ -152,10 +152,8 @@ Public Class CL_clsServFee
         Return ListData.Rows.Count
     End Function
 
-    ''' <summary>
-    ''' No report is defined for service fees, so printing does nothing.
-    ''' </summary>
     Public Sub ListPrint()
+        JS_ReportShow(New JS_ParaFR With {.ReportID = "CLF"})
     End Sub
 
 End Class

@@ -73,7 +73,7 @@ Public Class CL_cmbItemList
             ' Exits without a message when the user lacks run permission for this menu.
             If .IsRun = False Then Exit Sub
         End With
-        Dim frm As New CL_frmItemCate
+        Dim frm As New CL_frmItemList
         With frm
             .MenuAllow = mna
             If .ShowDialog = DialogResult.OK Then

@@ -68,7 +68,7 @@ Public Class CL_cmbPRList
             If .IsRun = False Then Exit Sub
         End With
 
-        Dim F As New CL_frmObjectList
+        Dim F As New CL_frmPRList
         With F
             .MenuAllow = MenuAllow
             If F.ShowDialog() = DialogResult.OK Then

@@ -70,7 +70,7 @@ Public Class CL_cmbServFee
             If .IsRun = False Then Exit Sub
         End With
 
-        Dim F As New CL_frmItemCate
+        Dim F As New CL_frmServFee
         With F
             .MenuAllow = MenuAllow
             If F.ShowDialog() = DialogResult.OK Then

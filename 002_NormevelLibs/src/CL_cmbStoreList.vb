@@ -74,7 +74,7 @@ Public Class CL_cmbStoreList
             ' Exits without a message when the user lacks run permission for this menu.
             If .IsRun = False Then Exit Sub
         End With
-        Dim frm As New CL_frmItemCate
+        Dim frm As New CL_frmStoreList
         With frm
             .MenuAllow = mna
             If .ShowDialog = DialogResult.OK Then

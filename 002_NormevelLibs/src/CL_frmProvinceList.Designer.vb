@@ -122,7 +122,7 @@ Partial Class CL_frmProvinceList
         Me.grbList.Name = "grbList"
         Me.grbList.Size = New System.Drawing.Size(804, 561)
         Me.grbList.TabIndex = 0
-        Me.grbList.Text = "DANH MỤC ĐỐI TƯỢNG"
+        Me.grbList.Text = "DANH MỤC TỈNH THÀNH"
         Me.grbList.Value = 0
         '
         'dgcList
@@ -322,7 +322,7 @@ Partial Class CL_frmProvinceList
         Me.Controls.Add(Me.DockPanel1)
         Me.Name = "CL_frmProvinceList"
         Me.Padding = New System.Windows.Forms.Padding(0)
-        Me.Text = "Danh mục Đối tượng"
+        Me.Text = "Danh mục Tỉnh thành"
         CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.DockPanel1.ResumeLayout(False)
         Me.DockPanel1_Container.ResumeLayout(False)
