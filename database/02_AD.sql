@@ -245,10 +245,17 @@ BEGIN
   SELECT ModuleID, ModuleName, iRow FROM AD_tblModuleList ORDER BY iRow, ModuleID;
 END$$
 
+-- The menu tree of the user signed in on this connection (AD_spUserList_Veri lists it online): the menus the user
+-- may run in some branch, and the parents of those; role 9, or a connection with no signed-in user, sees every menu.
 CREATE PROCEDURE AD_spMenuList_Get()
 BEGIN
-  SELECT MenuID, MenuName, Tooltips, ModuleID, ParentID, IsParent, iRow
-  FROM AD_tblMenuList ORDER BY ModuleID, iRow, MenuID;
+  DECLARE v_UserID VARCHAR(20) DEFAULT (SELECT UserID FROM AD_tblUserOnline WHERE ConnectionID = CONNECTION_ID());
+  SELECT M.MenuID, M.MenuName, M.Tooltips, M.ModuleID, M.ParentID, M.IsParent, M.iRow
+  FROM AD_tblMenuList M
+  WHERE v_UserID IS NULL OR EXISTS (SELECT 1 FROM AD_tblUserList U WHERE U.UserID = v_UserID AND U.UserRoles >= 9)
+     OR EXISTS (SELECT 1 FROM AD_tblMenuAllow A JOIN AD_tblMenuList C ON C.MenuID = A.MenuID
+                WHERE A.UserID = v_UserID AND A.IsRun = 1 AND (C.MenuID = M.MenuID OR (M.IsParent = 1 AND C.ParentID = M.MenuID)))
+  ORDER BY M.ModuleID, M.iRow, M.MenuID;
 END$$
 
 CREATE PROCEDURE AD_spMenuList_Edit(IN p_ModuleID VARCHAR(5))
@@ -320,7 +327,9 @@ END$$
 -- Branches where the user may run the menu.
 CREATE PROCEDURE AD_spBranchList_Allow(IN p_UserID VARCHAR(20), IN p_MenuID VARCHAR(10))
 BEGIN
-  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked
+  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked,
+         JS_fnBit((SELECT MAX(A.IsEdit) FROM AD_tblMenuAllow A WHERE A.UserID = p_UserID AND A.BranchID = B.BranchID
+                   AND (IFNULL(p_MenuID, '') = '' OR A.MenuID = p_MenuID))) AS IsEdit
   FROM AD_tblBranchList B
   WHERE B.IsLocked = 0
     AND EXISTS (SELECT 1 FROM AD_tblMenuAllow A
@@ -542,7 +551,7 @@ END$$
 CREATE PROCEDURE AD_spPeriodList_Get(IN p_iPeriodic INT)
 BEGIN
   SELECT PeriodID, PeriodName, Date1, Date2, iPeriodic
-  FROM AD_tblPeriodList WHERE iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;
+  FROM AD_tblPeriodList WHERE p_iPeriodic = 0 OR iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;  -- 0: every period (report pickers)
 END$$
 
 CREATE PROCEDURE AD_spSetup_Load(IN p_BranchID VARCHAR(5))
