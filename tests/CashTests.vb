@@ -79,6 +79,7 @@ Public Class CashTests
 
         ' Closed, the voucher can't be edited until it is reopened.
         CloseVoucher(f, True)
+        Assert.AreEqual(2, CInt(f.dgvList.GetFocusedDataRow()("iClosed")), "the list shows the voucher closed")
         f.JS_ActionBar1.btnEdit.PerformClick()
         Assert.AreEqual(1, f.iStatus, "a closed voucher is not edited")
         StringAssert.Contains("Đóng", f.JS_ActionBar1.lblMsg.Text)
@@ -158,6 +159,22 @@ Public Class CashTests
         StringAssert.Contains("Khách thu chi 1" & vbLf & "300.000" & vbLf & "0" & vbLf & "120.000" & vbLf & "180.000", sheet)
     End Sub
 
+    <Test> Public Sub BalancesCarryFromPeriodToPeriod()
+        Dim m0 = New Date(Today.Year, Today.Month, 1), m1 = m0.AddMonths(-1), m2 = m0.AddMonths(-2)
+        Exec("CALL CD_spDebt_Post('WR', 'CDTW1', 'CDTM1', 'WR-CDT-1', '" & m2.ToString("yyyy-MM-dd") & "', 'CN01', 'CDT01', 'CDTI1', 'SN-CDT-1', 300000, N'Phí sửa')")
+        Dim cashBefore = Report("CD_rptCashTrial", m0, "BranchID = 'CN01'")
+        ' Last month: in 200 000 (100 000 of it on the debt), out 50 000; this month: in 30 000 on the debt.
+        SaveVoucher("CR", "CDT01", m1.AddDays(3), ("CDTT", 100000D, ""), ("CDTT", 100000D, "CDTW1"))
+        SaveVoucher("CP", "CDT01", m1.AddDays(9), ("CDTC", 50000D, ""))
+        SaveVoucher("CR", "CDT01", m0, ("CDTT", 30000D, "CDTW1"))
+        Dim cash = Report("CD_rptCashTrial", m0, "BranchID = 'CN01'")
+        Assert.AreEqual({150000D, 30000D, 0D, 180000D}, {"AmountA", "AmountB", "AmountC", "AmountD"}.Select(Function(c) CDec(cash(c)) - CDec(If(cashBefore?(c), 0D))),
+                        "opening = earlier in - out; closing = opening + in - out")
+        Dim last = Report("CD_rptDebtTrial", m1, "ObjectID = 'CDT01'"), this = Report("CD_rptDebtTrial", m0, "ObjectID = 'CDT01'")
+        Assert.AreEqual({300000D, 0D, 100000D, 200000D}, {"DebtA", "DebtB", "DebtC", "DebtD"}.Select(Function(c) CDec(last(c))))
+        Assert.AreEqual({200000D, 0D, 30000D, 170000D}, {"DebtA", "DebtB", "DebtC", "DebtD"}.Select(Function(c) CDec(this(c))), "last month's closing opens this month")
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
     Private Shared Function Open(Of T As Form)(main As AD_frmMain, menuID As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menuID})
@@ -224,6 +241,22 @@ Public Class CashTests
             Next
         Next
         Return String.Join(vbLf, lines)
+    End Function
+
+    ''' <summary>The row of a report procedure (month of <paramref name="month"/>, every branch) matching the filter.</summary>
+    Private Shared Function Report(proc As String, month As Date, filter As String) As DataRow
+        With JS_Common.Js_Svr
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = proc
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", JS_Funs.JS_NewID())
+            .SqlParaAdd("@Date1", month)
+            .SqlParaAdd("@Date2", month.AddMonths(1).AddDays(-1))
+            If proc = "CD_rptDebtTrial" Then .SqlParaAdd("@ObjectID", "CDT0%")
+            .SqlParaAdd("@IsReturn", True)
+            .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+            Return .ReturnDataTable().Select(filter).FirstOrDefault
+        End With
     End Function
 
     Private Shared Function Sum(rows As DataRow(), col As String) As Decimal

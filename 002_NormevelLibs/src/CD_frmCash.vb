@@ -430,6 +430,10 @@ Public Class CD_frmCash
             Case Else
         End Select
     End Sub
+    Private Sub JS_EntryBar1_EntryStatusChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_EntryBar1.EntryStatusChanged
+        ' Closing or reopening refreshes the voucher's row, so the list shows its new iClosed.
+        List.ListEdit()
+    End Sub
     Private Sub CustomHeaderButtonClick2(ByVal sender As System.Object, ByVal e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabControl2.CustomHeaderButtonClick
         If CType(e.Button, DevExpress.XtraEditors.Controls.EditorButton).Tag.Equals("ADV") Then
             Dim frm As New AD_frmDefaultValue
