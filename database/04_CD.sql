@@ -3,9 +3,10 @@
 -- MariaDB SQL, loaded after 01_framework.sql, 02_AD.sql and 03_CL.sql: re-runnable.
 -- A voucher's number, date, branch, object, creator and closed flag live in the document registry AD_tblEntry
 -- (AD_spEntry_Reg); CD_tblCash keeps the rest of its header, CD_tblCashDetail its lines.
--- Debts: warranty documents post what a customer owes per warranty line (WRowID) with CD_spDebt_Post (positive:
--- the customer owes, settled by a receipt; negative: the shop owes, settled by a payment). Cash lines that carry
--- the WRowID settle it. Balance of a line = its posted amount - receipts + payments.
+-- Debts: what is owed per warranty line (WRowID) is posted in CD_tblDebt (positive: the customer owes, settled by a
+-- receipt; negative: the shop owes, settled by a payment). The warranty returns (WT: service fee - refund per line)
+-- are taken over by CD_spDebtSyn before every debt query; other documents post with CD_spDebt_Post. Cash lines
+-- that carry the WRowID settle it. Balance of a line = its posted amount - receipts + payments.
 
 -- ---------------------------------------------------------------------------------------------------------------
 -- Tables
@@ -91,6 +92,7 @@ WHERE V.WRowID <> '';
 -- Procedures
 -- ---------------------------------------------------------------------------------------------------------------
 DROP PROCEDURE IF EXISTS CD_spDebt_Post;
+DROP PROCEDURE IF EXISTS CD_spDebtSyn;
 DROP PROCEDURE IF EXISTS CD_spCash_Find;
 DROP PROCEDURE IF EXISTS CD_spCash_Save;
 DROP PROCEDURE IF EXISTS CD_spCash_Del;
@@ -127,6 +129,25 @@ BEGIN
             IFNULL(p_BranchID, ''), IFNULL(p_ObjectID, ''), IFNULL(p_ItemID, ''), IFNULL(p_SeriNo, ''), p_Amount,
             IFNULL(p_Remark, ''));
   END IF;
+END$$
+
+-- Takes over the lines of the warranty returns (06_WM.sql) that leave a fee to collect or a refund to pay.
+CREATE PROCEDURE CD_spDebtSyn()
+BEGIN
+  DELETE D FROM CD_tblDebt D
+  WHERE D.TransID = 'WT' AND NOT EXISTS (SELECT 1 FROM WM_tblReturnItem RI
+                                         WHERE RI.MRowID = D.MRowID AND RI.WRowID = D.WRowID AND RI.ServiceAmt <> RI.ReturnAmt);
+  INSERT INTO CD_tblDebt (TransID, WRowID, MRowID, EntryID, EntryDate, BranchID, ObjectID, ItemID, SeriNo, Amount, Remark)
+  SELECT 'WT', RI.WRowID, R.MRowID, IFNULL(E.EntryID, R.EntryID), IFNULL(E.EntryDate, R.EntryDate), R.BranchID, R.ObjectID,
+         RI.ItemID, IFNULL(W.SeriNo, ''), RI.ServiceAmt - RI.ReturnAmt, RI.Remark
+  FROM WM_tblReturnItem RI
+  JOIN WM_tblReturn R ON R.MRowID = RI.MRowID
+  LEFT JOIN AD_tblEntry E ON E.MRowID = R.MRowID
+  LEFT JOIN WM_tblWarranty W ON W.WRowID = RI.WRowID
+  WHERE RI.ServiceAmt <> RI.ReturnAmt
+  ON DUPLICATE KEY UPDATE MRowID = VALUES(MRowID), EntryID = VALUES(EntryID), EntryDate = VALUES(EntryDate),
+    BranchID = VALUES(BranchID), ObjectID = VALUES(ObjectID), ItemID = VALUES(ItemID), SeriNo = VALUES(SeriNo),
+    Amount = VALUES(Amount), Remark = VALUES(Remark);
 END$$
 
 -- ---- vouchers ------------------------------------------------------------------------------------------------------
@@ -208,6 +229,7 @@ END$$
 CREATE PROCEDURE CD_spDebtOpen(IN p_TransID VARCHAR(5), IN p_BranchID VARCHAR(5), IN p_ObjectID VARCHAR(20),
   IN p_EntryID VARCHAR(30))
 BEGIN
+  CALL CD_spDebtSyn();
   CREATE OR REPLACE TEMPORARY TABLE CD_tmpDebt AS
   SELECT D.WRowID, D.EntryID AS WRID, D.EntryDate, D.BranchID, D.ObjectID, D.ItemID, IFNULL(I.ItemName, '') AS ItemName,
          D.SeriNo, ABS(D.Amount) AS DebtAmt, ABS(D.Amount - M.Bal) AS PaidAmt, ABS(M.Bal) AS BalAmt, D.Remark
@@ -229,6 +251,7 @@ END$$
 -- Lines for the debts picked into CZ_tblItemTmp under the session, each for its open balance.
 CREATE PROCEDURE CD_spCashDetail_Debt(IN p_SessionID VARCHAR(25))
 BEGIN
+  CALL CD_spDebtSyn();
   SELECT '' AS RowID, D.WRowID, ABS(M.Bal) AS Amount, '' AS PRID, '' AS PRName,
          LEFT(CONCAT(D.EntryID, ' ', D.ItemID, ' ', D.SeriNo), 150) AS Remark, 0 AS iRow, D.EntryID AS WRID
   FROM (SELECT DISTINCT WRowID FROM CZ_tblItemTmp WHERE SessionID = p_SessionID) T
@@ -362,6 +385,7 @@ END$$
 CREATE PROCEDURE CD_rptDebtTrial(IN p_SessionID VARCHAR(25), IN p_Date1 DATETIME(3), IN p_Date2 DATETIME(3),
   IN p_ObjectID VARCHAR(30), IN p_IsReturn TINYINT, IN p_OutputName VARCHAR(50))
 BEGIN
+  CALL CD_spDebtSyn();
   CREATE OR REPLACE TEMPORARY TABLE CD_tmpOut AS
   SELECT ROW_NUMBER() OVER (ORDER BY X.ObjectID) AS iRowID, X.ObjectID, IFNULL(O.ObjectName, '') AS ObjectName,
          X.DebtA, X.DebtB, X.DebtC, X.DebtA + X.DebtB - X.DebtC AS DebtD
@@ -381,6 +405,7 @@ END$$
 CREATE PROCEDURE CD_rptDebtList(IN p_SessionID VARCHAR(25), IN p_Date2 DATETIME(3), IN p_ObjectID VARCHAR(30),
   IN p_CateID VARCHAR(30), IN p_ItemID VARCHAR(30), IN p_IsReturn TINYINT, IN p_OutputName VARCHAR(50))
 BEGIN
+  CALL CD_spDebtSyn();
   CREATE OR REPLACE TEMPORARY TABLE CD_tmpOut AS
   SELECT ROW_NUMBER() OVER (ORDER BY D.ObjectID, D.EntryDate, D.EntryID, D.SeriNo) AS iRowID, D.ObjectID,
          IFNULL(O.ObjectName, '') AS ObjectName, D.BranchID, D.EntryID, D.EntryDate, D.ItemID,
@@ -402,6 +427,7 @@ END$$
 CREATE PROCEDURE CD_rptDebtLedger(IN p_SessionID VARCHAR(25), IN p_Date1 DATETIME(3), IN p_Date2 DATETIME(3),
   IN p_ObjectID VARCHAR(30), IN p_IsReturn TINYINT, IN p_OutputName VARCHAR(50))
 BEGIN
+  CALL CD_spDebtSyn();
   CREATE OR REPLACE TEMPORARY TABLE CD_tmpOut AS
   SELECT ROW_NUMBER() OVER (ORDER BY X.ObjectID, X.iKind, X.EntryDate, X.EntryID) AS iRowID, X.ObjectID,
          IFNULL(O.ObjectName, '') AS ObjectName, X.EntryDate, X.EntryID, X.TransID, X.Remark, X.Debit, X.Credit,

@@ -21,7 +21,7 @@ Public Class CashTests
              "('CDTT', N'Thu phí sửa chữa', 'T', 0, NOW(3)), ('CDTC', N'Chi hoàn tiền', 'C', 0, NOW(3))")
         ' What a warranty document posts: CDT01 owes 300 000 on line CDTW1, the shop owes CDT02 80 000 on CDTW2.
         Exec("CALL CD_spDebt_Post('WR', 'CDTW1', 'CDTM1', 'WR-CDT-1', CURDATE() - INTERVAL 40 DAY, 'CN01', 'CDT01', 'CDTI1', 'SN-CDT-1', 300000, N'Phí sửa')")
-        Exec("CALL CD_spDebt_Post('WT', 'CDTW2', 'CDTM2', 'WT-CDT-2', CURDATE(), 'CN01', 'CDT02', 'CDTI1', 'SN-CDT-2', -80000, N'Hoàn tiền')")
+        Exec("CALL CD_spDebt_Post('WR', 'CDTW2', 'CDTM2', 'WR-CDT-2', CURDATE(), 'CN01', 'CDT02', 'CDTI1', 'SN-CDT-2', -80000, N'Hoàn tiền')")
     End Sub
 
     <TearDown> Public Sub CloseForms()
@@ -175,6 +175,37 @@ Public Class CashTests
         Assert.AreEqual({200000D, 0D, 30000D, 170000D}, {"DebtA", "DebtB", "DebtC", "DebtD"}.Select(Function(c) CDec(this(c))), "last month's closing opens this month")
     End Sub
 
+    <Test> Public Sub ScanBoxTakesTheFeeOfAReturn()
+        ' A warranty return WT-CDT-9 of CDT01 leaves a 250 000 service fee on its line CDTW9.
+        Dim rows = {"WM_tblReceipt WHERE MRowID = 'CDTR9'", "WM_tblWarranty WHERE WRowID = 'CDTW9'", "WM_tblReturn WHERE MRowID = 'CDTT9'",
+                    "WM_tblReturnItem WHERE MRowID = 'CDTT9'", "AD_tblEntry WHERE MRowID = 'CDTT9'"}
+        For Each r In rows : Exec("DELETE FROM " & r) : Next
+        Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, Contact, Mobile, Memo1, CreatedDate) " &
+             "VALUES ('CDTR9', 'WR-CDT-9', NOW(3), 'CDT01', 'CN01', N'Chị Hoa', '0909', N'Máy in', NOW(3))")
+        Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriNo, CreatedDate) VALUES ('CDTW9', 'CDTR9', 'CDTI1', 'SN-CDT-9', NOW(3))")
+        Exec("INSERT INTO WM_tblReturn (MRowID, EntryID, EntryDate, WRMRowID, ObjectID, BranchID, Memo1, CreatedDate) " &
+             "VALUES ('CDTT9', 'WT-CDT-9', NOW(3), 'CDTR9', 'CDT01', 'CN01', N'Trả máy', NOW(3))")
+        Exec("INSERT INTO WM_tblReturnItem (RowID, MRowID, WRowID, ItemID, ItemQty, ServiceAmt) VALUES ('CDTI9', 'CDTT9', 'CDTW9', 'CDTI1', 1, 250000)")
+        Exec("CALL AD_spEntry_Reg('WT', 'CDTT9', 'CN01', 'WT-CDT-9', NOW(3), 'CDT01', 'ADMIN', '', '')")
+        Try
+            Dim main = AppSession.OpenMain()
+            Dim f = Open(Of CD_frmCash)(main, "CR")
+            f.JS_ActionBar1.btnAdd.PerformClick()
+            f.txtEntryScan.Text = "WT-CDT-9"
+            AppSession.CallPrivate(f, "txtEntryScan_KeyDown", f.txtEntryScan, New KeyEventArgs(Keys.Enter))
+            Assert.AreEqual({"CDT01", "Chị Hoa", "Trả máy", "WT-CDT-9"}, {f.cmbObjectID.Text, f.txtContact.Text, f.txtMemo1.Text, f.txtMemo2.Text})
+            Dim line = Detail(f).Rows.Cast(Of DataRow).Single
+            Assert.AreEqual({"CDTW9", "WT-CDT-9"}, {line("WRowID"), line("WRID")})
+            Assert.AreEqual(250000D, CDec(line("Amount")))
+            f.dgvDetail.SetRowCellValue(0, "PRID", "CDTT")
+            f.JS_ActionBar1.btnSave.PerformClick()
+            Assert.AreEqual(1, f.iStatus)
+            Assert.IsNull(Report("CD_rptDebtList", Today, "Serial = 'SN-CDT-9'"), "the fee is paid")
+        Finally
+            For Each r In rows : Exec("DELETE FROM " & r) : Next
+        End Try
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
     Private Shared Function Open(Of T As Form)(main As AD_frmMain, menuID As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menuID})
@@ -250,9 +281,10 @@ Public Class CashTests
             .SqlText = proc
             .SqlParaClear()
             .SqlParaAdd("@SessionID", JS_Funs.JS_NewID())
-            .SqlParaAdd("@Date1", month)
+            If proc <> "CD_rptDebtList" Then .SqlParaAdd("@Date1", month)
             .SqlParaAdd("@Date2", month.AddMonths(1).AddDays(-1))
-            If proc = "CD_rptDebtTrial" Then .SqlParaAdd("@ObjectID", "CDT0%")
+            If proc <> "CD_rptCashTrial" Then .SqlParaAdd("@ObjectID", "CDT0%")
+            If proc = "CD_rptDebtList" Then .SqlParaAdd("@CateID", "%") : .SqlParaAdd("@ItemID", "%")
             .SqlParaAdd("@IsReturn", True)
             .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
             Return .ReturnDataTable().Select(filter).FirstOrDefault
