@@ -2,7 +2,7 @@ Imports Normevel.Libs
 
 ' Cash and debts behind the login: receipts CR and payments CP on CD_frmCash (numbering, lines, debt picker, close
 ' and reopen, history, print), and the reports CD11-CD14, CD51-CD53 with the balances their procedures compute.
-' Test rows: customers CDT01/CDT02, reasons CDTT (receipt)/CDTC (payment), debts on warranty lines CDTW*; every
+' Test rows: customers CDT01/CDT02, reasons CDTTHU1 (receipt)/CDTCHI1 (payment), debts on warranty lines CDTW*; every
 ' test starts by removing the vouchers and debts of those customers.
 <TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class CashTests
@@ -18,7 +18,7 @@ Public Class CashTests
         Exec("REPLACE INTO CL_tblObjectList (ObjectID, ObjectName, Addr, Mobile, IsCustomer, IsLocked, CreatedDate) VALUES " &
              "('CDT01', N'Khách thu chi 1', N'1 Lê Lợi', '0901', 1, 0, NOW(3)), ('CDT02', N'Khách thu chi 2', N'2 Lê Lợi', '0902', 1, 0, NOW(3))")
         Exec("REPLACE INTO CL_tblPRList (PRID, PRName, KindID, IsLocked, CreatedDate) VALUES " &
-             "('CDTT', N'Thu phí sửa chữa', 'T', 0, NOW(3)), ('CDTC', N'Chi hoàn tiền', 'C', 0, NOW(3))")
+             "('CDTTHU1', N'Thu phí sửa chữa', 'T', 0, NOW(3)), ('CDTCHI1', N'Chi hoàn tiền', 'C', 0, NOW(3))")
         ' What a warranty document posts: CDT01 owes 300 000 on line CDTW1, the shop owes CDT02 80 000 on CDTW2.
         Exec("CALL CD_spDebt_Post('WR', 'CDTW1', 'CDTM1', 'WR-CDT-1', CURDATE() - INTERVAL 40 DAY, 'CN01', 'CDT01', 'CDTI1', 'SN-CDT-1', 300000, N'Phí sửa')")
         Exec("CALL CD_spDebt_Post('WR', 'CDTW2', 'CDTM2', 'WR-CDT-2', CURDATE(), 'CN01', 'CDT02', 'CDTI1', 'SN-CDT-2', -80000, N'Hoàn tiền')")
@@ -37,7 +37,7 @@ Public Class CashTests
         Dim main = AppSession.OpenMain()
         Dim f = Open(Of CD_frmCash)(main, "CR")
         ' A voucher with no object is refused with the field's error.
-        AddVoucher(f, "", "Anh Nam", "Thu tiền sửa", {("CDTT", 100000D)})
+        AddVoucher(f, "", "Anh Nam", "Thu tiền sửa", {("CDTTHU1", 100000D)})
         Assert.AreEqual(2, f.iStatus, "the voucher stays in adding")
         Assert.IsNotEmpty(JS_Common.JS_ErrorPro.GetError(f.cmbObjectID))
         f.cmbObjectID.Text = "CDT01"
@@ -64,12 +64,13 @@ Public Class CashTests
         Assert.AreEqual(1, lines.Rows.Count)
         Assert.AreEqual(300000D, CDec(lines.Rows(0)("Amount")))
         Assert.AreEqual("CDTW1", lines.Rows(0)("WRowID"))
-        f.dgvDetail.SetRowCellValue(0, "PRID", "CDTT")
+        f.dgvDetail.SetRowCellValue(0, "PRID", "CDTTHU1")
         Assert.AreEqual("Thu phí sửa chữa", lines.Rows(0)("PRName"))
         f.dgvDetail.SetRowCellValue(0, "Amount", 120000D)
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreNotEqual(first, f.txtEntryID.Text)
+        Assert.AreEqual("CDTTHU1", Detail(f).Rows(0)("PRID"), "a reason code of 7 characters is saved whole")
         Dim slip = PageText(Preview(main, Sub() f.JS_ActionBar1.btnPrint.PerformClick()))
         StringAssert.Contains("PHIẾU THU", slip)
         StringAssert.Contains("Số: " & f.txtEntryID.Text, slip)
@@ -110,13 +111,13 @@ Public Class CashTests
         Assert.AreEqual("PHIẾU CHI", f.grbList.Text)
         ' Last month's payment is numbered in last month's series.
         Dim lastMonth = Today.AddMonths(-1)
-        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTC", 80000D)}, lastMonth)
+        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTCHI1", 80000D)}, lastMonth)
         Dim first = f.txtEntryID.Text
         StringAssert.StartsWith("PC01" & lastMonth.ToString("yyMM"), first)
         ' A number that is taken meanwhile is replaced by the next free one on save.
         AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {}, lastMonth)
         f.txtEntryID.Text = first
-        AddLine(f, "CDTC", 20000D)
+        AddLine(f, "CDTCHI1", 20000D)
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreEqual(first.Substring(0, 8) & (CInt(first.Substring(8)) + 1).ToString("0000"), f.txtEntryID.Text)
@@ -125,10 +126,10 @@ Public Class CashTests
     <Test> Public Sub ReportScreensShowTheVouchers()
         Dim main = AppSession.OpenMain()
         ' Two receipts and one payment this month for two customers; one receipt line settles part of CDT01's debt.
-        SaveVoucher("CR", "CDT01", Today, ("CDTT", 100000D, ""))
-        SaveVoucher("CR", "CDT01", Today, ("CDTT", 120000D, "CDTW1"), ("CDTT", 30000D, ""))
-        SaveVoucher("CR", "CDT02", Today, ("CDTT", 50000D, ""))
-        SaveVoucher("CP", "CDT02", Today, ("CDTC", 80000D, "CDTW2"))
+        SaveVoucher("CR", "CDT01", Today, ("CDTTHU1", 100000D, ""))
+        SaveVoucher("CR", "CDT01", Today, ("CDTTHU1", 120000D, "CDTW1"), ("CDTTHU1", 30000D, ""))
+        SaveVoucher("CR", "CDT02", Today, ("CDTTHU1", 50000D, ""))
+        SaveVoucher("CP", "CDT02", Today, ("CDTCHI1", 80000D, "CDTW2"))
         Dim grids As New Dictionary(Of String, DataTable)
         For Each id In {"CD11", "CD12", "CD13", "CD14", "CD51", "CD52", "CD53"}
             JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = id})
@@ -157,6 +158,13 @@ Public Class CashTests
         Dim sheet = PageText(Preview(main, Sub() AppSession.CallPrivate(trial, "Print", CByte(1))))
         StringAssert.Contains("CÂN ĐỐI CÔNG NỢ", sheet)
         StringAssert.Contains("Khách thu chi 1" & vbLf & "300.000" & vbLf & "0" & vbLf & "120.000" & vbLf & "180.000", sheet)
+        ' Its pivot reads the work table the procedure wrote.
+        Dim pivot = IO.Path.Combine(Environment.CurrentDirectory, "CD_rptDebtTrial.xlsx")
+        If IO.File.Exists(pivot) Then IO.File.Delete(pivot)
+        AppSession.CallPrivate(trial, "Print", CByte(3))
+        Using wb As New ClosedXML.Excel.XLWorkbook(pivot)
+            Assert.IsTrue(wb.Worksheet("Data").CellsUsed().Any(Function(c) c.GetString() = "CDT01"))
+        End Using
     End Sub
 
     <Test> Public Sub BalancesCarryFromPeriodToPeriod()
@@ -164,9 +172,9 @@ Public Class CashTests
         Exec("CALL CD_spDebt_Post('WR', 'CDTW1', 'CDTM1', 'WR-CDT-1', '" & m2.ToString("yyyy-MM-dd") & "', 'CN01', 'CDT01', 'CDTI1', 'SN-CDT-1', 300000, N'Phí sửa')")
         Dim cashBefore = Report("CD_rptCashTrial", m0, "BranchID = 'CN01'")
         ' Last month: in 200 000 (100 000 of it on the debt), out 50 000; this month: in 30 000 on the debt.
-        SaveVoucher("CR", "CDT01", m1.AddDays(3), ("CDTT", 100000D, ""), ("CDTT", 100000D, "CDTW1"))
-        SaveVoucher("CP", "CDT01", m1.AddDays(9), ("CDTC", 50000D, ""))
-        SaveVoucher("CR", "CDT01", m0, ("CDTT", 30000D, "CDTW1"))
+        SaveVoucher("CR", "CDT01", m1.AddDays(3), ("CDTTHU1", 100000D, ""), ("CDTTHU1", 100000D, "CDTW1"))
+        SaveVoucher("CP", "CDT01", m1.AddDays(9), ("CDTCHI1", 50000D, ""))
+        SaveVoucher("CR", "CDT01", m0, ("CDTTHU1", 30000D, "CDTW1"))
         Dim cash = Report("CD_rptCashTrial", m0, "BranchID = 'CN01'")
         Assert.AreEqual({150000D, 30000D, 0D, 180000D}, {"AmountA", "AmountB", "AmountC", "AmountD"}.Select(Function(c) CDec(cash(c)) - CDec(If(cashBefore?(c), 0D))),
                         "opening = earlier in - out; closing = opening + in - out")
@@ -177,16 +185,16 @@ Public Class CashTests
 
     <Test> Public Sub ScanBoxTakesTheFeeOfAReturn()
         ' A warranty return WT-CDT-9 of CDT01 leaves a 250 000 service fee on its line CDTW9.
-        Dim rows = {"WM_tblReceipt WHERE MRowID = 'CDTR9'", "WM_tblWarranty WHERE WRowID = 'CDTW9'", "WM_tblReturn WHERE MRowID = 'CDTT9'",
-                    "WM_tblReturnItem WHERE MRowID = 'CDTT9'", "AD_tblEntry WHERE MRowID = 'CDTT9'"}
+        Dim rows = {"WM_tblReceipt WHERE MRowID = 'CDTR9'", "WM_tblWarranty WHERE WRowID = 'CDTW9'", "WM_tblReturn WHERE MRowID = 'CDTTHU19'",
+                    "WM_tblReturnItem WHERE MRowID = 'CDTTHU19'", "AD_tblEntry WHERE MRowID = 'CDTTHU19'"}
         For Each r In rows : Exec("DELETE FROM " & r) : Next
         Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, Contact, Mobile, Memo1, CreatedDate) " &
              "VALUES ('CDTR9', 'WR-CDT-9', NOW(3), 'CDT01', 'CN01', N'Chị Hoa', '0909', N'Máy in', NOW(3))")
         Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriNo, CreatedDate) VALUES ('CDTW9', 'CDTR9', 'CDTI1', 'SN-CDT-9', NOW(3))")
         Exec("INSERT INTO WM_tblReturn (MRowID, EntryID, EntryDate, WRMRowID, ObjectID, BranchID, Memo1, CreatedDate) " &
-             "VALUES ('CDTT9', 'WT-CDT-9', NOW(3), 'CDTR9', 'CDT01', 'CN01', N'Trả máy', NOW(3))")
-        Exec("INSERT INTO WM_tblReturnItem (RowID, MRowID, WRowID, ItemID, ItemQty, ServiceAmt) VALUES ('CDTI9', 'CDTT9', 'CDTW9', 'CDTI1', 1, 250000)")
-        Exec("CALL AD_spEntry_Reg('WT', 'CDTT9', 'CN01', 'WT-CDT-9', NOW(3), 'CDT01', 'ADMIN', '', '')")
+             "VALUES ('CDTTHU19', 'WT-CDT-9', NOW(3), 'CDTR9', 'CDT01', 'CN01', N'Trả máy', NOW(3))")
+        Exec("INSERT INTO WM_tblReturnItem (RowID, MRowID, WRowID, ItemID, ItemQty, ServiceAmt) VALUES ('CDTI9', 'CDTTHU19', 'CDTW9', 'CDTI1', 1, 250000)")
+        Exec("CALL AD_spEntry_Reg('WT', 'CDTTHU19', 'CN01', 'WT-CDT-9', NOW(3), 'CDT01', 'ADMIN', '', '')")
         Try
             Dim main = AppSession.OpenMain()
             Dim f = Open(Of CD_frmCash)(main, "CR")
@@ -197,7 +205,7 @@ Public Class CashTests
             Dim line = Detail(f).Rows.Cast(Of DataRow).Single
             Assert.AreEqual({"CDTW9", "WT-CDT-9"}, {line("WRowID"), line("WRID")})
             Assert.AreEqual(250000D, CDec(line("Amount")))
-            f.dgvDetail.SetRowCellValue(0, "PRID", "CDTT")
+            f.dgvDetail.SetRowCellValue(0, "PRID", "CDTTHU1")
             f.JS_ActionBar1.btnSave.PerformClick()
             Assert.AreEqual(1, f.iStatus)
             Assert.IsNull(Report("CD_rptDebtList", Today, "Serial = 'SN-CDT-9'"), "the fee is paid")

@@ -312,7 +312,7 @@ Public Class CD_clsCash
             .SqlParaAdd("@RowID", SqlDbType.VarChar, 15, "RowID")
             .SqlParaAdd("@WRowID", SqlDbType.VarChar, 15, "WRowID")
             .SqlParaAdd("@Amount", SqlDbType.Decimal, 18, "Amount")
-            .SqlParaAdd("@PRID", SqlDbType.VarChar, 5, "PRID")
+            .SqlParaAdd("@PRID", SqlDbType.VarChar, 10, "PRID")
             .SqlParaAdd("@Remark", SqlDbType.NVarChar, 150, "Remark")
             .SqlParaAdd("@iRow", SqlDbType.Int, 18, "iRow")
             Return .TableSave(DetailData)
