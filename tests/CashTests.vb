@@ -109,8 +109,8 @@ Public Class CashTests
         Dim main = AppSession.OpenMain()
         Dim f = Open(Of CD_frmCash)(main, "CP")
         Assert.AreEqual("PHIẾU CHI", f.grbList.Text)
-        ' Last month's payment is numbered in last month's series.
-        Dim lastMonth = Today.AddMonths(-1)
+        ' A payment of another month is numbered in that month's series.
+        Dim lastMonth = If(Today.Month = 1, Today.AddMonths(1), Today.AddMonths(-1))   ' the open periods are this year's
         AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTCHI1", 80000D)}, lastMonth)
         Dim first = f.txtEntryID.Text
         StringAssert.StartsWith("PC01" & lastMonth.ToString("yyMM"), first)
