@@ -49,17 +49,20 @@ Public Class CashTests
 
         ' The second receipt takes a line from the open debt of CDT01 through the debt picker.
         AddVoucher(f, "CDT01", "Anh Nam", "Thu nợ bảo hành", {})
-        Dim picked As Integer = 0
+        Dim picked As Integer = 0, refusal As String = ""
         AppSession.Answer(Function(d)
                               If Not TypeOf d Is CD_frmDebtBal Then Return False
                               Dim bal = CType(d, CD_frmDebtBal)
                               picked = bal.dgvList.RowCount
+                              bal.JS_PrintBar1.btnPrint.PerformClick()
+                              refusal = bal.JS_PrintBar1.Msg
                               bal.dgvList.CheckSelection.SelectRow(bal.dgvList.GetDataRow(0), True)
                               bal.JS_PrintBar1.btnPrint.PerformClick()
                               Return True
                           End Function)
         f.btnDebtBal.PerformClick()
         Assert.AreEqual(1, picked, "the picker lists the one open debt of CDT01")
+        Assert.AreEqual("Anh/Chị phải chọn ít nhất 1 dòng.", refusal, "choosing nothing is refused")
         Dim lines = Detail(f)
         Assert.AreEqual(1, lines.Rows.Count)
         Assert.AreEqual(300000D, CDec(lines.Rows(0)("Amount")))
@@ -84,6 +87,8 @@ Public Class CashTests
         f.JS_ActionBar1.btnEdit.PerformClick()
         Assert.AreEqual(1, f.iStatus, "a closed voucher is not edited")
         StringAssert.Contains("Đóng", f.JS_ActionBar1.lblMsg.Text)
+        f.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(1, CInt(Scalar("SELECT COUNT(*) FROM AD_tblEntry WHERE EntryID = '" & f.txtEntryID.Text & "'")), "nor deleted")
         CloseVoucher(f, False)
         f.JS_ActionBar1.btnEdit.PerformClick()
         Assert.AreEqual(3, f.iStatus, "reopened, it is edited")
@@ -121,6 +126,13 @@ Public Class CashTests
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreEqual(first.Substring(0, 8) & (CInt(first.Substring(8)) + 1).ToString("0000"), f.txtEntryID.Text)
+        ' A date outside the open periods is refused; Undo drops the unsaved voucher.
+        Dim count = f.dgvList.RowCount
+        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTCHI1", 10000D)}, Today.AddYears(2))
+        Assert.AreEqual(2, f.iStatus)
+        StringAssert.StartsWith("Khoảng thời gian làm việc", f.JS_ActionBar1.lblMsg.Text)
+        f.JS_ActionBar1.btnUndo.PerformClick()
+        Assert.AreEqual({1, count}, {f.iStatus, f.dgvList.RowCount})
     End Sub
 
     <Test> Public Sub ReportScreensShowTheVouchers()
