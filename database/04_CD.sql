@@ -298,7 +298,7 @@ BEGIN
   LEFT JOIN CL_tblPRList P ON P.PRID = V.PRID
   WHERE V.MRowID = p_MRowID;
   CALL CD_spOutput(p_OutputName, 'CD_tmpCash', 0);
-  DELETE FROM CD_tmpOut WHERE 0 = 1;
+  DELETE FROM CD_tmpOut WHERE 0 = 1;  -- ends on a row count (0): ExecNonQuery reports success
 END$$
 
 -- CD11: per branch, cash at the start (receipts - payments before Date1), in, out, and at the end.
