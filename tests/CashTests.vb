@@ -126,6 +126,19 @@ Public Class CashTests
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreEqual(first.Substring(0, 8) & (CInt(first.Substring(8)) + 1).ToString("0000"), f.txtEntryID.Text)
+        ' Renumbered (btnAutoID on a saved voucher), it is found under its new number.
+        AppSession.Answer(Function(d)
+                              If Not TypeOf d Is AD_frmChangeKey Then Return False
+                              CType(d, AD_frmChangeKey).txtEntryID2.Text = "PC-CDT-NEW"
+                              CType(d, AD_frmChangeKey).JS_ActionBar1.btnSave.PerformClick()
+                              Return True
+                          End Function)
+        Assert.IsTrue(f.btnAutoID.Enabled, "the branch allows renumbering")
+        f.btnAutoID.PerformClick()
+        Assert.AreEqual("PC-CDT-NEW", f.txtEntryID.Text)
+        Dim found As New CD_clsCash With {.TransID = "CP"}
+        found.ListLoad(" WHERE (G.EntryID='PC-CDT-NEW')")
+        Assert.AreEqual(1, found.ListCount, "the list reads the new number")
         ' A date outside the open periods is refused; Undo drops the unsaved voucher.
         Dim count = f.dgvList.RowCount
         AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTCHI1", 10000D)}, Today.AddYears(2))
