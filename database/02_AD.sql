@@ -607,10 +607,17 @@ BEGIN
 END$$
 
 -- A document by number. Module files may replace this with a version that returns their header columns.
+-- A transaction's module may add its header columns: <ModuleID>_spEntry_Get(p_EntryID, p_TransID) when it exists.
 CREATE PROCEDURE AD_spEntry_Get(IN p_EntryID VARCHAR(30), IN p_TransID VARCHAR(5))
 BEGIN
+  DECLARE v_Hook VARCHAR(64) DEFAULT CONCAT(IFNULL((SELECT ModuleID FROM AD_tblTransList WHERE TransID = p_TransID), ''), '_spEntry_Get');
+  IF EXISTS (SELECT 1 FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA = DATABASE() AND ROUTINE_NAME = v_Hook) THEN
+    SET @AD_sql = CONCAT('CALL ', v_Hook, '(?, ?)'), @AD_p1 = p_EntryID, @AD_p2 = p_TransID;
+    PREPARE AD_st FROM @AD_sql; EXECUTE AD_st USING @AD_p1, @AD_p2; DEALLOCATE PREPARE AD_st;
+  ELSE
   SELECT MRowID, TransID, EntryID, EntryDate, BranchID, ObjectID, CreatorID, CreatedDate, iClosed, iLocked
   FROM AD_tblEntry WHERE EntryID = TRIM(p_EntryID) AND (IFNULL(p_TransID, '') = '' OR TransID = p_TransID);
+  END IF;
 END$$
 
 -- iCount > 0: the new code / number exists already. Codes of other modules' catalogs (CLS, CLI, ...) go to the

@@ -67,6 +67,7 @@ WHERE M.DebtCode IN ('D1', 'D2') AND M.DebtorID <> '' AND E.TransID IN ('IE', 'M
 
 DROP FUNCTION IF EXISTS IM_fnNewID;
 DROP FUNCTION IF EXISTS IM_fnLike;
+DROP PROCEDURE IF EXISTS IM_spEntry_Get;
 DROP PROCEDURE IF EXISTS IM_spItem_Find;
 DROP PROCEDURE IF EXISTS IM_spItem_Save;
 DROP PROCEDURE IF EXISTS IM_spItem_Del;
@@ -117,6 +118,15 @@ BEGIN
     'LEFT JOIN CL_tblStoreList S2 ON S2.StoreID = M.StoreID2 LEFT JOIN AD_tblUserList U ON U.UserID = M.DebtorID) G ',
     IFNULL(p_Where, ''), ' ORDER BY G.EntryDate, G.EntryID');
   PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
+END$$
+
+-- AD_spEntry_Get of the IM transactions: the header with its stores, owners and memos (MI takes in an MO by it).
+CREATE PROCEDURE IM_spEntry_Get(IN p_EntryID VARCHAR(30), IN p_TransID VARCHAR(5))
+BEGIN
+  SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.BranchID, E.ObjectID, E.CreatorID, E.CreatedDate, E.iClosed,
+         E.iLocked, M.StoreID1, M.StoreID2, M.OwnerID1, M.OwnerID2, M.DebtCode, M.DebtorID, M.Memo1, M.Memo2
+  FROM AD_tblEntry E JOIN IM_tblItem M ON M.MRowID = E.MRowID
+  WHERE E.EntryID = TRIM(p_EntryID) AND E.TransID = p_TransID;
 END$$
 
 -- Adds (iSave 2, new MRowID) or edits the header, then replaces the voucher's lines with those staged under

@@ -35,8 +35,8 @@ Public Class InventoryTests
         ii.cmbObjectID.EditValue = "IMTO"
         ii.cmbStoreID.EditValue = "IMK1"
         AddLine(ii, "IMTA", "", 3)
-        AddLine(ii, "IMTB", "IMTB-1", 1)
-        AddLine(ii, "IMTB", "IMTB-2", 1)
+        Scan(ii, "IMTB-1")
+        Scan(ii, "IMTB-2")
         Save(ii)
         Assert.That(ii.txtEntryID.Text, Does.StartWith("II01" & Date.Today.ToString("yyMM")), "numbered by AD_tblTransList")
 
@@ -172,6 +172,107 @@ Public Class InventoryTests
         Assert.AreEqual("1 4", lines())
     End Sub
 
+    ' The pickers: an issue takes its lines from the stock on hand (IM_frmViewInst) and owes them to NV01; a goods-debt
+    ' voucher settles part of them from the goods still owed (IM_frmViewDebt) and is refused for more than is owed.
+    <Test> Public Sub PickersFillLinesFromStockAndDebts()
+        Dim main = AppSession.OpenMain()
+        Receive(main, "IMK1", 3)
+        Dim refused As DataTable = Nothing
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is IM_frmViewInst Then
+                                  Dim v = CType(f, IM_frmViewInst)
+                                  Dim find = CType(Member(v.JS_FindBar1, "dgvList"), JS_GridView)
+                                  Dim h = Enumerable.Range(0, find.RowCount).First(Function(i) find.GetRowCellValue(i, "DataField").Equals("ItemID"))
+                                  find.SetRowCellValue(h, "DataValue", "IMT*")
+                                  v.JS_FindBar1.Find()
+                                  v.dgvList.CheckSelection.SelectAll()
+                                  CallPrivate(v, "JS_PrintBar1_ClickPrint", v, EventArgs.Empty)
+                              ElseIf TypeOf f Is IM_frmViewDebt Then
+                                  Dim v = CType(f, IM_frmViewDebt)
+                                  v.JS_FindBar1.Find()
+                                  v.dgvList.CheckSelection.SelectAll()
+                                  CallPrivate(v, "JS_PrintBar1_ClickPrint", v, EventArgs.Empty)
+                              ElseIf TypeOf f Is JS_ShowData Then
+                                  refused = CType(f, JS_ShowData).Data : f.Close()
+                              End If
+                              Return True
+                          End Function)
+        Dim ie = Voucher(Of IM_frmInside)(main, "IE")
+        ie.cmbObjectID.EditValue = "IMTO"
+        ie.cmbStoreID.EditValue = "IMK1"
+        ie.cmbDebtCode.EditValue = "D1"
+        ie.cmbDebtorID.EditValue = "NV01"
+        CallPrivate(ie, "btnViewInst_Click", ie, EventArgs.Empty)
+        Assert.That(Rows(ie.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMTA  3", "IMTB IMTB-1 1"}))
+        Save(ie)
+
+        Dim id = Voucher(Of IM_frmDebt)(main, "ID")
+        id.cmbObjectID.EditValue = "IMTO"
+        id.cmbDebtCode.EditValue = "D1"
+        id.cmbDebtorID.EditValue = "NV01"
+        CallPrivate(id, "btnViewDebt_Click", id, EventArgs.Empty)
+        Assert.That(Rows(id.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMTA  3", "IMTB IMTB-1 1"}))
+        Dim lines = CType(Member(id, "List"), IM_clsItem).ItemData
+        lines.Rows(0)("ItemQty") = 2
+        Save(id)
+        Dim owed = Report(Of IM_rptDebtEnd)(main, "IM32")
+        Assert.That(Rows(owed, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"NV01 IMTA 3 2 1"}))
+
+        Press(id, "btnAdd_Click")
+        id.cmbObjectID.EditValue = "IMTO"
+        id.cmbDebtCode.EditValue = "D1"
+        id.cmbDebtorID.EditValue = "NV01"
+        AddLine(id, "IMTA", "", 2)
+        Press(id, "btnSave_Click")
+        Assert.AreEqual(2, id.iStatus, "NV01 owes one IMTA only")
+        Assert.AreEqual("IMTA", refused.Rows(0)("ItemID"))
+        Dim card = Report(Of IM_rptDebtCard)(main, "IM33")
+        Assert.That(Rows(card, "TransID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"IE IMTA 3 0 3", "ID IMTA 0 2 1", "IE IMTB 1 0 1", "ID IMTB 0 1 0"}))
+    End Sub
+
+    ' Goods lent out through a transit store: the MO takes its lines from the receipt (lines of another voucher), the
+    ' MI takes the MO in (closing it) and its delete opens the MO again.
+    <Test> Public Sub TransferOutIsTakenInByItsTransferIn()
+        Exec("REPLACE INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMKT','Kho đi đường IM','CN01','2TC',NOW())")
+        Dim main = AppSession.OpenMain()
+        Dim receipt = Receive(main, "IMK1", 2)
+        Dim pick = receipt
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is AD_frmPrintListed AndAlso f.DialogResult = DialogResult.None Then
+                                  Dim p = CType(f, AD_frmPrintListed)
+                                  p.DialogResult = DialogResult.Abort
+                                  p.JS_FindBar1.Find()
+                                  p.dgvList.FocusedRowHandle = Enumerable.Range(0, p.dgvList.RowCount).First(Function(i) p.dgvList.GetRowCellValue(i, "PrintID").Equals(pick))
+                                  p.DialogResult = DialogResult.None
+                                  CallPrivate(p, "Save")
+                              End If
+                              Return True
+                          End Function)
+        Dim mo = Voucher(Of IM_frmMove)(main, "MO")
+        mo.cmbObjectID.EditValue = "IMTO"
+        mo.cmbStoreID1.EditValue = "IMK1"
+        mo.cmbStoreID2.EditValue = "IMKT"
+        mo.txtMemo1.Text = "Cho mượn"
+        CallPrivate(mo, "btnInherit_Click", mo, EventArgs.Empty)
+        Assert.That(Rows(mo.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMTA 2", "IMTB 1"}))
+        Save(mo)
+
+        pick = mo.txtEntryID.Text
+        Dim mi = Voucher(Of IM_frmMove)(main, "MI")
+        CallPrivate(mi, "btnMO_Click", mi, EventArgs.Empty)
+        Assert.AreEqual("IMKT", mi.cmbStoreID1.Text, "the MO's transit store")
+        Assert.That(Rows(mi.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMTA 2", "IMTB 1"}))
+        mi.cmbObjectID.EditValue = "IMTO"
+        mi.cmbStoreID2.EditValue = "IMK2"
+        Save(mi)
+        Dim closed = Function() Scalar("SELECT iClosed FROM AD_tblEntry WHERE EntryID = '" & pick & "'")
+        Assert.AreEqual("2", closed())
+        Assert.That(Rows(Report(Of IM_rptStoreEnd)(main, "IM12"), "StoreID", "ItemID", "ItemQtyD"), [Is].EqualTo({"IMK2 IMTA 2", "IMK2 IMTB 1"}))
+
+        Press(mi, "btnDel_Click")
+        Assert.AreEqual("0", closed(), "the MO is open again")
+    End Sub
+
     ''' <summary>Opens the voucher screen from the menu and presses Add.</summary>
     Private Function Voucher(Of T As JS_Form)(main As AD_frmMain, menu As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menu})
@@ -186,6 +287,24 @@ Public Class InventoryTests
     Private Sub Save(f As JS_Form)
         Press(f, "btnSave_Click")
         Assert.AreEqual(1, f.iStatus, f.MenuAllow.MenuID & " saved " & String.Join("|", AppSession.Messages))
+    End Sub
+
+    ''' <summary>Receives qty IMTA into the store through the receipt screen; gives its number.</summary>
+    Private Function Receive(main As AD_frmMain, store As String, qty As Integer) As String
+        Dim ii = Voucher(Of IM_frmInside)(main, "II")
+        ii.cmbObjectID.EditValue = "IMTO"
+        ii.cmbStoreID.EditValue = store
+        AddLine(ii, "IMTA", "", qty)
+        Scan(ii, "IMTB-1")
+        Save(ii)
+        Return ii.txtEntryID.Text
+    End Function
+
+    ''' <summary>Scans a serial (or an MO number on MI) into the screen's scan box.</summary>
+    Private Shared Sub Scan(f As Form, text As String)
+        Dim box As JS_TextBox = Member(f, "txtSeriScan")
+        box.Text = text
+        CallPrivate(f, "txtSeriScan_KeyDown", box, New KeyEventArgs(Keys.Enter))
     End Sub
 
     ''' <summary>Presses a button of the screen's action bar.</summary>
