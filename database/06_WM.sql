@@ -238,7 +238,7 @@ LEFT JOIN CL_tblItemSeri TS ON TS.SeriID = RI.SeriID;
 -- ---------------------------------------------------------------------------------------------------------------
 DROP FUNCTION IF EXISTS WM_fnNewID;
 DROP PROCEDURE IF EXISTS WM_spExec;
-DROP PROCEDURE IF EXISTS AD_spEntry_Get;
+DROP PROCEDURE IF EXISTS WM_spEntry_Get;
 DROP PROCEDURE IF EXISTS WM_spReceipt_Find;
 DROP PROCEDURE IF EXISTS WM_spReceipt_Save;
 DROP PROCEDURE IF EXISTS WM_spReceipt_Del;
@@ -307,8 +307,9 @@ BEGIN
   PREPARE WM_st FROM @WM_sql; EXECUTE WM_st; DEALLOCATE PREPARE WM_st;
 END$$
 
--- A document by number; receipts and returns with their customer columns (WM_frmReturn, CD_clsCash.ListGWT).
-CREATE PROCEDURE AD_spEntry_Get(IN p_EntryID VARCHAR(30), IN p_TransID VARCHAR(5))
+-- A document by number; receipts and returns with their customer columns (WM_frmReturn, CD_clsCash.ListGWT), through
+-- AD_spEntry_Get.
+CREATE PROCEDURE WM_spEntry_Get(IN p_EntryID VARCHAR(30), IN p_TransID VARCHAR(5))
 BEGIN
   IF IFNULL(p_TransID, '') IN ('WR', 'WT') THEN
     SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.BranchID, R.KindID, E.ObjectID, IFNULL(O.ObjectName, '') AS ObjectName,
