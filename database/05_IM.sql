@@ -307,7 +307,7 @@ BEGIN
 END$$
 
 -- ---- prints and reports ------------------------------------------------------------------------------------------
--- Copies the temporary table IM_tmpOut into [z<OutputName>_<p_Name>] and returns it when p_IsReturn
+-- Copies the temporary table IM_tmpOut into [z<OutputName>_<p_Name>] (iRowID in its order) and returns it when p_IsReturn
 -- (a NULL OutputName keeps IM_tmpOut for the calling report).
 CREATE PROCEDURE IM_spReport_Out(IN p_OutputName VARCHAR(50), IN p_Name VARCHAR(40), IN p_IsReturn INT)
 BEGIN
@@ -315,7 +315,7 @@ BEGIN
   SET @IM_tbl = CONCAT('`z', REPLACE(IFNULL(p_OutputName, ''), '`', ''), '_', p_Name, '`');
   SET @IM_sql = CONCAT('DROP TABLE IF EXISTS ', @IM_tbl);
   PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
-  SET @IM_sql = CONCAT('CREATE TABLE ', @IM_tbl, ' AS SELECT * FROM IM_tmpOut');
+  SET @IM_sql = CONCAT('CREATE TABLE ', @IM_tbl, ' (iRowID INT AUTO_INCREMENT PRIMARY KEY) SELECT * FROM IM_tmpOut');
   PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
   IF IFNULL(p_IsReturn, 0) <> 0 THEN SELECT * FROM IM_tmpOut; END IF;
   DROP TEMPORARY TABLE IM_tmpOut;
@@ -330,7 +330,7 @@ BEGIN
          IFNULL(O.ObjectName, '') AS ObjectName, M.StoreID1, IFNULL(S1.StoreName, '') AS StoreName1, M.StoreID2,
          IFNULL(S2.StoreName, '') AS StoreName2, M.OwnerID1, IFNULL(U1.UserName, '') AS OwnerName1, M.OwnerID2,
          IFNULL(U2.UserName, '') AS OwnerName2, M.DebtCode, M.DebtorID, IFNULL(U3.UserName, '') AS DebtorName,
-         M.Memo1, M.Memo2, E.CreatorID, D.iRow, D.ItemID, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName,
+         M.Memo1, M.Memo2, E.CreatorID, ROW_NUMBER() OVER (ORDER BY D.iRow) AS iRow, D.ItemID, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName,
          IFNULL(I.Model, '') AS Model, D.SeriNo, D.ItemQty, D.Remark
   FROM AD_tblEntry E JOIN IM_tblItem M ON M.MRowID = E.MRowID JOIN IM_tblItemDetail D ON D.MRowID = E.MRowID
   LEFT JOIN AD_tblTransList T ON T.TransID = E.TransID LEFT JOIN CL_tblObjectList O ON O.ObjectID = E.ObjectID

@@ -235,7 +235,7 @@ Public Class InventoryTests
     <Test> Public Sub TransferOutIsTakenInByItsTransferIn()
         Exec("REPLACE INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMKT','Kho đi đường IM','CN01','2TC',NOW())")
         Dim main = AppSession.OpenMain()
-        Dim receipt = Receive(main, "IMK1", 2)
+        Dim receipt = Receive(main, "IMK1", 2).txtEntryID.Text
         Dim pick = receipt
         AppSession.Answer(Function(f)
                               If TypeOf f Is AD_frmPrintListed AndAlso f.DialogResult = DialogResult.None Then
@@ -273,6 +273,24 @@ Public Class InventoryTests
         Assert.AreEqual("0", closed(), "the MO is open again")
     End Sub
 
+    ' Prints: the receipt's own template shows its lines and total; the stock trial and the serial history print the
+    ' figures of their grids.
+    <Test> Public Sub VoucherAndReportsPrintTheirFigures()
+        Dim main = AppSession.OpenMain()
+        Dim ii = Receive(main, "IMK1", 3)
+        Dim slip = ReportTests.PageText(ReportTests.Preview(main, Sub() Press(ii, "btnPrint_Click")))
+        Assert.That(slip.Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP KHO").And.Member("Số: " & ii.txtEntryID.Text).And.Member("IMTB-1").And.Member("Tổng cộng").And.Member("4"))
+
+        Dim trial = Report(Of IM_rptStoreTrial)(main, "IM11")
+        Dim sheet = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(trial, "Print", CByte(1))))
+        Assert.That(sheet.Split(CChar(vbLf)), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMK1 - Kho IM 1").And.Member("IMTB-1").And.Member("Cộng nhóm"))
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
+        Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
+        seri.txtSeriScan.Text = "IMTB-1"
+        Dim history = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(seri, "ClickPrint", seri, EventArgs.Empty)))
+        Assert.That(history.Split(CChar(vbLf)), Has.Member("THÔNG TIN SERIAL").And.Member(ii.txtEntryID.Text))
+    End Sub
+
     ''' <summary>Opens the voucher screen from the menu and presses Add.</summary>
     Private Function Voucher(Of T As JS_Form)(main As AD_frmMain, menu As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menu})
@@ -289,15 +307,15 @@ Public Class InventoryTests
         Assert.AreEqual(1, f.iStatus, f.MenuAllow.MenuID & " saved " & String.Join("|", AppSession.Messages))
     End Sub
 
-    ''' <summary>Receives qty IMTA into the store through the receipt screen; gives its number.</summary>
-    Private Function Receive(main As AD_frmMain, store As String, qty As Integer) As String
+    ''' <summary>Receives qty IMTA and serial IMTB-1 into the store through the receipt screen.</summary>
+    Private Function Receive(main As AD_frmMain, store As String, qty As Integer) As IM_frmInside
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
         ii.cmbObjectID.EditValue = "IMTO"
         ii.cmbStoreID.EditValue = store
         AddLine(ii, "IMTA", "", qty)
         Scan(ii, "IMTB-1")
         Save(ii)
-        Return ii.txtEntryID.Text
+        Return ii
     End Function
 
     ''' <summary>Scans a serial (or an MO number on MI) into the screen's scan box.</summary>

@@ -21,7 +21,7 @@ Public Class ReportTests
     End Function
 
     ''' <summary>The text of every object on the pages the preview shows, one line per object.</summary>
-    Private Shared Function PageText(preview As FR_frmPreview) As String
+    Friend Shared Function PageText(preview As FR_frmPreview) As String
         Dim report = Prop(Prop(preview, "PrintFR"), "ReportFR")
         Dim lines As New List(Of String)
         For Each p In CType(report.GetType().GetField("PreparedPages", Flags).GetValue(report), IEnumerable)
@@ -33,7 +33,7 @@ Public Class ReportTests
     End Function
 
     ''' <summary>Prints through JS_ReportShow (or the given action) and returns the preview once it shows a report.</summary>
-    Private Shared Function Preview(main As AD_frmMain, print As Action) As FR_frmPreview
+    Friend Shared Function Preview(main As AD_frmMain, print As Action) As FR_frmPreview
         Dim before = main.MdiChildren.OfType(Of FR_frmPreview).ToList
         print()
         Assert.IsTrue(AppSession.Pump(Function() main.MdiChildren.OfType(Of FR_frmPreview).Any(Function(f) Not before.Contains(f) AndAlso f.Text <> ""), 20), "the preview shows a report")
