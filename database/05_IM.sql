@@ -399,7 +399,7 @@ BEGIN
   DROP TEMPORARY TABLE IM_tmpMove;
 END$$
 
--- Stock on hand at Date2: D in all, of it QtyWM from the warranty screens (WM, WS) and QtyIM from the vouchers.
+-- Stock on hand at Date2: D in all, of it QtyWM from the warranty documents (W...) and QtyIM from the vouchers.
 CREATE PROCEDURE IM_rptStoreEnd(IN p_SessionID VARCHAR(25), IN p_Date2 DATETIME(3), IN p_StoreID VARCHAR(100),
   IN p_OwnerID VARCHAR(100), IN p_CateID VARCHAR(100), IN p_ItemID VARCHAR(100), IN p_SeriNo VARCHAR(100),
   IN p_IsReturn INT, IN p_OutputName VARCHAR(50))
@@ -409,7 +409,7 @@ BEGIN
   CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
   SELECT M.StoreID, M.StoreName, M.OwnerID, M.UserName, M.ItemCateID, M.ItemCateName, M.ItemID, M.ItemName, M.UMName,
          M.Model, M.SeriID, M.Serial, M.SoldEntry, M.SoldDate, M.ExpDate,
-         SUM(IF(B.TransID IN ('WM', 'WS'), B.ItemQty, 0)) AS QtyWM, SUM(IF(B.TransID IN ('WM', 'WS'), 0, B.ItemQty)) AS QtyIM,
+         SUM(IF(B.TransID LIKE 'W%', B.ItemQty, 0)) AS QtyWM, SUM(IF(B.TransID LIKE 'W%', 0, B.ItemQty)) AS QtyIM,
          SUM(B.ItemQty) AS ItemQtyD,
          IFNULL((SELECT O.ObjectName FROM IM_vwStock L JOIN CL_tblObjectList O ON O.ObjectID = L.ObjectID
                  WHERE L.StoreID = M.StoreID AND L.OwnerID = M.OwnerID AND L.ItemID = M.ItemID AND L.SeriID = M.SeriID
@@ -506,16 +506,14 @@ BEGIN
   CALL IM_spReport_Out(p_OutputName, 'IM_tmpSeriInfo', p_IsReturn);
 END$$
 
--- Warranty jobs of the serial (IM191): the warranty module's jobs are read where it keeps them.
+-- Warranty jobs of the serial (IM191), from the warranty module's tickets.
 CREATE PROCEDURE IM_rptSeriWarr(IN p_SeriID VARCHAR(20), IN p_IsReturn INT, IN p_OutputName VARCHAR(50))
 BEGIN
-  IF EXISTS (SELECT 1 FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA = DATABASE() AND ROUTINE_NAME = 'WM_rptSeriWarr') THEN
-    SET @IM_sql = 'CALL WM_rptSeriWarr(?, ?, ?)', @IM_p1 = p_SeriID, @IM_p2 = p_IsReturn, @IM_p3 = p_OutputName;
-    PREPARE IM_st FROM @IM_sql; EXECUTE IM_st USING @IM_p1, @IM_p2, @IM_p3; DEALLOCATE PREPARE IM_st;
-  ELSE
-    SELECT CAST('' AS CHAR(15)) AS WRowID, CAST('' AS CHAR(30)) AS EntryID, CAST(NULL AS DATETIME(3)) AS EntryDate,
-           CAST('' AS CHAR(200)) AS Memo1 LIMIT 0;
-  END IF;
+  CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
+  SELECT W.WRowID, W.WRID AS EntryID, W.WRDate AS EntryDate, W.ObjectName, W.ItemID, W.ItemName, W.Serial, W.ErrorName,
+         W.RepairName, W.WStatusName, W.WTID, W.Memo1
+  FROM WM_vwWarranty W WHERE W.SeriID = p_SeriID ORDER BY W.WRDate, W.WRID;
+  CALL IM_spReport_Out(p_OutputName, 'IM_tmpSeriWarr', p_IsReturn);
 END$$
 
 CREATE PROCEDURE IM_rptSeriSold(IN p_SeriID VARCHAR(20))
@@ -659,9 +657,14 @@ INSERT INTO IM_zzCol (Src, ColName, Caption, Width, ColType, ColEditor, ColForma
   ('IM192', 'QtyIn',     'Nhập',       60,  2, 0, 'N0', ''),
   ('IM192', 'QtyOut',    'Xuất',       60,  2, 0, 'N0', ''),
   ('IM192', 'Memo1',     'Diễn giải',  220, 4, 0, '', ''),
-  ('IM191', 'EntryID',   'Số phiếu',   110, 4, 0, '', ''),
+  ('IM191', 'EntryID',   'Phiếu nhận', 110, 4, 0, '', ''),
   ('IM191', 'EntryDate', 'Ngày',       85,  3, 0, 'dd/MM/yyyy', ''),
-  ('IM191', 'Memo1',     'Diễn giải',  220, 4, 0, '', ''),
+  ('IM191', 'ObjectName', 'Khách hàng', 160, 4, 0, '', ''),
+  ('IM191', 'ErrorName', 'Lỗi',        120, 4, 0, '', ''),
+  ('IM191', 'RepairName', 'Xử lý',     110, 4, 0, '', ''),
+  ('IM191', 'WStatusName', 'Trả',      90,  4, 0, '', ''),
+  ('IM191', 'WTID',      'Phiếu trả',  110, 4, 0, '', ''),
+  ('IM191', 'Memo1',     'Diễn giải',  200, 4, 0, '', ''),
   ('IM191', 'WRowID',    'WRowID',     80,  4, 0, '', 'H');
 DELETE FROM IM_zzGrid WHERE GridID IN (SELECT GridID FROM AD_tblGridDetail);
 REPLACE INTO AD_tblGrid (GridID, GridName, IsReadOnly, IsCount, ColCount, IsFilterRow, IsGroupPanel, IsShowFooter)
@@ -677,6 +680,9 @@ DELETE FROM AD_tblGridDetail WHERE (GridID = 'IM12' AND ColName IN ('ItemQtyA', 
   OR (GridID = 'IM13' AND ColName = 'UserName');
 DROP TEMPORARY TABLE IM_zzGrid;
 DROP TEMPORARY TABLE IM_zzCol;
+
+-- the pictures item of the serial's warranty grid
+REPLACE INTO AD_tblGridMenu (GridID, MenuID, MenuText, IsGroup, iRow) VALUES ('IM191', 'WWP', 'Hình ảnh', 0, 1);
 
 -- find bars (aliases: G voucher list, I item, C category, V balance, R serial)
 DELETE FROM AD_tblFindBar WHERE FindID IN ('II', 'IE', 'IT', 'MO', 'MI', 'ID', 'IMVB', 'IMVD', 'CZMO');

@@ -10,6 +10,9 @@ Public Class InventoryTests
         Exec("DELETE FROM AD_tblEntry WHERE MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%')")
         Exec("DELETE FROM IM_tblItem WHERE MRowID NOT IN (SELECT MRowID FROM AD_tblEntry)")
         Exec("DELETE FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
+        Exec("DELETE FROM WM_tblWarrantyPic WHERE WRowID = 'IMTW1'")
+        Exec("DELETE FROM WM_tblWarranty WHERE WRowID = 'IMTW1'")
+        Exec("DELETE FROM WM_tblReceipt WHERE MRowID = 'IMTWR1'")
         Exec("DELETE FROM CL_tblStoreList WHERE StoreID IN ('IMK1','IMK2')")
         Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMK1','Kho IM 1','CN01','1KH',NOW()), ('IMK2','Kho IM 2','CN01','1KH',NOW())")
         Exec("REPLACE INTO CL_tblItemCate (ItemCateID, ItemCateName, KindID, CreatedDate) VALUES ('IMTC','Nhóm IM','1HH',NOW())")
@@ -289,6 +292,30 @@ Public Class InventoryTests
         seri.txtSeriScan.Text = "IMTB-1"
         Dim history = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(seri, "ClickPrint", seri, EventArgs.Empty)))
         Assert.That(history.Split(CChar(vbLf)), Has.Member("THÔNG TIN SERIAL").And.Member(ii.txtEntryID.Text))
+    End Sub
+
+    ' IM19 finds a serial by its scan box and shows its warranty jobs; the row menu's pictures item shows the job's photos.
+    <Test> Public Sub SerialInfoShowsWarrantyJobsAndTheirPictures()
+        Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, CreatedDate) VALUES ('IMTWR1', 'IMT-WR1', NOW(), 'IMTO', 'CN01', NOW())")
+        Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriID, SeriNo, CreatedDate) VALUES ('IMTW1', 'IMTWR1', 'IMTB', 'IMTS1', 'IMTB-1', NOW())")
+        Exec("INSERT INTO WM_tblWarrantyPic (WRowID, ItemPic) VALUES ('IMTW1', FROM_BASE64('iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mNk+M9QDwADhgGAWjR9awAAAABJRU5ErkJggg=='))")
+        Dim main = AppSession.OpenMain()
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
+        Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
+        seri.txtSeriScan.Text = "IMTB-1"
+        CallPrivate(seri, "txtSerial_KeyDown", seri.txtSeriScan, New KeyEventArgs(Keys.Enter))
+        Assert.That(Rows(seri.dgvWarr, "EntryID", "ObjectName"), [Is].EqualTo({"IMT-WR1 Nhà cung cấp IM"}))
+
+        Dim pictures = -1
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is WM_frmWarrantyPic Then pictures = CType(f, WM_frmWarrantyPic).iStatus : f.Close()
+                              Return True
+                          End Function)
+        Dim menu As New DevExpress.XtraGrid.Menu.GridViewMenu(seri.dgvWarr)
+        CallPrivate(seri.dgvWarr, "RaisePopupMenuShowing", New DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs(
+            DevExpress.XtraGrid.Views.Grid.GridMenuType.Row, menu, New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = 0}, Point.Empty))
+        menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(i) "WWP".Equals(i.Tag)).OnClick()
+        Assert.AreEqual(1, pictures, "the job's picture is shown")
     End Sub
 
     ''' <summary>Opens the voucher screen from the menu and presses Add.</summary>
