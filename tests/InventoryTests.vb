@@ -64,6 +64,12 @@ Public Class InventoryTests
         Assert.That(Rows(trial, "StoreID", "ItemID", "Serial", "ItemQtyA", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({
             "IMK1 IMTA  0 3 3 0", "IMK1 IMTB IMTB-1 0 1 1 0", "IMK1 IMTB IMTB-2 0 1 0 1",
             "IMK2 IMTA  0 2 0 2", "IMK2 IMTB IMTB-1 0 1 0 1"}))
+        ' From tomorrow on everything is opening stock: A = D, nothing in or out.
+        trial.JS_PeriodDate1.Date1 = Date.Today.AddDays(1)
+        trial.JS_PeriodDate1.Date2 = Date.Today.AddDays(2)
+        CallPrivate(trial, "Print", CByte(2))
+        Assert.That(Rows(trial, "StoreID", "Serial", "ItemQtyA", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({
+            "IMK1 IMTB-2 1 0 0 1", "IMK2  2 0 0 2", "IMK2 IMTB-1 1 0 0 1"}))
         Dim card = Report(Of IM_rptStoreCard)(main, "IM13")
         Assert.That(Rows(card, "StoreID", "ItemID", "TransID", "ItemQtyB", "ItemQtyC", "ItemQtyD").Where(Function(r) r.StartsWith("IMK1 IMTA")),
                     [Is].EqualTo({"IMK1 IMTA II 3 0 3", "IMK1 IMTA IT 0 2 1", "IMK1 IMTA IE 0 1 0"}))
@@ -119,17 +125,21 @@ Public Class InventoryTests
         Assert.AreEqual(ii.txtEntryID.Text, Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
     End Sub
 
-    ' One voucher through its life: edit, undo, copy, close (no edit) and reopen, renumber, delete.
+    ' One voucher through its life: saved (lines staged, then kept under the header), edited, undone, copied, closed (no
+    ' edit) and reopened, renumbered, deleted.
     <Test> Public Sub VoucherIsEditedCopiedClosedRenumberedAndDeleted()
         Dim main = AppSession.OpenMain()
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
         ii.cmbObjectID.EditValue = "IMTO"
         ii.cmbStoreID.EditValue = "IMK1"
         AddLine(ii, "IMTA", "", 3)
+        Scan(ii, "IMT-UNKNOWN")
         Save(ii)
         Dim key = ii.txtMRowID.Text
         Dim lines = Function() Scalar("SELECT CONCAT(COUNT(*), ' ', CAST(SUM(ItemQty) AS INT)) FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
         Dim List = CType(Member(ii, "List"), IM_clsItem)
+        Assert.AreEqual("0", Scalar("SELECT COUNT(*) FROM IM_tblItemTmp WHERE SessionID = '" & List.SessionID & "'"), "the staged lines were taken")
+        Assert.AreEqual("1", Scalar("SELECT COUNT(*) FROM IM_tblItemDetail WHERE MRowID = '" & key & "'"), "a line without an item is not kept")
 
         Press(ii, "btnEdit_Click")
         Assert.AreEqual(3, ii.iStatus)
