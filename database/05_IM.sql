@@ -77,6 +77,7 @@ DROP PROCEDURE IF EXISTS IM_spItemDetail_Lines;
 DROP PROCEDURE IF EXISTS IM_spItemDetail_WM;
 DROP PROCEDURE IF EXISTS IM_spItemDetail_MO;
 DROP PROCEDURE IF EXISTS IM_spItemDetail_Ihr;
+DROP PROCEDURE IF EXISTS IM_spItemDetail_Imp;
 DROP PROCEDURE IF EXISTS IM_spViewBalInst_Find;
 DROP PROCEDURE IF EXISTS IM_spViewBalInst_Calc;
 DROP PROCEDURE IF EXISTS IM_spViewBalInst_Get;
@@ -222,6 +223,35 @@ END$$
 CREATE PROCEDURE IM_spItemDetail_Ihr(IN p_EntryID VARCHAR(30))
 BEGIN
   CALL IM_spItemDetail_Lines('C', IFNULL((SELECT MAX(MRowID) FROM AD_tblEntry WHERE EntryID = TRIM(p_EntryID)), ''));
+END$$
+
+-- Lines of the sheet the login imported last ([z<OutputName>_<Sheet>] with an ItemID column; SeriNo, ItemQty and
+-- Remark are read when the sheet has them).
+CREATE PROCEDURE IM_spItemDetail_Imp(IN p_OutputName VARCHAR(50), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DECLARE v_Tbl VARCHAR(150) DEFAULT NULL;
+  DECLARE CONTINUE HANDLER FOR NOT FOUND BEGIN END;
+  SELECT T.TABLE_NAME INTO v_Tbl FROM YX_tblExcelField X JOIN information_schema.TABLES T
+    ON T.TABLE_SCHEMA = DATABASE() AND T.TABLE_NAME = CONCAT('z', p_OutputName, '_', X.SheetName) COLLATE utf8mb4_general_ci
+  WHERE X.LoginID = p_CreatorID AND X.ColName = 'ItemID' ORDER BY X.iRowID DESC LIMIT 1;
+  SET @IM_sql = 'SELECT '''' AS SeriNo, 1 AS ItemQty, '''' AS Remark, '''' AS ItemID LIMIT 0';
+  IF v_Tbl IS NOT NULL THEN
+    SELECT CONCAT('SELECT ', IFNULL(MAX(IF(COLUMN_NAME = 'SeriNo', 'CAST(Z.SeriNo AS CHAR)', NULL)), ''''''), ' AS SeriNo, ',
+                  IFNULL(MAX(IF(COLUMN_NAME = 'ItemQty', 'Z.ItemQty', NULL)), '1'), ' AS ItemQty, ',
+                  IFNULL(MAX(IF(COLUMN_NAME = 'Remark', 'CAST(Z.Remark AS CHAR)', NULL)), ''''''), ' AS Remark, ',
+                  'CAST(Z.ItemID AS CHAR) AS ItemID FROM `', v_Tbl, '` Z WHERE IFNULL(Z.ItemID, '''') <> ''''')
+    INTO @IM_sql FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = v_Tbl;
+  END IF;
+  CREATE OR REPLACE TEMPORARY TABLE IM_tmpImp (SeriNo VARCHAR(30), ItemQty DECIMAL(18,4), Remark VARCHAR(150), ItemID VARCHAR(25));
+  SET @IM_sql = CONCAT('INSERT INTO IM_tmpImp ', @IM_sql);
+  PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
+  SELECT '' AS RowID, '' AS MRowID, Z.ItemID, IFNULL(R.SeriID, '') AS SeriID, IFNULL(Z.SeriNo, '') AS SeriNo,
+         IFNULL(Z.ItemQty, 1) AS ItemQty, IFNULL(Z.Remark, '') AS Remark, JS_fnByte(0) AS iTrans, 0 AS OffsetID,
+         '' AS WRowID, 0 AS iRow, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName,
+         JS_fnBit(I.IsSeri) AS IsSeri, '' AS WRID, IFNULL(I.Model, '') AS Model
+  FROM IM_tmpImp Z LEFT JOIN CL_tblItemList I ON I.ItemID = Z.ItemID
+  LEFT JOIN CL_tblItemSeri R ON R.ItemID = Z.ItemID AND R.SeriNo = Z.SeriNo AND IFNULL(Z.SeriNo, '') <> '';
+  DROP TEMPORARY TABLE IM_tmpImp;
 END$$
 
 -- ---- stock and debt balances -----------------------------------------------------------------------------------

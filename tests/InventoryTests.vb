@@ -243,6 +243,25 @@ Public Class InventoryTests
         Assert.That(Rows(card, "TransID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"IE IMTA 3 0 3", "ID IMTA 0 2 1", "IE IMTB 1 0 1", "ID IMTB 0 1 0"}))
     End Sub
 
+    ' Lines from Excel: the sheet the import dialog left in [z<OutputName>_<Sheet>] becomes the issue's lines.
+    <Test> Public Sub ExcelSheetBecomesTheLines()
+        Exec("DROP TABLE IF EXISTS zADMIN1_IMTSheet")
+        Exec("CREATE TABLE zADMIN1_IMTSheet (ItemID VARCHAR(25), SeriNo VARCHAR(30), ItemQty DECIMAL(18,4))")
+        Exec("INSERT INTO zADMIN1_IMTSheet VALUES ('IMTA', NULL, 2), ('IMTB', 'IMTB-2', 1)")
+        Exec("INSERT INTO YX_tblExcelField (SessionID, LoginID, SheetName, ColName, CreatedDate) VALUES ('IMT', 'ADMIN', 'IMTSheet', 'ItemID', NOW())")
+        Dim main = AppSession.OpenMain()
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is JS_ImportExcel Then f.DialogResult = DialogResult.OK
+                              Return True
+                          End Function)
+        Dim ie = Voucher(Of IM_frmInside)(main, "IE")
+        ie.cmbObjectID.EditValue = "IMTO"
+        ie.cmbStoreID.EditValue = "IMK1"
+        ie.btnExcel.PerformClick()
+        Exec("DROP TABLE zADMIN1_IMTSheet")
+        Assert.That(Rows(ie.dgvItem, "ItemID", "ItemName", "SeriID", "ItemQty"), [Is].EqualTo({"IMTA Hàng A  2", "IMTB Hàng B IMTS2 1"}))
+    End Sub
+
     ' Goods lent out through a transit store: the MO takes its lines from the receipt (lines of another voucher), the
     ' MI takes the MO in (closing it) and its delete opens the MO again.
     <Test> Public Sub TransferOutIsTakenInByItsTransferIn()
