@@ -17,18 +17,21 @@ Public Class LiveTests
         If Saved Is Nothing Then File.Delete(InfoFile) Else File.WriteAllBytes(InfoFile, Saved)
     End Sub
 
-    Private Sub WriteProfiles(ParamArray rows As Object()())
-        Dim dt As New DataTable("ConnectList")
-        dt.Columns.Add("CustomerID")
-        dt.Columns.Add("LivePath")
-        dt.Columns.Add("CreatedDate", GetType(Date))
-        For Each r In rows
-            dt.Rows.Add(r)
-        Next
-        Dim ds As New DataSet("Connection")
-        ds.Tables.Add(dt)
-        dt.WriteXml(InfoFile, XmlWriteMode.WriteSchema)
+    ' The shipped sample with its DEMO profile's LivePath set, as a user edits the file.
+    Private Sub ShippedProfile(livePath As String)
+        Dim xml = Text.Encoding.UTF8.GetString(Saved)
+        Assert.That(xml, Does.Contain("<LivePath />"), "the sample ships with an empty LivePath")
+        File.WriteAllText(InfoFile, xml.Replace("<LivePath />", $"<LivePath>{System.Security.SecurityElement.Escape(livePath)}</LivePath>"))
     End Sub
+
+    ' A profile saved as Normevel.Pro's login saves it (AD_clsConfig.ListSave through SqlAccess's XmlData).
+    Private Function ProSaves(customer As String, livePath As String) As Normevel.Libs.AD_clsConfig
+        Normevel.Libs.JS_Common.Js_Svr = New SV.SqlSvr
+        Normevel.Libs.JS_Common.Js_Svr.Svr.LivePath = livePath
+        Dim config As New Normevel.Libs.AD_clsConfig With {.CustomerID = customer, .LoginID = "NV01", .SkinName = "Office 2019 Colorful", .DataName = "Normevel"}
+        Assert.IsTrue(config.ListSave())
+        Return config
+    End Function
 
     Private Function OpenLive() As Form
         Dim f As New Normevel.Live.Live()
@@ -42,7 +45,11 @@ Public Class LiveTests
     End Function
 
     <Test> Public Sub NewestProfileGivesTheLinks()
-        WriteProfiles({"OLD", "http://127.0.0.1:1/old", #1/1/2020#}, {"NEW", "abc123", #1/1/2025#})
+        ShippedProfile("http://127.0.0.1:1/old")
+        ProSaves("NEW", "abc123")
+        Dim config As New Normevel.Libs.AD_clsConfig
+        config.LastGet()
+        Assert.AreEqual({"NEW", "NV01", "Office 2019 Colorful"}, {config.CustomerID, config.LoginID, config.SkinName}, "the login reads back what it saved")
         Dim f = OpenLive()
         Dim web = Field(f, "txtPath1").Text
         Assert.That(web, Does.EndWith("=abc123"))
@@ -51,7 +58,7 @@ Public Class LiveTests
         Assert.That(Field(f, "txtPath1").Text, Does.Not.EndWith("abc123").And.Not.EqualTo("x"))
         f.Dispose()
 
-        WriteProfiles({"NEW", "http://127.0.0.1:1/whole?hash=1", #1/1/2025#})
+        ShippedProfile("http://127.0.0.1:1/whole?hash=1")
         f = OpenLive()
         Assert.AreEqual("http://127.0.0.1:1/whole?hash=1", Field(f, "txtPath1").Text)
         f.Dispose()
@@ -64,7 +71,7 @@ Public Class LiveTests
         f.Dispose()
         Assert.That(defaults(0), Does.Contain("hash="))
 
-        WriteProfiles({"NEW", "", #1/1/2025#})
+        File.WriteAllBytes(InfoFile, Saved)
         f = OpenLive()
         Assert.AreEqual(defaults, {Field(f, "txtPath1").Text, Field(f, "txtPath2").Text})
         f.Dispose()
@@ -91,9 +98,10 @@ Public Class LiveTests
             server.Start()
             Dim target = Path.Combine(Application.StartupPath, "NormevelUpdate.zip")
             File.Delete(target)
-            WriteProfiles({"DEMO", "", Date.Now})
+            Dim link = $"http://127.0.0.1:{port}/NormevelUpdate.zip"
+            If button = "btnLink1" Then ProSaves("DEMO", link) Else ShippedProfile("")
             Dim f = OpenLive()
-            Field(f, box).Text = $"http://127.0.0.1:{port}/NormevelUpdate.zip"
+            If button = "btnLink1" Then Assert.AreEqual(link, Field(f, box).Text) Else Field(f, box).Text = link
             CType(Field(f, button), Button).PerformClick()
             Dim until = Date.Now.AddSeconds(20)
             Do While Date.Now < until AndAlso Not (File.Exists(target) AndAlso New FileInfo(target).Length = body.Length AndAlso f.Text.Contains("100"))

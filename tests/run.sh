@@ -4,6 +4,8 @@
 set -u
 root=$(cd "$(dirname "$0")/.." && pwd)
 cd "$root"
+# The forms' Windows fonts (Tahoma, Arial) resolve to metric-matching Liberation fonts (stubs/fonts).
+export FONTCONFIG_FILE="$root/stubs/fonts/fonts.conf"
 dotnet build Normevel.slnx -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
 passed=0; failed=0
 for where in "class != Normevel.Tests.LiveTests" "class == Normevel.Tests.LiveTests"; do

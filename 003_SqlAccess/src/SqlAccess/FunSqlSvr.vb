@@ -380,8 +380,8 @@ Public Class XmlData
             _ds = New DataSet(_dsName)
             _ds.Tables.Add(_dt)
 
-            'Get(row)ds to xmlScheme:
-            _ds.WriteXml(xmlFile, XmlWriteMode.WriteSchema)
+            'Get(row)ds to xmlScheme: the table with its schema (MainDataTable), as Normevel.Live's XmlData reads it.
+            _dt.WriteXml(xmlFile, XmlWriteMode.WriteSchema)
 
 
         Catch ex As Exception

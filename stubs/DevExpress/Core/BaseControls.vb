@@ -443,7 +443,19 @@ Namespace DevExpress.XtraEditors
         End Sub
         Protected Overrides Sub OnLoad(e As EventArgs)
             Appearance.ApplyTo(Me)
+            ' Mono sizes a form without control box as if it had no caption, then draws one: give back the client size.
+            If Not ControlBox AndAlso Not IsMdiChild AndAlso Not fClientSize.IsEmpty AndAlso ClientSize <> fClientSize Then Size = fClientSize + (Size - ClientSize)
             MyBase.OnLoad(e)
+        End Sub
+        Private fClientSize As Size
+        Protected Overrides Sub SetClientSizeCore(x As Integer, y As Integer)
+            MyBase.SetClientSizeCore(x, y)
+            fClientSize = New Size(x, y)
+        End Sub
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            Dim was = fClientSize
+            MyBase.ScaleControl(factor, specified)
+            If fClientSize = was Then fClientSize = New Size(CInt(was.Width * factor.Width), CInt(was.Height * factor.Height))
         End Sub
         ''' <summary>A form closed during its own Load (Application.Exit there) is simply not shown; Mono would
         ''' go on creating its handle and throw ObjectDisposedException.</summary>
