@@ -1,10 +1,8 @@
-' Tests for the Excel import (Jx_Excel on the spreadsheet stand-in): a small .xlsx written here is read into a
-' DataTable through Jx_Excel's own ListSheetGet and DataGet. Needs the framework reference System.IO.Compression
-' in the test project.
+' Tests for Excel: the import (Jx_Excel on the spreadsheet stand-in, JS_ImportExcel from a catalog's find bar) of a
+' small .xlsx written here, and the pivot workbook of a report.
 Imports System.Collections.Generic
 Imports System.Data
 Imports System.IO
-Imports System.IO.Compression
 Imports System.Linq
 Imports System.Reflection
 Imports NUnit.Framework
@@ -13,35 +11,27 @@ Imports Normevel.Libs
 <TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class ExcelTests
     <TearDown> Public Sub CloseForms()
-        Call New AdminScreensTests().CloseForms() ' the screens opened by a test
+        AppSession.CloseForms()
     End Sub
 
-    ''' <summary>Writes a one-sheet workbook "Items": a header row and two data rows, the second without a Qty.</summary>
-    Private Shared Sub WriteXlsx(file As String)
-        Dim parts As New Dictionary(Of String, String) From {
-            {"[Content_Types].xml", "<?xml version=""1.0"" encoding=""UTF-8""?><Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"},
-            {"_rels/.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/officeDocument"" Target=""xl/workbook.xml""/></Relationships>"},
-            {"xl/workbook.xml", "<?xml version=""1.0"" encoding=""UTF-8""?><workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""Items"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>"},
-            {"xl/_rels/workbook.xml.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"},
-            {"xl/worksheets/sheet1.xml", "<?xml version=""1.0"" encoding=""UTF-8""?><worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" &
-                "<row r=""1""><c r=""A1"" t=""inlineStr""><is><t>ItemID</t></is></c><c r=""B1"" t=""inlineStr""><is><t>Qty</t></is></c></row>" &
-                "<row r=""2""><c r=""A2"" t=""inlineStr""><is><t>SP01</t></is></c><c r=""B2""><v>12.5</v></c></row>" &
-                "<row r=""3""><c r=""A3"" t=""inlineStr""><is><t>SP02</t></is></c></row>" &
-                "</sheetData></worksheet>"}}
-        If IO.File.Exists(file) Then IO.File.Delete(file)
-        Using zip As New ZipArchive(IO.File.Create(file), ZipArchiveMode.Create)
-            For Each p In parts
-                Using w As New StreamWriter(zip.CreateEntry(p.Key).Open())
-                    w.Write(p.Value)
-                End Using
+    ''' <summary>Writes a one-sheet workbook: a header row, then the rows (Nothing leaves a cell empty).</summary>
+    Private Shared Function WriteXlsx(name As String, sheet As String, ParamArray rows()() As Object) As String
+        Dim file = Path.Combine(Path.GetTempPath(), name)
+        Using wb As New ClosedXML.Excel.XLWorkbook
+            Dim ws = wb.AddWorksheet(sheet)
+            For r = 0 To rows.Length - 1
+                For c = 0 To rows(r).Length - 1
+                    If rows(r)(c) IsNot Nothing Then ws.Cell(r + 1, c + 1).Value = rows(r)(c)
+                Next
             Next
+            wb.SaveAs(file)
         End Using
-    End Sub
+        Return file
+    End Function
 
     <Test>
     Public Sub SheetIsReadIntoDataTable()
-        Dim file = Path.Combine(Path.GetTempPath(), "normevel_excel_test.xlsx")
-        WriteXlsx(file)
+        Dim file = WriteXlsx("normevel_excel_test.xlsx", "Items", {"ItemID", "Qty"}, {"SP01", 12.5}, {"SP02", Nothing})
         Dim excel As New Jx_Excel With {.ExcelFile = file}
 
         Dim sheets As DataTable = excel.ListSheetGet()
@@ -85,5 +75,34 @@ Public Class ExcelTests
         End Using
         Dim excel = JS_OpenExcel(file)
         Assert.AreEqual("Arial", excel.Selection.Font.Name)
+    End Sub
+
+    ''' <summary>Items from a workbook through the items screen's find bar (JS_ImportExcel, Jx_Excel, CL_spItemList_Imp):
+    ''' the screen then shows the imported rows; a row without the item code is left out.</summary>
+    <Test>
+    Public Sub ItemsAreImportedFromTheFindBar()
+        Dim file = WriteXlsx("normevel_items.xlsx", "Items", {"ItemID", "ItemName", "UMName", "Model"},
+                             {"XI-01", "Quạt đứng", "Cái", "Q1"}, {"XI-02", "Quạt trần", "Cái", "Q2"}, {"XI-03", "Nồi cơm", "Cái", "N3"},
+                             {"XI-04", "Bàn là", "Cái", "B4"}, {"XI-05", "Ấm siêu tốc", "Cái", "A5"}, {Nothing, "Không mã", "Cái", "X"})
+        Dim main = AppSession.OpenMain()
+        JS_Common.Js_Svr.ReturnDataTable("DELETE FROM CL_tblItemList WHERE ItemID LIKE 'XI-0_' OR ItemName = 'Không mã'", CommandType.Text)
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "CLI"})
+        AppSession.Pump(Function() main.MdiChildren.OfType(Of CL_frmItemList).Any, 5)
+        Dim items = main.MdiChildren.OfType(Of CL_frmItemList).Single
+        AppSession.Dialog(Of JS_ImportExcel)(
+            Sub() AppSession.CallPrivate(items.JS_FindBar1, "btnTool_MenuItemClick", items.JS_FindBar1.btnTool.MenuStrip.Items("btnExcel"), EventArgs.Empty),
+            Sub(imp)
+                imp.txtFile.Text = file
+                AppSession.CallPrivate(imp, "JS_ActionBar1_ClickSave", imp.JS_ActionBar1, EventArgs.Empty) ' Đọc Excel: the sheets
+                imp.dgvSheet.SelectRow(0)
+                AppSession.CallPrivate(imp, "JS_ActionBar1_ClickSave", imp.JS_ActionBar1, EventArgs.Empty) ' Lưu
+                Assert.AreEqual(DialogResult.OK, imp.DialogResult)
+            End Sub)
+
+        Assert.AreEqual("XI-01,XI-02,XI-03,XI-04,XI-05", String.Join(",", Enumerable.Range(0, items.dgvList.RowCount).Select(Function(i) items.dgvList.GetRowCellValue(i, "ItemID"))))
+        Dim saved = JS_Common.Js_Svr.ReturnDataTable("SELECT ItemID, ItemName, Model FROM CL_tblItemList WHERE ItemID LIKE 'XI-0_' OR ItemName = 'Không mã' ORDER BY ItemID", CommandType.Text)
+        Assert.AreEqual(5, saved.Rows.Count)
+        Assert.AreEqual("Ấm siêu tốc", saved.Rows(4)("ItemName"))
+        Assert.AreEqual("Q2", saved.Rows(1)("Model"))
     End Sub
 End Class

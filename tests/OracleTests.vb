@@ -17,7 +17,7 @@ Public Class OracleTests
 
     <TearDown> Public Sub CloseForms()
         Sql("UPDATE CL_tblOracleSyn SET CNStr = @CNStr", Good)
-        Call New AdminScreensTests().CloseForms()
+        AppSession.CloseForms()
     End Sub
 
     <Test> Public Sub SyncFillsTheCatalogsOnceAndSavesTheDate()

@@ -39,10 +39,11 @@ Public Class JS_MemoText
             If value Is Nothing OrElse value Is DBNull.Value Then value = ""
             ' Only strings are trimmed; other types reach the base unchanged.
             If value.GetType.Name = "String" Then value = value.Trim
+            Dim _Old As String = MyBase.Text
             MyBase.Text = value
-            ' With exactly one binding, the value is pushed to the source at once rather than on
-            ' validation.
-            If Me.DataBindings.Count = 1 Then
+            ' With exactly one binding, a changed value is pushed to the source at once rather than on
+            ' validation (only a change, as JS_TextBox does).
+            If Me.DataBindings.Count = 1 AndAlso _Old <> MyBase.Text Then
                 Me.DataBindings(0).WriteValue()
             End If
         End Set
