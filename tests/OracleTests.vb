@@ -58,6 +58,8 @@ Public Class OracleTests
         Dim main = AppSession.OpenMain()
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "CLY"})
         Dim syn = main.MdiChildren.OfType(Of CL_frmOracleSyn).Single
+        ' The worker's end comes back through the UI thread's context, as under the program's message loop.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
         AppSession.CallPrivate(syn, "JS_PrintBar1_ClickPrint", syn.JS_PrintBar1, EventArgs.Empty)
         AppSession.Pump(Function() syn.JS_PrintBar1.Msg <> "" AndAlso syn.CanClose, 30)
         Return syn
