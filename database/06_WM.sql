@@ -11,8 +11,8 @@
 -- ---------------------------------------------------------------------------------------------------------------
 -- Tables
 -- ---------------------------------------------------------------------------------------------------------------
-DROP TABLE IF EXISTS WM_tblCounter;
-CREATE TABLE WM_tblCounter (
+-- Key counters outlive a reload of this file (the keys are also in AD_tblEntry, IM_tblItemDetail, CL_tblItemSeri).
+CREATE TABLE IF NOT EXISTS WM_tblCounter (
   Prefix VARCHAR(5) NOT NULL PRIMARY KEY,
   LastNo BIGINT NOT NULL DEFAULT 0
 );
@@ -301,10 +301,14 @@ BEGIN
 END$$
 
 -- Runs a built statement (the *_Find procedures: fixed SELECT + the find bar's WHERE).
-CREATE PROCEDURE WM_spExec(IN p_Sql TEXT)
+-- p_N: the statement's placeholders (?), bound to @WM_p1..@WM_p<N>.
+CREATE PROCEDURE WM_spExec(IN p_Sql TEXT, IN p_N INT)
 BEGIN
   SET @WM_sql = p_Sql;
-  PREPARE WM_st FROM @WM_sql; EXECUTE WM_st; DEALLOCATE PREPARE WM_st;
+  PREPARE WM_st FROM @WM_sql;
+  CASE p_N WHEN 2 THEN EXECUTE WM_st USING @WM_p1, @WM_p2; WHEN 3 THEN EXECUTE WM_st USING @WM_p1, @WM_p2, @WM_p3;
+    ELSE EXECUTE WM_st; END CASE;
+  DEALLOCATE PREPARE WM_st;
 END$$
 
 -- A document by number; receipts and returns with their customer columns (WM_frmReturn, CD_clsCash.ListGWT), through
@@ -329,14 +333,14 @@ END$$
 -- ---- receipts (WR) ------------------------------------------------------------------------------------------------
 CREATE PROCEDURE WM_spReceipt_Find(IN p_UserID VARCHAR(20), IN p_TransID VARCHAR(5), IN p_Where TEXT)
 BEGIN
-  CALL WM_spExec(CONCAT('SELECT G.* FROM (SELECT R.MRowID, R.TransID, R.EntryID, R.EntryDate, R.DueDate, R.ObjectID, ',
+  CALL WM_spExec(CONCAT('SELECT G.* FROM (SELECT R.MRowID, R.TransID, R.EntryID, R.EntryDate, IFNULL(R.DueDate, R.EntryDate) AS DueDate, R.ObjectID, ',
     'IFNULL(O.ObjectName, '''') AS ObjectName, R.BranchID, R.StoreID, R.OwnerID, R.KindID, IFNULL(K.CodeName, '''') AS KindName, ',
     'R.Contact, R.Mobile, R.Addr, R.Memo1, R.Memo2, IFNULL(E.iClosed, 0) AS iClosed, R.CreatorID, R.CreatedDate, ',
     '(SELECT COUNT(*) FROM WM_tblWarranty W WHERE W.MRowID = R.MRowID) AS ItemCount ',
     'FROM WM_tblReceipt R LEFT JOIN AD_tblEntry E ON E.MRowID = R.MRowID ',
     'LEFT JOIN CL_tblObjectList O ON O.ObjectID = R.ObjectID ',
     'LEFT JOIN AD_tblSysList K ON K.FilterID = ''WR'' AND K.CodeID = R.KindID) G ', IFNULL(p_Where, ''),
-    ' ORDER BY G.EntryDate DESC, G.EntryID DESC'));
+    ' ORDER BY G.EntryDate DESC, G.EntryID DESC'), 0);
 END$$
 
 -- Header and staged lines: new lines become tickets in the receipt store and holder; lines left out of an edit are
@@ -458,9 +462,9 @@ CREATE PROCEDURE WM_spWarranty_Find(IN p_UserID VARCHAR(20), IN p_TransID VARCHA
   IN p_OwnerID VARCHAR(20), IN p_IsStore TINYINT, IN p_Where TEXT)
 BEGIN
   CALL WM_spWarranty_Set('', 0);
-  SET @WM_p1 = IFNULL(p_StoreID, ''), @WM_p2 = IFNULL(p_OwnerID, ''), @WM_p3 = IFNULL(p_IsStore, 1);
-  CALL WM_spExec(CONCAT('SELECT W.* FROM (SELECT * FROM WM_vwWarranty WHERE WStatus = ''00'' AND (@WM_p3 = 0 OR ',
-    '(StoreID = @WM_p1 AND (@WM_p2 = '''' OR OwnerID = @WM_p2)))) W ', IFNULL(p_Where, ''), ' ORDER BY W.WRDate, W.WRID, W.iRow'));
+  SET @WM_p1 = IFNULL(p_IsStore, 1), @WM_p2 = IFNULL(p_StoreID, ''), @WM_p3 = IF(IFNULL(p_OwnerID, '') = '', '%', p_OwnerID);
+  CALL WM_spExec(CONCAT('SELECT W.* FROM (SELECT * FROM WM_vwWarranty WHERE WStatus = ''00'' AND (? = 0 OR ',
+    '(StoreID = ? AND OwnerID LIKE ?))) W ', IFNULL(p_Where, ''), ' ORDER BY W.WRDate, W.WRID, W.iRow'), 3);
 END$$
 
 -- Recomputes each open ticket's store and holder: the last WM/WS voucher line that moved it, else its receipt.
@@ -507,7 +511,7 @@ CREATE PROCEDURE WM_spWarranty_Search(IN p_MenuID VARCHAR(10), IN p_UserID VARCH
 BEGIN
   CALL WM_spWarranty_Set('', 0);
   CALL WM_spExec(CONCAT('SELECT W.*, W.SeriNo AS WRSeriNo, W.SeriID AS WRSeriID FROM WM_vwWarranty W ', IFNULL(p_Where, ''),
-    ' ORDER BY W.WRDate DESC, W.WRID, W.iRow'));
+    ' ORDER BY W.WRDate DESC, W.WRID, W.iRow'), 0);
 END$$
 
 -- Dashboard: open tickets the user holds.
@@ -538,14 +542,14 @@ CREATE PROCEDURE WM_spWork_Find(IN p_UserID VARCHAR(20), IN p_TransID VARCHAR(5)
   IN p_IsStore TINYINT, IN p_Where TEXT)
 BEGIN
   CALL WM_spWarranty_Set('', 0);
-  SET @WM_p1 = IFNULL(p_StoreID, ''), @WM_p3 = IFNULL(p_IsStore, 0);
+  SET @WM_p1 = IFNULL(p_IsStore, 0), @WM_p2 = IF(IFNULL(p_StoreID, '') = '', '%', p_StoreID);
   CALL WM_spExec(CONCAT('SELECT T.* FROM (SELECT CONCAT(''WW'', SUBSTRING(WRowID, 3)) AS MRowID, WRowID, WWEntryID AS EntryID, ',
-    'WWDate AS EntryDate, WRID, WRDate, DueDate, ObjectID, ObjectName, Contact, Mobile, BranchID, KindID, KindName, ItemID, ',
+    'IFNULL(WWDate, CURDATE()) AS EntryDate, WRID, WRDate, IFNULL(DueDate, WRDate) AS DueDate, ObjectID, ObjectName, Contact, Mobile, BranchID, KindID, KindName, ItemID, ',
     'ItemName, UMName, SeriNo, SeriID, ErrorID, ErrorName, RepairID, RepairName, TestID, TestName, ReasonID, ReasonName, ',
     'RepairedNote, RepairedDate, WWStoreID AS StoreID, WWOwnerID AS OwnerID, WWCreatorID AS CreatorID, STKindID, ',
     'StoreID AS WStoreID, WOwnerID, iClosed, Remark, Memo1 ',
-    'FROM WM_vwWarranty WHERE WStatus = ''00'' AND (@WM_p3 = 0 OR (STKindID = ''5SC'' AND (@WM_p1 = '''' OR StoreID = @WM_p1)))) T ',
-    IFNULL(p_Where, ''), ' ORDER BY T.DueDate, T.WRID'));
+    'FROM WM_vwWarranty WHERE WStatus = ''00'' AND (? = 0 OR (STKindID = ''5SC'' AND StoreID LIKE ?))) T ',
+    IFNULL(p_Where, ''), ' ORDER BY T.DueDate, T.WRID'), 2);
 END$$
 
 CREATE PROCEDURE WM_spWork_Save(IN p_MRowID VARCHAR(15), IN p_EntryID VARCHAR(30), IN p_EntryDate DATETIME(3),
@@ -638,13 +642,13 @@ END$$
 CREATE PROCEDURE WM_spRetest_Find(IN p_UserID VARCHAR(20), IN p_TransID VARCHAR(5), IN p_StoreID VARCHAR(10), IN p_Where TEXT)
 BEGIN
   CALL WM_spWarranty_Set('', 0);
-  SET @WM_p1 = IFNULL(p_StoreID, '');
-  CALL WM_spExec(CONCAT('SELECT T.* FROM (SELECT CONCAT(''WC'', SUBSTRING(WRowID, 3)) AS MRowID, WRowID, WRID, WRDate, DueDate, ',
+  SET @WM_p1 = IF(IFNULL(p_StoreID, '') = '', '%', p_StoreID), @WM_p2 = '6KT';
+  CALL WM_spExec(CONCAT('SELECT T.* FROM (SELECT CONCAT(''WC'', SUBSTRING(WRowID, 3)) AS MRowID, WRowID, WRID, WRDate, IFNULL(DueDate, WRDate) AS DueDate, ',
     'ObjectID, ObjectName, Contact, Mobile, Memo1, Memo2, BranchID, KindID, KindName, ItemID, ItemName, UMName, SeriNo, SeriID, ',
-    'ErrorID, ErrorName, RepairID, RepairName, RepairedNote, TestID, TestName, TesterID, TestedNote, TestedDate, ',
+    'ErrorID, ErrorName, RepairID, RepairName, RepairedNote, TestID, TestName, TesterID, TestedNote, IFNULL(TestedDate, CURDATE()) AS TestedDate, ',
     'StoreID AS WStoreID, WOwnerID, STKindID, iClosed, Remark ',
-    'FROM WM_vwWarranty WHERE WStatus = ''00'' AND STKindID = ''6KT'' AND (@WM_p1 = '''' OR StoreID = @WM_p1)) T ',
-    IFNULL(p_Where, ''), ' ORDER BY T.DueDate, T.WRID'));
+    'FROM WM_vwWarranty WHERE WStatus = ''00'' AND StoreID LIKE ? AND STKindID = ?) T ',
+    IFNULL(p_Where, ''), ' ORDER BY T.DueDate, T.WRID'), 2);
 END$$
 
 CREATE PROCEDURE WM_spRetest_Save(IN p_WRowID VARCHAR(15), IN p_TestID VARCHAR(5), IN p_TesterID VARCHAR(20),
@@ -663,7 +667,7 @@ BEGIN
     'R.EntryDate AS WRDate, R.ObjectID, IFNULL(O.ObjectName, '''') AS ObjectName, T.BranchID, R.KindID, T.StoreID, T.OwnerID, ',
     'R.Contact, R.Mobile, R.Addr, T.Memo1, T.Memo2, IFNULL(E.iClosed, 0) AS iClosed, T.CreatorID, T.CreatedDate ',
     'FROM WM_tblReturn T JOIN WM_tblReceipt R ON R.MRowID = T.WRMRowID LEFT JOIN AD_tblEntry E ON E.MRowID = T.MRowID ',
-    'LEFT JOIN CL_tblObjectList O ON O.ObjectID = R.ObjectID) G ', IFNULL(p_Where, ''), ' ORDER BY G.EntryDate DESC, G.EntryID DESC'));
+    'LEFT JOIN CL_tblObjectList O ON O.ObjectID = R.ObjectID) G ', IFNULL(p_Where, ''), ' ORDER BY G.EntryDate DESC, G.EntryID DESC'), 0);
 END$$
 
 -- Header and staged lines: each line sets its ticket's return status; the receipt closes once all are done.
@@ -807,8 +811,8 @@ END$$
 CREATE PROCEDURE WM_spReport_Out(IN p_OutputName VARCHAR(50), IN p_Name VARCHAR(40), IN p_IsReturn TINYINT)
 BEGIN
   SET @WM_tbl = CONCAT('`z', REPLACE(IFNULL(p_OutputName, ''), '`', ''), '_', p_Name, '`');
-  CALL WM_spExec(CONCAT('DROP TABLE IF EXISTS ', @WM_tbl));
-  CALL WM_spExec(CONCAT('CREATE TABLE ', @WM_tbl, ' AS SELECT * FROM WM_tmpOut'));
+  CALL WM_spExec(CONCAT('DROP TABLE IF EXISTS ', @WM_tbl), 0);
+  CALL WM_spExec(CONCAT('CREATE TABLE ', @WM_tbl, ' AS SELECT * FROM WM_tmpOut'), 0);
   IF IFNULL(p_IsReturn, 0) <> 0 THEN SELECT * FROM WM_tmpOut; END IF;
   DROP TEMPORARY TABLE WM_tmpOut;
 END$$

@@ -68,7 +68,7 @@ Public Class WarrantyTests
         bad("SeriNo") = "" : bad("SeriID") = ""
         items.Rows.Add(bad)
         f.JS_ActionBar1.btnSave.PerformClick()
-        Assert.AreEqual("Ô (Cell) này bắt buộc nhập.", bad.GetColumnError("SeriNo"), "an item with serials needs its serial")
+        Assert.AreEqual("Ô (Cell) này bắt buộc nhập.", bad.GetColumnError("SeriNo"), AppSession.Messages.LastOrDefault)
         Assert.AreEqual(2, f.iStatus, "the receipt stays in adding")
         bad.Delete()
         f.JS_ActionBar1.btnSave.PerformClick()
@@ -87,7 +87,186 @@ Public Class WarrantyTests
         Assert.IsTrue(AppSession.Pump(Function() Application.OpenForms.OfType(Of FR_frmPreview).Any, 10), "the receipt print opens")
     End Sub
 
+    <Test> Public Sub MoveHandsPickedTicketsToRepair()
+        Dim r = NewReceipt("C", "D")
+        Dim f = Open(Of WM_frmMove)("WM", Pick(r, Nothing))
+        f.JS_ActionBar1.btnAdd.PerformClick()
+        f.cmbObjectID.EditValue = "WMTBP"
+        f.cmbStoreID1.EditValue = "WMT4TN" : f.cmbStoreID2.EditValue = "WMT5SC"
+        HeaderClick(f, "ToolsCustomHeaderButtonClick", f.tabControl3, "Item")
+        Assert.AreEqual(2, f.dgvItem.RowCount, "the picker hands on the two tickets")
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, f.iStatus, AppSession.Messages.LastOrDefault)
+        Assert.AreEqual({"WMT5SC", "WMT5SC"}, Where(r))
+    End Sub
+
+    <Test> Public Sub WorkRecordsRepairWithPartAndRefusesPartsOutOfStock()
+        Dim r = NewReceipt("E")
+        Move(r, "WMT4TN", "WMT5SC")
+        Dim f = Open(Of WM_frmWork)("WW")
+        AppSession.CallPrivate(f, "DataFind", " WHERE (T.SeriNo='" & r.Serials(0) & "')")
+        Assert.AreEqual(1, f.dgvList.RowCount)
+        f.JS_ActionBar1.btnEdit.PerformClick()
+        Assert.AreEqual(3, f.iStatus, AppSession.Messages.LastOrDefault)
+        Dim part = f.ItemNew()
+        f.cmbRepairID.EditValue = "1PRT" : f.cmbErrorID.EditValue = "WMTE" : f.cmbReasonID.EditValue = "WMTR"
+        f.cmbStoreID.EditValue = "WMT5SC" : f.cmbOwnerID.EditValue = "ADMIN"
+        part("ItemID") = "WMT-SCREEN" : part("ItemQty") = 99 : part("ServAmt") = 0
+        Dim shortage = 0
+        AppSession.Answer(Function(d)
+                              If TypeOf d Is JS_ShowData Then shortage += 1 : d.DialogResult = DialogResult.Cancel
+                              Return True
+                          End Function)
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, shortage, "more parts than the parts store holds are refused")
+        Assert.AreEqual(3, f.iStatus)
+        Dim stock = PartStock()
+        part("ItemQty") = 1
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, f.iStatus, "shortages: " & shortage)
+        Dim t = Sql("SELECT RepairID, ErrorID, ReasonID FROM WM_tblWarranty WHERE WRowID=@W", "@W", r.Tickets(0)).Rows(0)
+        Assert.AreEqual("1PRT/WMTE/WMTR", t(0) & "/" & t(1) & "/" & t(2))
+        Assert.AreEqual(stock - 1, PartStock(), "the part leaves the parts store")
+    End Sub
+
+    <Test> Public Sub RetestRecordsTheTestResult()
+        Dim r = NewReceipt("F")
+        Move(r, "WMT4TN", "WMT5SC")
+        Repair(r.Tickets(0), "1PRT")
+        Move(r, "WMT5SC", "WMT6KT")
+        Dim f = Open(Of WM_frmRetest)("WC")
+        AppSession.CallPrivate(f, "DataFind", " WHERE (T.SeriNo='" & r.Serials(0) & "')")
+        Assert.AreEqual(1, f.dgvList.RowCount)
+        f.JS_ActionBar1.btnEdit.PerformClick()
+        f.cmbTestID.EditValue = "RTS1"
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, f.iStatus, AppSession.Messages.LastOrDefault)
+        Assert.AreEqual("RTS1/ADMIN", CStr(Sql("SELECT CONCAT(TestID, '/', TesterID) FROM WM_tblWarranty WHERE WRowID=@W", "@W", r.Tickets(0)).Rows(0)(0)))
+    End Sub
+
+    <Test> Public Sub ReturnHandsBackTheRepairedUnitAndClosesTheReceipt()
+        Dim r = NewReceipt("G")
+        Move(r, "WMT4TN", "WMT5SC")
+        Repair(r.Tickets(0), "2RPR1")
+        Move(r, "WMT5SC", "WMT7TH")
+        Dim zalo = 0
+        Dim f = Open(Of WM_frmReturn)("WT", Function(d)
+                                               If TypeOf d Is AD_frmZaloLormenix Then zalo += 1 : d.DialogResult = DialogResult.No
+                                               Return True
+                                           End Function)
+        f.JS_ActionBar1.btnAdd.PerformClick()
+        f.cmbStoreID.EditValue = "WMT7TH"
+        f.txtBarcode.Text = r.EntryID
+        AppSession.CallPrivate(f, "txtSeriScan_KeyDown", f.txtBarcode, New KeyEventArgs(Keys.Enter))
+        Assert.AreEqual(1, f.dgvItem.RowCount, "the receipt's open ticket comes in as a line")
+        Assert.AreEqual("WMTKH", f.txtObjectID.Text)
+        CType(CType(f.dgcItem.DataSource, BindingSource).DataSource, DataTable).Rows(0)("WStatus") = "1T"
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, f.iStatus, AppSession.Messages.LastOrDefault)
+        Assert.AreEqual("1T", CStr(Sql("SELECT WStatus FROM WM_tblWarranty WHERE WRowID=@W", "@W", r.Tickets(0)).Rows(0)(0)))
+        Assert.AreEqual(2, Closed(r), "every ticket returned closes the receipt")
+        Assert.AreEqual(1, zalo)
+    End Sub
+
+    <Test> Public Sub SearchFindsTicketsBySerial()
+        Dim r = NewReceipt("J")
+        Dim f = Open(Of WM_frmSearch)("WZF")
+        AppSession.CallPrivate(f, "DataFind", " WHERE (W.SeriNo LIKE N'%" & r.Serials(0) & "%')")
+        Assert.AreEqual(1, f.dgbList.RowCount)
+        Assert.AreEqual(r.EntryID, f.dgbList.GetRowCellValue(0, "WRID"))
+    End Sub
+
     ' ---- helpers ---------------------------------------------------------------------------------------------------
+    Private Class Receipt
+        Public MRowID, EntryID As String
+        Public Serials As New List(Of String), Tickets As New List(Of String), SeriIDs As New List(Of String)
+    End Class
+
+    ''' <summary>A saved receipt (through the procedures the receipt screen calls) of phones with these serial tags.</summary>
+    Private Shared Function NewReceipt(ParamArray tags() As String) As Receipt
+        Dim r As New Receipt With {.EntryID = "WMT" & tags(0) & Stamp}
+        Dim session = JS_Funs.JS_NewID()
+        For i = 0 To tags.Length - 1
+            r.Serials.Add(Serial(tags(i)))
+            Proc("WM_spReceiptItem_Save1", "@SessionID", session, "@WRowID", "", "@MRowID", "", "@ItemID", "WMT-PHONE", "@SeriNo", r.Serials(i),
+                 "@SoldDate", Date.Today, "@TagsDate", Date.Today, "@ItemQty", 1, "@ServiceAmt", 0, "@RebateAmt", 0, "@Remark", "", "@iRow", i + 1, "@CreatorID", "ADMIN")
+        Next
+        r.MRowID = CStr(Proc("WM_spReceipt_Save", "@MRowID", "", "@EntryID", r.EntryID, "@EntryDate", Date.Today, "@DueDate", Date.Today.AddDays(3),
+            "@ObjectID", "WMTKH", "@BranchID", "CN01", "@StoreID", "WMT4TN", "@OwnerID", "ADMIN", "@KindID", "1BH", "@Contact", "Anh Thử",
+            "@Mobile", "0900000001", "@Addr", "", "@Memo1", "", "@Memo2", "", "@CreatorID", "ADMIN", "@MenuID", "WR", "@iSave", 2,
+            "@SessionID", session).Rows(0)("MRowID"))
+        For Each t As DataRow In Sql("SELECT WRowID, SeriID FROM WM_tblWarranty WHERE MRowID=@M ORDER BY iRow", "@M", r.MRowID).Rows
+            r.Tickets.Add(CStr(t(0))) : r.SeriIDs.Add(CStr(t(1)))
+        Next
+        Return r
+    End Function
+
+    ''' <summary>A handover voucher (TransID WM, as WM_frmMove saves it) of every open ticket of the receipt.</summary>
+    Private Shared Sub Move(r As Receipt, store1 As String, store2 As String)
+        Dim session = JS_Funs.JS_NewID()
+        For i = 0 To r.Tickets.Count - 1
+            Proc("IM_spItemDetail_Save", "@SessionID", session, "@RowID", "", "@MRowID", "", "@ItemID", "WMT-PHONE", "@SeriID", r.SeriIDs(i),
+                 "@SeriNo", r.Serials(i), "@ItemQty", 1, "@Remark", "", "@iTrans", 0, "@OffsetID", 0, "@WRowID", r.Tickets(i), "@iRow", i + 1, "@CreatorID", "ADMIN")
+        Next
+        Proc("IM_spItem_Save", "@MRowID", "", "@EntryID", "WMTM" & JS_Funs.JS_NewID(), "@EntryDate", Date.Today, "@ObjectID", "WMTBP", "@StoreID1", store1,
+             "@StoreID2", store2, "@OwnerID1", "ADMIN", "@OwnerID2", "ADMIN", "@DebtCode", "D0", "@DebtorID", "", "@MOMRowID", "", "@BranchID", "CN01",
+             "@TransID", "WM", "@Memo1", "", "@Memo2", "", "@CreatorID", "ADMIN", "@MenuID", "WM", "@iSave", 2, "@SessionID", session)
+    End Sub
+
+    ''' <summary>The repair result of a ticket, as WM_frmWork saves it (no parts).</summary>
+    Private Shared Sub Repair(ticket As String, result As String)
+        Proc("WM_spWork_Save", "@MRowID", "", "@EntryID", "", "@EntryDate", Date.Today, "@WRowID", ticket, "@StoreID", "WMT5SC", "@OwnerID", "ADMIN",
+             "@ErrorID", "WMTE", "@ReasonID", "WMTR", "@RepairID", result, "@RepairedNote", "", "@CreatorID", "ADMIN", "@MenuID", "WW", "@SessionID", JS_Funs.JS_NewID())
+    End Sub
+
+    ''' <summary>Answers the warranty picker: ticks the receipt's tickets it offers (noting them) and presses "Chọn".</summary>
+    Private Shared Function Pick(r As Receipt, offered As List(Of String)) As Func(Of Form, Boolean)
+        Return Function(d)
+                   Dim w = TryCast(d, WM_frmWarranty)
+                   If w Is Nothing Then Return False
+                   For i = 0 To w.dgvList.RowCount - 1
+                       Dim row = w.dgvList.GetDataRow(i)
+                       If Not r.Serials.Contains(CStr(row("SeriNo"))) Then Continue For
+                       offered?.Add(CStr(row("SeriNo")))
+                       w.dgvList.CheckSelection.SelectRow(row, True)
+                   Next
+                   If w.dgvList.CheckSelection.SelectedCount = 0 Then w.DialogResult = DialogResult.Cancel Else w.JS_PrintBar1.btnPrint.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>The store each ticket of the receipt is in now.</summary>
+    Private Shared Function Where(r As Receipt) As String()
+        Proc("WM_spWarranty_Set", "@SessionID", "", "@iSession", 0)
+        Return Sql("SELECT StoreID FROM WM_tblWarranty WHERE MRowID=@M ORDER BY iRow", "@M", r.MRowID).Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))).ToArray
+    End Function
+
+    Private Shared Function Closed(r As Receipt) As Integer
+        Return CInt(Sql("SELECT iClosed FROM AD_tblEntry WHERE MRowID=@M", "@M", r.MRowID).Rows(0)(0))
+    End Function
+
+    Private Shared Function PartStock() As Decimal
+        Return CDec(Sql("SELECT IFNULL(SUM(ItemQty), 0) FROM IM_vwStock WHERE StoreID='WMT5SC' AND ItemID='WMT-SCREEN'").Rows(0)(0))
+    End Function
+
+    ''' <summary>Presses a tab control's header button (by its Tag) through the form's own handler.</summary>
+    Private Shared Sub HeaderClick(f As Form, handler As String, tabs As DevExpress.XtraTab.XtraTabControl, tag As String)
+        Dim button = tabs.CustomHeaderButtons.Cast(Of DevExpress.XtraTab.Buttons.CustomHeaderButton).First(Function(b) tag.Equals(b.Tag))
+        AppSession.CallPrivate(f, handler, tabs, New DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs(button, Nothing))
+    End Sub
+
+    Private Shared Function Proc(name As String, ParamArray args() As Object) As DataTable
+        With JS_Common.Js_Svr
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = name
+            .SqlParaClear()
+            For i = 0 To args.Length - 1 Step 2
+                .SqlParaAdd(CStr(args(i)), args(i + 1))
+            Next
+            Return .ReturnDataTable()
+        End With
+    End Function
+
     Private Shared Function Serial(tag As String) As String
         Return "WMT" & tag & Stamp
     End Function

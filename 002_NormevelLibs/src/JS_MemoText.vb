@@ -39,10 +39,12 @@ Public Class JS_MemoText
             If value Is Nothing OrElse value Is DBNull.Value Then value = ""
             ' Only strings are trimmed; other types reach the base unchanged.
             If value.GetType.Name = "String" Then value = value.Trim
+            ' Only a changed text is written back: writing during the binding's own push would push again (no end under Mono).
+            Dim _Old As String = MyBase.Text
             MyBase.Text = value
             ' With exactly one binding, the value is pushed to the source at once rather than on
             ' validation.
-            If Me.DataBindings.Count = 1 Then
+            If Me.DataBindings.Count = 1 AndAlso Not MyBase.Text.Equals(_Old) Then
                 Me.DataBindings(0).WriteValue()
             End If
         End Set

@@ -1,0 +1,13 @@
+-- Report WC: Phiếu kiểm tra bảo hành (rows of [z@OutputName_WM_prtRetest]). Loaded by stubs/SqlServer/load-reports.sh, which then
+-- puts WM_prtRetest.frx into FileSource. Re-runnable.
+DELETE FROM FR_tblFastReportSQL WHERE MRowID = 'WMR000000000004';
+DELETE FROM FR_tblFastReportUser WHERE MRowID = 'WMR000000000004';
+DELETE FROM FR_tblFastReportSign WHERE MRowID = 'WMR000000000004';
+DELETE FROM FR_tblFastReport WHERE MRowID = 'WMR000000000004';
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName, ReportTitle, FolderName, FileName, FileSource, CZID, iRow)
+VALUES ('WMR000000000004', 'WC', 'Phiếu kiểm tra bảo hành', 'PHIẾU KIỂM TRA BẢO HÀNH', 'WC', 'WM_prtRetest.frx', NULL, '', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot)
+VALUES ('WMR000000000004', 'DT1', 'SELECT * FROM [z@OutputName_WM_prtRetest]', 0);
+INSERT INTO FR_tblFastReportSign (MRowID, ReportTitle, Title1, Title2, Title3, Title4, Title5, Signer1, Signer2, Signer3,
+  Signer4, Signer5, CreatorID, CreatedDate)
+VALUES ('WMR000000000004', '', 'Người kiểm tra', 'NONE', 'NONE', 'NONE', 'NONE', '[BranchCreator]', '', '', '', '', 'ADMIN', NOW(3));

@@ -1,0 +1,13 @@
+-- Report WM13: Bảng kê hàng nhận bảo hành (rows of [z@OutputName_WM_tmpReceipt]). Loaded by stubs/SqlServer/load-reports.sh, which then
+-- puts WM_rptReceipt.frx into FileSource. Re-runnable.
+DELETE FROM FR_tblFastReportSQL WHERE MRowID = 'WMR000000000011';
+DELETE FROM FR_tblFastReportUser WHERE MRowID = 'WMR000000000011';
+DELETE FROM FR_tblFastReportSign WHERE MRowID = 'WMR000000000011';
+DELETE FROM FR_tblFastReport WHERE MRowID = 'WMR000000000011';
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName, ReportTitle, FolderName, FileName, FileSource, CZID, iRow)
+VALUES ('WMR000000000011', 'WM13', 'Bảng kê hàng nhận bảo hành', 'BẢNG KÊ HÀNG NHẬN BẢO HÀNH', 'WM13', 'WM_rptReceipt.frx', NULL, '', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot)
+VALUES ('WMR000000000011', 'DT1', 'SELECT * FROM [z@OutputName_WM_tmpReceipt] ORDER BY EntryDate, EntryID', 0);
+INSERT INTO FR_tblFastReportSign (MRowID, ReportTitle, Title1, Title2, Title3, Title4, Title5, Signer1, Signer2, Signer3,
+  Signer4, Signer5, CreatorID, CreatedDate)
+VALUES ('WMR000000000011', '', 'Người lập biểu', 'NONE', 'NONE', 'NONE', 'NONE', '[BranchCreator]', '', '', '', '', 'ADMIN', NOW(3));

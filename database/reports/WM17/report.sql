@@ -1,0 +1,13 @@
+-- Report WM17: Bảng kê hàng trả hoàn tiền (rows of [z@OutputName_WM_tmpRefund]). Loaded by stubs/SqlServer/load-reports.sh, which then
+-- puts WM_rptRefund.frx into FileSource. Re-runnable.
+DELETE FROM FR_tblFastReportSQL WHERE MRowID = 'WMR000000000015';
+DELETE FROM FR_tblFastReportUser WHERE MRowID = 'WMR000000000015';
+DELETE FROM FR_tblFastReportSign WHERE MRowID = 'WMR000000000015';
+DELETE FROM FR_tblFastReport WHERE MRowID = 'WMR000000000015';
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName, ReportTitle, FolderName, FileName, FileSource, CZID, iRow)
+VALUES ('WMR000000000015', 'WM17', 'Bảng kê hàng trả hoàn tiền', 'BẢNG KÊ HÀNG TRẢ HOÀN TIỀN', 'WM17', 'WM_rptRefund.frx', NULL, '', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot)
+VALUES ('WMR000000000015', 'DT1', 'SELECT * FROM [z@OutputName_WM_tmpRefund] ORDER BY EntryDate, EntryID', 0);
+INSERT INTO FR_tblFastReportSign (MRowID, ReportTitle, Title1, Title2, Title3, Title4, Title5, Signer1, Signer2, Signer3,
+  Signer4, Signer5, CreatorID, CreatedDate)
+VALUES ('WMR000000000015', '', 'Người lập biểu', 'NONE', 'NONE', 'NONE', 'NONE', '[BranchCreator]', '', '', '', '', 'ADMIN', NOW(3));
