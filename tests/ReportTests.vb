@@ -87,4 +87,103 @@ Public Class ReportTests
         Assert.AreEqual(2, CInt(Scalar("SELECT COUNT(*) FROM AD_tblAuditLogs WHERE EntryID = 'ADA' AND ActionID IN ('Print', 'Preview') AND UserID = 'ADMIN' AND CreatedDate >= '" & since.ToString("yyyy-MM-dd HH:mm:ss") & "'")))
         Assert.IsEmpty(AppSession.Messages)
     End Sub
+    <Test> Public Sub AuditLogPrintShowsTheRowsFoundAndExportsToPdf()
+        Dim main = AppSession.OpenMain()
+        JS_Common.JS_OutputName = "ADMINFR"
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADL"})
+        Dim logs = main.MdiChildren.OfType(Of AD_rptAuditLogs).Single
+        Dim pv = Preview(main, Sub() logs.JS_PrintBar1.btnPrint.PerformClick())
+        Dim text = PageText(pv)
+        Dim rows = CInt(Scalar("SELECT COUNT(*) FROM [zADMINFR_AD_tmpAuditLogs]"))
+        Assert.That(rows, [Is].GreaterThan(0), "today's log has the ADL run")
+        StringAssert.Contains("NHẬT KÝ SỬ DỤNG PHẦN MỀM", text)
+        StringAssert.Contains("Tổng số lượt: " & rows, text)
+        Assert.AreEqual(rows, System.Text.RegularExpressions.Regex.Matches(text, "(?m)^\d\d/\d\d/\d{4} \d\d:\d\d$").Count, "one line per row")
+        StringAssert.Contains("ADL " & CStr(Scalar("SELECT MenuName FROM AD_tblMenuList WHERE MenuID = 'ADL'")), text)
+        StringAssert.Contains("Từ ngày " & JS_Common.JS_CurrentDate.ToString("dd/MM/yyyy"), text)
+
+        ' Export to PDF (as the e-mail button does) and the export entry's audit row.
+        Dim pdf = CStr(CallByName(Prop(pv, "PrintFR"), "ExpPdf", CallType.Method, ""))
+        StringAssert.EndsWith("AD_rptAuditLogs-" & Today.ToString("yyMMdd") & ".pdf", pdf)
+        Assert.AreEqual("%PDF", System.Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(pdf), 0, 4))
+        AppSession.Answer(Function(f)
+                              f.DialogResult = DialogResult.Cancel
+                              Return True
+                          End Function)
+        Dim export = pv.prcFastReport.ToolBar.Items("btnSave").SubItems("PDFExport")
+        export.RaiseClick()
+        Assert.AreEqual(1, CInt(Scalar("SELECT COUNT(*) FROM AD_tblAuditLogs WHERE ActionID = 'PdfExported' AND MenuID = 'ADL' AND UserID = 'ADMIN' AND CreatedDate >= NOW() - INTERVAL 1 MINUTE")))
+    End Sub
+
+    <Test> Public Sub ManagerAddsATemplateWithItsSqlAndThePrintUsesIt()
+        Dim main = AppSession.OpenMain()
+        Exec("DELETE FROM FR_tblFastReportSQL WHERE MRowID IN (SELECT MRowID FROM FR_tblFastReport WHERE ReportID = 'ZZT')")
+        Exec("DELETE FROM FR_tblFastReport WHERE ReportID = 'ZZT'")
+        main.btnReport.PerformClick()
+        Dim mgr = main.MdiChildren.OfType(Of FR_frmManager).Single
+        mgr.JS_ActionBar1.btnAdd.PerformClick()
+        mgr.txtReportID.Text = "ZZT"
+        mgr.txtReportName.Text = ""
+        mgr.txtReportTitle.Text = ""
+        mgr.txtFolderName.Text = "ZZT"
+        mgr.txtFileName.Text = TemplateFile("ZZT_Users.frx", "DANH SÁCH NGƯỜI DÙNG")
+        mgr.JS_ActionBar1.btnSave.PerformClick()
+        Assert.IsNotEmpty(JS_Common.JS_ErrorPro.GetError(mgr.txtReportName), "an empty name is refused by the save check")
+        Assert.AreEqual(0, CInt(Scalar("SELECT COUNT(*) FROM FR_tblFastReport WHERE ReportID = 'ZZT'")))
+
+        mgr.txtReportName.Text = "Người dùng"
+        mgr.txtReportTitle.Text = "DANH SÁCH NGƯỜI DÙNG"
+        mgr.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual("ZZT_Users.frx", Scalar("SELECT FileName FROM FR_tblFastReport WHERE ReportID = 'ZZT'"))
+        ' Its query, in the SQL editor opened from the manager's SQL grid.
+        AppSession.Answer(Function(f)
+                              Dim ed = TryCast(f, FR_frmReportSql)
+                              If ed Is Nothing OrElse Not ed.Visible Then Return False
+                              ed.JS_ActionBar1.btnAdd.PerformClick()
+                              ed.txtDataID.Text = "DT1"
+                              ed.txtSQLQuery.Text = "SELECT UserID, UserName FROM AD_tblUserList WHERE UserID = '@EntryID'"
+                              ed.JS_ActionBar1.btnSave.PerformClick()
+                              ed.DialogResult = DialogResult.OK
+                              Return True
+                          End Function)
+        AppSession.CallPrivate(mgr, "dgcSql_DoubleClick", mgr.dgcSql, EventArgs.Empty)
+        Assert.AreEqual(1, mgr.dgvSql.RowCount)
+
+        Dim text = PageText(Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZT", .EntryID = "NV01"})))
+        StringAssert.Contains("DANH SÁCH NGƯỜI DÙNG", text)
+        StringAssert.Contains("NV01 Nhân viên tiếp nhận", text)
+        StringAssert.DoesNotContain("ADMIN", text)
+    End Sub
+
+    <Test> Public Sub SavedDefaultTemplateComesFirstAndIsPrinted()
+        Dim main = AppSession.OpenMain()
+        Exec("DELETE FROM FR_tblFastReportUser WHERE ReportID = 'ZZD'")
+        Exec("DELETE FROM FR_tblFastReport WHERE ReportID = 'ZZD'")
+        Dim info As New FR_spReportList With {.ReportID = "ZZD"}
+        info.ListLoad()
+        For Each t In {"A", "B"}
+            info.ListAdd()("FileName") = "ZZD_" & t & ".frx"
+            info.ListPosition()("FolderName") = "ZZD"
+            info.RptSource = JS_Funs.JS_File2Byte(TemplateFile("ZZD_" & t & ".frx", "MẪU " & t))
+            info.ListSave(True)
+        Next
+        Dim pv = Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZD"}))
+        StringAssert.Contains("MẪU A", PageText(pv))
+        ' Picks the second template in the list and saves it as the user's default.
+        pv.dgvList.FocusedRowHandle = 1
+        CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListBind.Position = 1
+        pv.prcFastReport.ToolBar.Items.Single(Function(i) i.Text = "Lưu làm báo cáo mở mặc định.").RaiseClick()
+        Assert.AreEqual("ZZD_B.frx", CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListData.Rows(0)("FileName"))
+        StringAssert.Contains("MẪU B", PageText(Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZD"}))))
+    End Sub
+
+    <Test> Public Sub ReportSqlGetsTheTokensOfThePrint()
+        JS_Common.JS_OutputName = "ADMIN1"
+        Dim print As New FR_clsReportPrint With {.ParaFR = New JS_ParaFR With {.Date1 = #2026-03-01#, .Date2 = #2026-03-31#,
+            .PeriodID1 = "2026/03", .PeriodID2 = "2026/04", .EntryID = "PN001"}}
+        Dim sql = CStr(AppSession.CallPrivate(print, "SetSQLText", "SELECT * FROM [z@OutputName_X] WHERE D BETWEEN '@Date1' AND '@date2' " &
+                                                                     "AND P BETWEEN '@PeriodID1' AND '@PeriodID2' AND E = '@EntryID'"))
+        Assert.AreEqual("SELECT * FROM [zADMIN1_X] WHERE D BETWEEN '" & CStr(#2026-03-01#) & "' AND '" & CStr(#2026-03-31#) & "' " &
+                        "AND P BETWEEN '2026/03' AND '2026/04' AND E = 'PN001'", sql)
+    End Sub
 End Class

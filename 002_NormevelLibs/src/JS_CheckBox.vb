@@ -28,9 +28,7 @@ Public Class JS_CheckBox
         Set(ByVal value As Boolean)
             MyBase.Checked = value
 
-            If Me.DataBindings.Count = 1 Then
-                Me.DataBindings(0).WriteValue()
-            End If
+            JS_WriteBinding(Me)
         End Set
     End Property
 

@@ -92,7 +92,7 @@ Imports DevExpress.XtraEditors.Repository
             If Value Is DBNull.Value Then Value = ""
             If Value.GetType.Name = "String" Then Value = Value.Trim
             MyBase.Text = Value
-            If (Me.DataBindings.Count = 1) Then Me.DataBindings(0).WriteValue()
+            JS_WriteBinding(Me)
         End Set
     End Property
 #End Region
@@ -144,7 +144,7 @@ End Class
         If MinValue > MaxValue AndAlso Not MaxValue < 0 Then MinValue = -1
         If MinValue <> -1 AndAlso Value < MinValue Then Value = MinValue
         If MaxValue <> -1 AndAlso Value > MaxValue Then Value = MaxValue
-        If (Me.DataBindings.Count = 1) Then Me.DataBindings(0).WriteValue()
+        JS_WriteBinding(Me)
     End Sub
 End Class
 <System.ComponentModel.ToolboxItem(False)> Public Class JS_CalcEditX
@@ -233,7 +233,7 @@ End Class
                 Me.EditValue = Today
                 Me.DateTime = Today
             End If
-            If (Me.DataBindings.Count = 1) Then Me.DataBindings(0).WriteValue()
+            JS_WriteBinding(Me)
         End Set
     End Property
 

@@ -363,6 +363,20 @@ Module JS_Funs
     ''' Returns True when the control holds no usable value. It then sets the error icon and focus
     ''' on that control. Unsupported control types return False and count as filled.
     ''' </summary>
+    Private ReadOnly JS_Writing As New HashSet(Of Control)
+    ''' <summary>
+    ''' Writes the editor's one binding back to its row at once. Mono's binding pushes the row's change straight
+    ''' back into the editor's Text, which would write again without end; a write already running is not repeated,
+    ''' as .NET's Binding does.
+    ''' </summary>
+    Public Sub JS_WriteBinding(ByVal Ctrl As Control)
+        If Ctrl.DataBindings.Count <> 1 OrElse Not JS_Writing.Add(Ctrl) Then Return
+        Try
+            Ctrl.DataBindings(0).WriteValue()
+        Finally
+            JS_Writing.Remove(Ctrl)
+        End Try
+    End Sub
     Public Function JS_ErrorValidate(ByRef Ctrl As Object, Optional ByVal _Msg As String = "") As Boolean
         Dim O As String = Nothing
         If TypeOf Ctrl Is JS_Combo Then

@@ -42,9 +42,7 @@ Public Class JS_MemoText
             MyBase.Text = value
             ' With exactly one binding, the value is pushed to the source at once rather than on
             ' validation.
-            If Me.DataBindings.Count = 1 Then
-                Me.DataBindings(0).WriteValue()
-            End If
+            JS_WriteBinding(Me)
         End Set
     End Property
 

@@ -388,7 +388,7 @@ Public Class TdsWriter
                 Dim d = Convert.ToDecimal(v, inv)
                 Dim bits = Decimal.GetBits(d)
                 Dim curScale = (bits(3) >> 16) And &HFF
-                Dim mag = New BigInteger(CUInt(bits(2))) << 64 Or New BigInteger(CUInt(bits(1))) << 32 Or New BigInteger(CUInt(bits(0)))
+                Dim mag = New BigInteger(CUInt(bits(2) And &HFFFFFFFFL)) << 64 Or New BigInteger(CUInt(bits(1) And &HFFFFFFFFL)) << 32 Or New BigInteger(CUInt(bits(0) And &HFFFFFFFFL))
                 If curScale < t.Scale Then
                     mag *= BigInteger.Pow(10, t.Scale - curScale)
                 ElseIf curScale > t.Scale Then
