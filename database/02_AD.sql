@@ -245,10 +245,17 @@ BEGIN
   SELECT ModuleID, ModuleName, iRow FROM AD_tblModuleList ORDER BY iRow, ModuleID;
 END$$
 
+-- The menu tree of the user signed in on this connection (AD_spUserList_Veri lists it online): the menus the user
+-- may run in some branch, and the parents of those; role 9, or a connection with no signed-in user, sees every menu.
 CREATE PROCEDURE AD_spMenuList_Get()
 BEGIN
-  SELECT MenuID, MenuName, Tooltips, ModuleID, ParentID, IsParent, iRow
-  FROM AD_tblMenuList ORDER BY ModuleID, iRow, MenuID;
+  DECLARE v_UserID VARCHAR(20) DEFAULT (SELECT UserID FROM AD_tblUserOnline WHERE ConnectionID = CONNECTION_ID());
+  SELECT M.MenuID, M.MenuName, M.Tooltips, M.ModuleID, M.ParentID, M.IsParent, M.iRow
+  FROM AD_tblMenuList M
+  WHERE v_UserID IS NULL OR EXISTS (SELECT 1 FROM AD_tblUserList U WHERE U.UserID = v_UserID AND U.UserRoles >= 9)
+     OR EXISTS (SELECT 1 FROM AD_tblMenuAllow A JOIN AD_tblMenuList C ON C.MenuID = A.MenuID
+                WHERE A.UserID = v_UserID AND A.IsRun = 1 AND (C.MenuID = M.MenuID OR (M.IsParent = 1 AND C.ParentID = M.MenuID)))
+  ORDER BY M.ModuleID, M.iRow, M.MenuID;
 END$$
 
 CREATE PROCEDURE AD_spMenuList_Edit(IN p_ModuleID VARCHAR(5))
@@ -320,7 +327,9 @@ END$$
 -- Branches where the user may run the menu.
 CREATE PROCEDURE AD_spBranchList_Allow(IN p_UserID VARCHAR(20), IN p_MenuID VARCHAR(10))
 BEGIN
-  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked
+  SELECT B.BranchID, B.BranchName, B.BranchAddr, B.CodeID, B.IsLocked,
+         JS_fnBit((SELECT MAX(A.IsEdit) FROM AD_tblMenuAllow A WHERE A.UserID = p_UserID AND A.BranchID = B.BranchID
+                   AND (IFNULL(p_MenuID, '') = '' OR A.MenuID = p_MenuID))) AS IsEdit
   FROM AD_tblBranchList B
   WHERE B.IsLocked = 0
     AND EXISTS (SELECT 1 FROM AD_tblMenuAllow A
@@ -505,8 +514,12 @@ BEGIN
                            p_UserGrpID, 0, '', 1);
 END$$
 
+-- A group that users still belong to is kept (the error makes the screen keep its row).
 CREATE PROCEDURE AD_spUserGrp_Del(IN p_UserGrpID VARCHAR(5), IN p_MenuID VARCHAR(10), IN p_CreatorID VARCHAR(20))
 BEGIN
+  IF EXISTS (SELECT 1 FROM AD_tblUserList WHERE UserGrpID = p_UserGrpID) THEN
+    SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Nhóm người dùng đang được sử dụng.';
+  END IF;
   DELETE FROM AD_tblUserGrp WHERE UserGrpID = p_UserGrpID;
   CALL AD_spAuditLogs_Save(IFNULL(p_MenuID, 'AUG'), p_CreatorID, 'Delete', p_UserGrpID, p_UserGrpID, 0, '', 1);
 END$$
@@ -542,7 +555,7 @@ END$$
 CREATE PROCEDURE AD_spPeriodList_Get(IN p_iPeriodic INT)
 BEGIN
   SELECT PeriodID, PeriodName, Date1, Date2, iPeriodic
-  FROM AD_tblPeriodList WHERE iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;
+  FROM AD_tblPeriodList WHERE p_iPeriodic = 0 OR iPeriodic = IFNULL(p_iPeriodic, 1) ORDER BY PeriodID;  -- 0: every period (report pickers)
 END$$
 
 CREATE PROCEDURE AD_spSetup_Load(IN p_BranchID VARCHAR(5))
@@ -605,10 +618,17 @@ BEGIN
 END$$
 
 -- A document by number. Module files may replace this with a version that returns their header columns.
+-- A transaction's module may add its header columns: <ModuleID>_spEntry_Get(p_EntryID, p_TransID) when it exists.
 CREATE PROCEDURE AD_spEntry_Get(IN p_EntryID VARCHAR(30), IN p_TransID VARCHAR(5))
 BEGIN
+  DECLARE v_Hook VARCHAR(64) DEFAULT CONCAT(IFNULL((SELECT ModuleID FROM AD_tblTransList WHERE TransID = p_TransID), ''), '_spEntry_Get');
+  IF EXISTS (SELECT 1 FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA = DATABASE() AND ROUTINE_NAME = v_Hook) THEN
+    SET @AD_sql = CONCAT('CALL ', v_Hook, '(?, ?)'), @AD_p1 = p_EntryID, @AD_p2 = p_TransID;
+    PREPARE AD_st FROM @AD_sql; EXECUTE AD_st USING @AD_p1, @AD_p2; DEALLOCATE PREPARE AD_st;
+  ELSE
   SELECT MRowID, TransID, EntryID, EntryDate, BranchID, ObjectID, CreatorID, CreatedDate, iClosed, iLocked
   FROM AD_tblEntry WHERE EntryID = TRIM(p_EntryID) AND (IFNULL(p_TransID, '') = '' OR TransID = p_TransID);
+  END IF;
 END$$
 
 -- iCount > 0: the new code / number exists already. Codes of other modules' catalogs (CLS, CLI, ...) go to the

@@ -91,8 +91,10 @@ Imports DevExpress.XtraEditors.Repository
             If Value Is Nothing Then Value = ""
             If Value Is DBNull.Value Then Value = ""
             If Value.GetType.Name = "String" Then Value = Value.Trim
+            ' Only a changed text is written back: writing during the binding's own push would push again (no end under Mono).
+            Dim _Old As String = MyBase.Text
             MyBase.Text = Value
-            JS_WriteBinding(Me)
+            If (Me.DataBindings.Count = 1) AndAlso Not MyBase.Text.Equals(_Old) Then Me.DataBindings(0).WriteValue()
         End Set
     End Property
 #End Region
@@ -144,7 +146,7 @@ End Class
         If MinValue > MaxValue AndAlso Not MaxValue < 0 Then MinValue = -1
         If MinValue <> -1 AndAlso Value < MinValue Then Value = MinValue
         If MaxValue <> -1 AndAlso Value > MaxValue Then Value = MaxValue
-        JS_WriteBinding(Me)
+        If (Me.DataBindings.Count = 1) Then Me.DataBindings(0).WriteValue()
     End Sub
 End Class
 <System.ComponentModel.ToolboxItem(False)> Public Class JS_CalcEditX
@@ -233,7 +235,7 @@ End Class
                 Me.EditValue = Today
                 Me.DateTime = Today
             End If
-            JS_WriteBinding(Me)
+            If (Me.DataBindings.Count = 1) Then Me.DataBindings(0).WriteValue()
         End Set
     End Property
 

@@ -39,10 +39,13 @@ Public Class JS_MemoText
             If value Is Nothing OrElse value Is DBNull.Value Then value = ""
             ' Only strings are trimmed; other types reach the base unchanged.
             If value.GetType.Name = "String" Then value = value.Trim
+            Dim _Old As String = MyBase.Text
             MyBase.Text = value
-            ' With exactly one binding, the value is pushed to the source at once rather than on
-            ' validation.
-            JS_WriteBinding(Me)
+            ' With exactly one binding, a changed value is pushed to the source at once rather than on
+            ' validation (as JS_TextBox does).
+            If Me.DataBindings.Count = 1 AndAlso Not MyBase.Text.Equals(_Old) Then
+                Me.DataBindings(0).WriteValue()
+            End If
         End Set
     End Property
 
