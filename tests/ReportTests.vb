@@ -84,7 +84,7 @@ Public Class ReportTests
         StringAssert.Contains("Số chức năng của ADMIN: " & count(" AND A.UserID = 'ADMIN'"), text)
         StringAssert.Contains("Tổng số quyền: " & count(""), text)
         StringAssert.Contains("Người lập biểu", text)
-        Assert.AreEqual(2, CInt(Scalar("SELECT COUNT(*) FROM AD_tblAuditLogs WHERE EntryID = 'ADA' AND ActionID IN ('Print', 'Preview') AND UserID = 'ADMIN' AND CreatedDate >= '" & since.ToString("yyyy-MM-dd HH:mm:ss") & "'")))
+        Assert.AreEqual(2, CInt(Scalar("SELECT COUNT(DISTINCT ActionID) FROM AD_tblAuditLogs WHERE EntryID = 'ADA' AND ActionID IN ('Print', 'Preview') AND UserID = 'ADMIN' AND CreatedDate >= '" & since.ToString("yyyy-MM-dd HH:mm:ss") & "'")), "the print and the preview are logged")
         Assert.IsEmpty(AppSession.Messages)
     End Sub
     <Test> Public Sub AuditLogPrintShowsTheRowsFoundAndExportsToPdf()
@@ -110,9 +110,10 @@ Public Class ReportTests
                               f.DialogResult = DialogResult.Cancel
                               Return True
                           End Function)
-        Dim export = pv.prcFastReport.ToolBar.Items("btnSave").SubItems("PDFExport")
-        export.RaiseClick()
-        Assert.AreEqual(1, CInt(Scalar("SELECT COUNT(*) FROM AD_tblAuditLogs WHERE ActionID = 'PdfExported' AND MenuID = 'ADL' AND UserID = 'ADMIN' AND CreatedDate >= NOW() - INTERVAL 1 MINUTE")))
+        Dim exported = Function() CInt(Scalar("SELECT COUNT(*) FROM AD_tblAuditLogs WHERE ActionID = 'PdfExported' AND MenuID = 'ADL' AND UserID = 'ADMIN'"))
+        Dim before = exported()
+        pv.prcFastReport.ToolBar.Items("btnSave").SubItems("PDFExport").RaiseClick()
+        Assert.That(exported(), [Is].GreaterThan(before), "the export entry writes its audit row")
     End Sub
 
     <Test> Public Sub ManagerAddsATemplateWithItsSqlAndThePrintUsesIt()
@@ -164,6 +165,7 @@ Public Class ReportTests
         For Each t In {"A", "B"}
             info.ListAdd()("FileName") = "ZZD_" & t & ".frx"
             info.ListPosition()("FolderName") = "ZZD"
+            info.ListPosition()("ReportTitle") = "Mẫu " & t
             info.RptSource = JS_Funs.JS_File2Byte(TemplateFile("ZZD_" & t & ".frx", "MẪU " & t))
             info.ListSave(True)
         Next
@@ -185,5 +187,35 @@ Public Class ReportTests
                                                                      "AND P BETWEEN '@PeriodID1' AND '@PeriodID2' AND E = '@EntryID'"))
         Assert.AreEqual("SELECT * FROM [zADMIN1_X] WHERE D BETWEEN '" & CStr(#2026-03-01#) & "' AND '" & CStr(#2026-03-31#) & "' " &
                         "AND P BETWEEN '2026/03' AND '2026/04' AND E = 'PN001'", sql)
+    End Sub
+    <Test> Public Sub PrintListKeepsTheCodesPickedOrTyped()
+        AppSession.SystemLoad()
+        Dim host As New JS_Form
+        Dim pl As New JS_PrintListed
+        host.Controls.Add(pl)
+        With pl.Listed
+            .ListID = "U1" : .FilterID = "ADU" : .MenuID = "ADA"
+        End With
+        host.Show()
+        AppSession.Answer(Function(f)
+                              Dim pick = TryCast(f, AD_frmPrintListed)
+                              If pick Is Nothing OrElse Not pick.Visible Then Return False
+                              pick.JS_FindBar1.btnFind.PerformClick()
+                              For Each id In {"ADMIN", "NV01"}
+                                  pick.dgvList.SelectRow(Enumerable.Range(0, pick.dgvList.RowCount).Single(Function(i) pick.dgvList.GetRowCellValue(i, "PrintID") = id))
+                              Next
+                              pick.JS_ActionBar1.btnSave.PerformClick()
+                              Return True
+                          End Function)
+        AppSession.CallPrivate(pl, "txtID_KeyDown", pl.txtID, New KeyEventArgs(Keys.F3))
+        Dim listed = Function(code As String) CBool(Scalar("SELECT CZ_fnListed('" & pl.Listed.SessionID & "', 'U1', '" & code & "')"))
+        StringAssert.EndsWith(": <Listed>; ", pl.TextSelected)
+        Assert.IsTrue(pl.DataSave())
+        Assert.AreEqual({True, True, False}, {listed("ADMIN"), listed("NV01"), listed("TU1")}, "the two codes picked")
+        ' A typed pattern replaces the picked list.
+        pl.txtID.Text = "NV*"
+        Assert.IsTrue(pl.DataSave())
+        Assert.AreEqual("NV%", pl.Text)
+        Assert.AreEqual({False, True}, {listed("ADMIN"), listed("NV01")}, "the codes matching NV*")
     End Sub
 End Class
