@@ -159,6 +159,7 @@ Public Class ReportTests
     <Test> Public Sub SavedDefaultTemplateComesFirstAndIsPrinted()
         Dim main = AppSession.OpenMain()
         Exec("DELETE FROM FR_tblFastReportUser WHERE ReportID = 'ZZD'")
+        Exec("DELETE FROM FR_tblFastReportSign WHERE MRowID IN (SELECT MRowID FROM FR_tblFastReport WHERE ReportID = 'ZZD')")
         Exec("DELETE FROM FR_tblFastReport WHERE ReportID = 'ZZD'")
         Dim info As New FR_spReportList With {.ReportID = "ZZD"}
         info.ListLoad()
@@ -176,7 +177,19 @@ Public Class ReportTests
         CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListBind.Position = 1
         pv.prcFastReport.ToolBar.Items.Single(Function(i) i.Text = "Lưu làm báo cáo mở mặc định.").RaiseClick()
         Assert.AreEqual("ZZD_B.frx", CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListData.Rows(0)("FileName"))
-        StringAssert.Contains("MẪU B", PageText(Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZD"}))))
+        pv = Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZD"}))
+        StringAssert.Contains("MẪU B", PageText(pv))
+        ' Its signers dialog: a title set there replaces the template's heading on the re-print.
+        AppSession.Answer(Function(f)
+                              Dim sign = TryCast(f, FR_frmReportSign)
+                              If sign Is Nothing OrElse Not sign.Visible Then Return False
+                              sign.JS_ActionBar1.btnEdit.PerformClick()
+                              sign.txtReportTitle.Text = "MẪU B ĐÃ KÝ"
+                              sign.JS_ActionBar1.btnSave.PerformClick()
+                              Return True
+                          End Function)
+        pv.prcFastReport.ToolBar.Items.Single(Function(i) i.Text = "Danh sách người ký báo cáo.").RaiseClick()
+        StringAssert.Contains("MẪU B ĐÃ KÝ", PageText(pv))
     End Sub
 
     <Test> Public Sub ReportSqlGetsTheTokensOfThePrint()
