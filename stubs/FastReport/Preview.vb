@@ -88,7 +88,7 @@ Namespace FastReport.Preview
         Inherits UserControl
         Private ReadOnly Strip As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
         Private ReadOnly Scroller As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = Color.DarkGray}
-        Private ReadOnly Canvas As New PageCanvas
+        Private ReadOnly Canvas As New PageCanvas With {.Dock = DockStyle.Fill}
         Private StripState As String = ""
         Private _Zoom As Single = 1
         Friend Report As Report
@@ -207,34 +207,45 @@ Namespace FastReport.Preview
         End Function
     End Class
 
-    ''' <summary>The pages one under another, scaled by Zoom.</summary>
+    ''' <summary>The pages one under another, scaled by Zoom, on a scrolled surface (a control as tall as a long
+    ''' report would pass the window system's size limit).</summary>
     Friend Class PageCanvas
-        Inherits Control
+        Inherits Panel
         Friend Pages As New List(Of PreparedPage)
         Friend Zoom As Single = 1
         Friend Offset As New Point(10, 10)
 
         Public Sub New()
             DoubleBuffered = True
+            AutoScroll = True
             BackColor = Color.DarkGray
+        End Sub
+
+        Protected Overrides Sub OnScroll(se As ScrollEventArgs)
+            MyBase.OnScroll(se)
+            Invalidate()
         End Sub
 
         Friend Sub Relayout()
             Dim w = If(Pages.Count = 0, 0, Pages.Max(Function(p) p.Width)) * Zoom + Offset.X * 2
             Dim h = Pages.Sum(Function(p) p.Height * Zoom + Offset.Y) + Offset.Y
-            Size = New Size(CInt(w), CInt(h))
+            AutoScrollMinSize = New Size(CInt(w), CInt(h))
             Invalidate()
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
+            e.Graphics.TranslateTransform(AutoScrollPosition.X, AutoScrollPosition.Y)
             Dim y As Single = Offset.Y
             For Each p In Pages
-                Dim state = e.Graphics.Save()
-                e.Graphics.TranslateTransform(Offset.X, y)
-                e.Graphics.ScaleTransform(Zoom, Zoom)
-                Painter.DrawPage(e.Graphics, p)
-                e.Graphics.Restore(state)
+                Dim top = y + AutoScrollPosition.Y
+                If top < ClientSize.Height AndAlso top + p.Height * Zoom > 0 Then
+                    Dim state = e.Graphics.Save()
+                    e.Graphics.TranslateTransform(Offset.X, y)
+                    e.Graphics.ScaleTransform(Zoom, Zoom)
+                    Painter.DrawPage(e.Graphics, p)
+                    e.Graphics.Restore(state)
+                End If
                 y += p.Height * Zoom + Offset.Y
             Next
         End Sub
