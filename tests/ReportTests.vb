@@ -150,10 +150,23 @@ Public Class ReportTests
         AppSession.CallPrivate(mgr, "dgcSql_DoubleClick", mgr.dgcSql, EventArgs.Empty)
         Assert.AreEqual(1, mgr.dgvSql.RowCount)
 
-        Dim text = PageText(Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZT", .EntryID = "NV01"})))
+        Dim pv = Preview(main, Sub() JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ZZT", .EntryID = "NV01"}))
+        Dim text = PageText(pv)
         StringAssert.Contains("DANH SÁCH NGƯỜI DÙNG", text)
         StringAssert.Contains("NV01 Nhân viên tiếp nhận", text)
         StringAssert.DoesNotContain("ADMIN", text)
+        ' The preview's editor button: a new title saved there keeps the template's file.
+        AppSession.Answer(Function(f)
+                              Dim ed = TryCast(f, FR_frmReportList)
+                              If ed Is Nothing OrElse Not ed.Visible Then Return False
+                              ed.JS_ActionBar1.btnEdit.PerformClick()
+                              ed.txtReportTitle.Text = "NGƯỜI DÙNG ĐÃ SỬA"
+                              ed.JS_ActionBar1.btnSave.PerformClick()
+                              ed.DialogResult = DialogResult.OK
+                              Return True
+                          End Function)
+        pv.btnEditor.PerformClick()
+        Assert.AreEqual({"NGƯỜI DÙNG ĐÃ SỬA", "ZZT_Users.frx"}, {Scalar("SELECT ReportTitle FROM FR_tblFastReport WHERE ReportID = 'ZZT'"), Scalar("SELECT FileName FROM FR_tblFastReport WHERE ReportID = 'ZZT'")})
     End Sub
 
     <Test> Public Sub SavedDefaultTemplateComesFirstAndIsPrinted()
