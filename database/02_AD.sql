@@ -645,7 +645,9 @@ BEGIN
 END$$
 
 -- Renames an AD code in every AD table that holds it, or a document number in the registry. Codes of other
--- modules go to <Module>_spChangeKey_Run (same parameters) when it exists.
+-- modules go to <Module>_spChangeKey_Run (same parameters) when it exists. The screen sends a code that exists
+-- already only when "merge" is ticked: the old code's rows then join the existing code and the old rows left over
+-- (their key was taken) are dropped.
 CREATE PROCEDURE AD_spChangeKey_Run(IN p_UserID VARCHAR(20), IN p_MenuID VARCHAR(10), IN p_MRowID VARCHAR(25),
   IN p_EntryID1 VARCHAR(30), IN p_EntryID2 VARCHAR(30), IN p_OutputName VARCHAR(50))
 BEGIN
@@ -655,6 +657,11 @@ BEGIN
       UPDATE IGNORE AD_tblBranchList SET BranchID = p_EntryID2 WHERE BranchID = p_EntryID1;
       UPDATE IGNORE AD_tblMenuAllow SET BranchID = p_EntryID2 WHERE BranchID = p_EntryID1;
       UPDATE IGNORE AD_tblSetup SET BranchID = p_EntryID2 WHERE BranchID = p_EntryID1;
+      IF p_EntryID1 <> p_EntryID2 THEN
+        DELETE FROM AD_tblBranchList WHERE BranchID = p_EntryID1;
+        DELETE FROM AD_tblMenuAllow WHERE BranchID = p_EntryID1;
+        DELETE FROM AD_tblSetup WHERE BranchID = p_EntryID1;
+      END IF;
       UPDATE AD_tblUserList SET BranchID = p_EntryID2 WHERE BranchID = p_EntryID1;
       UPDATE AD_tblEntry SET BranchID = p_EntryID2 WHERE BranchID = p_EntryID1;
     WHEN UPPER(p_MenuID) = 'ADU' THEN
@@ -663,9 +670,17 @@ BEGIN
       UPDATE IGNORE AD_tblGridHide SET UserID = p_EntryID2 WHERE UserID = p_EntryID1;
       UPDATE IGNORE AD_tblDefaultValue SET UserID = p_EntryID2 WHERE UserID = p_EntryID1;
       UPDATE IGNORE AD_tblUserEmail SET UserID = p_EntryID2 WHERE UserID = p_EntryID1;
+      IF p_EntryID1 <> p_EntryID2 THEN
+        DELETE FROM AD_tblUserList WHERE UserID = p_EntryID1;
+        DELETE FROM AD_tblMenuAllow WHERE UserID = p_EntryID1;
+        DELETE FROM AD_tblGridHide WHERE UserID = p_EntryID1;
+        DELETE FROM AD_tblDefaultValue WHERE UserID = p_EntryID1;
+        DELETE FROM AD_tblUserEmail WHERE UserID = p_EntryID1;
+      END IF;
       UPDATE AD_tblEntry SET CreatorID = p_EntryID2 WHERE CreatorID = p_EntryID1;
     WHEN UPPER(p_MenuID) = 'AUG' THEN
       UPDATE IGNORE AD_tblUserGrp SET UserGrpID = p_EntryID2 WHERE UserGrpID = p_EntryID1;
+      IF p_EntryID1 <> p_EntryID2 THEN DELETE FROM AD_tblUserGrp WHERE UserGrpID = p_EntryID1; END IF;
       UPDATE AD_tblUserList SET UserGrpID = p_EntryID2 WHERE UserGrpID = p_EntryID1;
     WHEN EXISTS (SELECT 1 FROM AD_tblTransList WHERE TransID = p_MenuID) THEN
       UPDATE AD_tblEntry SET EntryID = p_EntryID2

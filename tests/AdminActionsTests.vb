@@ -272,21 +272,23 @@ Public Class AdminActionsTests
         End Try
     End Sub
 
-    <Test> Public Sub SetupLinesPickersAndRefresh()
+    <Test> Public Sub SetupLinesPickersRefreshAndMerge()
         Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG1', 'Nhóm thử', NOW(3))")
         Exec("INSERT INTO AD_tblUserList (UserID, UserName, BranchID, UserGrpID, CreatedDate) VALUES ('TU1', 'An thử', 'CN01', 'TG1', NOW(3)), ('TU2', 'Bình thử', 'CN01', 'TG1', NOW(3))")
+        Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('TS2TC', 'Kho thử', 'CN01', '2TC', NOW(3))")
         Try
             ' ADS: the branch parameters are saved.
             Dialog(Of AD_frmSetup)(Sub() JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADS"}),
                 Sub(f)
                     f.JS_ActionBar1.btnEdit.PerformClick()
-                    f.cmbMStoreID.EditValue = "IMKT"
+                    f.cmbMStoreID.EditValue = "TS2TC"
                     f.nudReturnDay.Value = 5
                     f.JS_ActionBar1.btnSave.PerformClick()
                 End Sub)
-            Assert.AreEqual("IMKT|5", Value("SELECT CONCAT(MStoreID,'|',ReturnDay) FROM AD_tblSetup WHERE BranchID='CN01'"))
+            Assert.AreEqual("TS2TC|5", Value("SELECT CONCAT(MStoreID,'|',ReturnDay) FROM AD_tblSetup WHERE BranchID='CN01'"))
         Finally
             Exec("UPDATE AD_tblSetup SET MStoreID='', ReturnDay=3 WHERE BranchID='CN01'")
+            Exec("DELETE FROM CL_tblStoreList WHERE StoreID='TS2TC'")
         End Try
 
         ' Connection lines per user, from the user screen's header button.
@@ -305,6 +307,19 @@ Public Class AdminActionsTests
         Assert.AreEqual(0, groups())
         AppSession.CallPrivate(u.cmbUserGrpID, "OnKeyDown", New KeyEventArgs(Keys.F5))
         Assert.AreEqual(1, groups(), "F5 brings the new group")
+
+        ' A group merged into another: its users go with it, the old code is gone.
+        Exec("UPDATE AD_tblUserList SET UserGrpID='TG2' WHERE UserID='TU2'")
+        Dim g = Screen(Of AD_frmUserGrp)("AUG")
+        Focus(g, "UserGrpID", "TG2")
+        Dialog(Of AD_frmChangeKey)(Sub() g.btnID.PerformClick(),
+            Sub(k)
+                k.txtEntryID2.Text = "TG1"
+                k.chkIsDel.Checked = True
+                k.JS_ActionBar1.btnSave.PerformClick()
+            End Sub)
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblUserGrp WHERE UserGrpID='TG2'"))
+        Assert.AreEqual("TG1", Value("SELECT UserGrpID FROM AD_tblUserList WHERE UserID='TU2'"))
 
         ' Codes picked from a list: several ticked, or the focused one.
         Dim picked As DataTable = Nothing, one As String = Nothing
@@ -328,6 +343,12 @@ Public Class AdminActionsTests
                 one = f.MenuAllow.ParaFR.EntryID
             End Sub)
         Assert.AreEqual("TU2", one)
+    End Sub
+
+    <Test> Public Sub DemoListsTheOracleSource()
+        Dim f = Screen(Of AD_frmDemo)("DM")
+        f.btnItem.PerformClick()
+        Assert.That(CType(f.JS_GridControl1.DataSource, DataTable).Rows.Count, [Is].GreaterThan(0))
     End Sub
 
     ' ---- helpers -------------------------------------------------------------------------------------------------
