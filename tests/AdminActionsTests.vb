@@ -216,14 +216,14 @@ Public Class AdminActionsTests
     End Sub
 
     <Test> Public Sub NextDocumentNumberPerBranchAndPeriod()
-        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CodeID, CreatedDate) VALUES ('TB1', 'Thử', 'T1', NOW(3))")
+        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CodeID, CreatedDate) VALUES ('TB1', 'Thử 1', 'Q1', NOW(3)), ('TB2', 'Thử 2', 'Q2', NOW(3))")
         Exec("INSERT INTO AD_tblEntry (MRowID, TransID, BranchID, EntryID, EntryDate, CreatorID, CreatedDate) VALUES " &
-             "('TEST-1', 'CR', 'CN01', 'PT0126120001', '2026-12-15', 'ADMIN', NOW(3)), ('TEST-2', 'CR', 'CN01', 'PT0126120002', '2026-12-15', 'ADMIN', NOW(3))")
+             "('TEST-1', 'CR', 'TB1', 'PTQ126120001', '2026-12-15', 'ADMIN', NOW(3)), ('TEST-2', 'CR', 'TB1', 'PTQ126120002', '2026-12-15', 'ADMIN', NOW(3))")
         Dim nextID = Function(branch As String, day As Date) New AD_clsTransAuto With {.TransID = "CR", .BranchID = branch, .EntryDate = day}.GetNextID()
-        Assert.AreEqual("PT0126120003", nextID("CN01", #12/15/2026#))
-        Assert.AreEqual("PTT126120001", nextID("TB1", #12/15/2026#), "each branch counts on its own")
-        Assert.AreEqual("PT0127010001", nextID("CN01", #1/3/2027#), "each period counts on its own")
-        Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "CN01", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
+        Assert.AreEqual("PTQ126120003", nextID("TB1", #12/15/2026#))
+        Assert.AreEqual("PTQ226120001", nextID("TB2", #12/15/2026#), "each branch counts on its own")
+        Assert.AreEqual("PTQ127010001", nextID("TB1", #1/3/2027#), "each period counts on its own")
+        Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "TB1", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
     End Sub
 
     <Test> Public Sub EditorChangesShowOnTheirScreens()
