@@ -129,6 +129,8 @@ Public Class AdminActionsTests
             End Sub)
         Assert.AreEqual("ADB,AUG", Value("SELECT GROUP_CONCAT(MenuID ORDER BY MenuID) FROM AD_tblMenuAllow WHERE UserID='TU2' AND IsRun=1"))
         Assert.AreEqual(adminRights, Count("SELECT * FROM AD_tblMenuAllow WHERE UserID='ADMIN'"), "only the ticked user gets the copy")
+        a.JS_ActionBar1.btnPrint.PerformClick()
+        Assert.IsTrue(AppSession.Pump(Function() Main.MdiChildren.OfType(Of FR_frmPreview).Any, 20), "the rights print shows its report")
 
         ' Password reset for TU2, then TU2 signs in and sees only its two menus.
         Focus(u, "UserID", "TU2")

@@ -180,6 +180,9 @@ Public Class AD_frmMenuAllow
         iStatus = 3
     End Sub
 
+    Private Sub JS_ActionBar1_ClickPrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickPrint
+        List.ListPrint()
+    End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         DataLoad()
     End Sub
