@@ -247,6 +247,14 @@ Public Class AdminActionsTests
             AppSession.Pump(Function() Main.MdiChildren.OfType(Of AD_frmMenuEditor).Any, 5)
             Dim m = Main.MdiChildren.OfType(Of AD_frmMenuEditor).Single
             EditRow(m.JS_ActionBar1, "MenuID", "ADL", Sub() m.txtMenuName.Text = "Nhật ký thử")
+            For Each name In {"Menu thử", "Trùng"}
+                m.JS_ActionBar1.btnAdd.PerformClick()
+                m.txtMenuID.Text = "TM1" : m.txtMenuName.Text = name : m.txtParentID.Text = "TM1"
+                m.JS_ActionBar1.btnSave.PerformClick()
+            Next
+            Assert.AreEqual("Mã Menu bị trùng.", JS_Common.JS_ErrorPro.GetError(m.txtMenuID))
+            Assert.AreEqual("Menu thử", Value("SELECT MenuName FROM AD_tblMenuList WHERE MenuID='TM1' AND ModuleID='AD'"))
+            m.JS_ActionBar1.btnUndo.PerformClick()
 
             Dim entry As New DataTable
             entry.Columns.Add("ObjectID")
@@ -256,6 +264,7 @@ Public Class AdminActionsTests
             AppSession.CallPrivate(Main, "btnMenu2_Click", Main, Nothing)
             Dim tree = CType(Main.AD_ucMenu1.navMenuERP.Groups.Cast(Of Object).First(Function(x) x.Name = "AD").ControlContainer.Controls(0), TreeView)
             Assert.AreEqual("Nhật ký thử", tree.Nodes.Find("ADL", True).First.Text)
+            Assert.IsNotEmpty(tree.Nodes.Find("TM1", True), "the added menu is in the tree")
             CloseForms()
             Main = AppSession.OpenMain()
             b = Screen(Of AD_frmBranchList)("ADB")
@@ -271,6 +280,7 @@ Public Class AdminActionsTests
             Exec("UPDATE AD_tblFindBar SET DataCaption='Họ tên' WHERE FindID='ADU' AND DataField='UserName'")
             Exec("UPDATE AD_tblMenuList SET MenuName='Nhật ký sử dụng' WHERE MenuID='ADL'")
             Exec("DELETE FROM AD_tblDefaultValue WHERE UserID='ADMIN' AND MRowID='CR01'")
+            Exec("DELETE FROM AD_tblMenuList WHERE MenuID='TM1'")
         End Try
     End Sub
 
