@@ -144,6 +144,7 @@ Public Class AdminActionsTests
         Dim main2 = SignInWith("TU2", "tu2pass")
         AppSession.Pump(Function() main2.btnLogin.Caption <> "UserName", 10)
         Assert.AreEqual("Người thử hai", main2.btnLogin.Caption, "the status bar names the user")
+        Assert.AreEqual("thu@example.com", JS_Common.JS_LoginEmail)
         Dim tree = CType(main2.AD_ucMenu1.navMenuERP.Groups.Cast(Of Object).First(Function(x) x.Name = "AD").ControlContainer.Controls(0), TreeView)
         Assert.AreEqual({"ADB", "AUG"}, tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Name).OrderBy(Function(n) n).ToArray)
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADU"})
