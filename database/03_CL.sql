@@ -402,12 +402,17 @@ BEGIN
 END$$
 
 -- ---- serials (CLR), alias S ----------------------------------------------------------------------------------------
+-- A serial saved without dates shows its creation as the sold date and the group's warranty months after it as
+-- the expiry (the screen binds both as dates).
 CREATE PROCEDURE CL_spItemSeri_Find(IN p_Where TEXT)
 BEGIN
   CALL CL_spFind_Run(CONCAT('SELECT S.* FROM (SELECT S.SeriID, S.ItemID, IFNULL(I.ItemName, '''') AS ItemName, ',
-    'IFNULL(I.UMName, '''') AS UMName, IFNULL(I.ItemCateID, '''') AS ItemCateID, S.SeriNo, S.SoldDate, S.ExpDate, ',
+    'IFNULL(I.UMName, '''') AS UMName, IFNULL(I.ItemCateID, '''') AS ItemCateID, S.SeriNo, ',
+    'IFNULL(S.SoldDate, S.CreatedDate) AS SoldDate, ',
+    'IFNULL(S.ExpDate, DATE_ADD(IFNULL(S.SoldDate, S.CreatedDate), INTERVAL IFNULL(C.mWarr, 0) MONTH)) AS ExpDate, ',
     'S.SoldEntry, S.SoldCustID, S.SoldSiteID, S.CreatorID, S.CreatedDate FROM CL_tblItemSeri S ',
-    'LEFT JOIN CL_tblItemList I ON I.ItemID = S.ItemID) S'), p_Where, 'S.ItemID, S.SeriNo');
+    'LEFT JOIN CL_tblItemList I ON I.ItemID = S.ItemID LEFT JOIN CL_tblItemCate C ON C.ItemCateID = I.ItemCateID) S'),
+    p_Where, 'S.ItemID, S.SeriNo');
 END$$
 
 -- Returns SeriID (made here on add) and IsReturn (0 when another serial of the item has this number).

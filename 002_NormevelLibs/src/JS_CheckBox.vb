@@ -26,9 +26,11 @@ Public Class JS_CheckBox
             Return MyBase.Checked
         End Get
         Set(ByVal value As Boolean)
+            ' Only a change is written (as JS_TextBox does).
+            Dim _Old As Boolean = MyBase.Checked
             MyBase.Checked = value
 
-            If Me.DataBindings.Count = 1 Then
+            If Me.DataBindings.Count = 1 AndAlso _Old <> value Then
                 Me.DataBindings(0).WriteValue()
             End If
         End Set

@@ -175,9 +175,10 @@ Imports DevExpress.Utils
             Return MyBase.Text
         End Get
         Set(ByVal value As String)
+            Dim _Old As Object = Me.EditValue
             Me.EditValue = value
-            ' With exactly one binding, the value is written to the source at once.
-            If Me.DataBindings.Count = 1 Then Me.DataBindings(0).WriteValue()
+            ' With exactly one binding, a changed value is written to the source at once (as JS_TextBox does).
+            If Me.DataBindings.Count = 1 AndAlso Not Equals(_Old, Me.EditValue) Then Me.DataBindings(0).WriteValue()
         End Set
     End Property
     Public Shadows Event DataAdd As OnDataAdd

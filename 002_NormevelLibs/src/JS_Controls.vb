@@ -91,8 +91,10 @@ Imports DevExpress.XtraEditors.Repository
             If Value Is Nothing Then Value = ""
             If Value Is DBNull.Value Then Value = ""
             If Value.GetType.Name = "String" Then Value = Value.Trim
+            ' Only a changed text is written back: writing during the binding's own push would push again (no end under Mono).
+            Dim _Old As String = MyBase.Text
             MyBase.Text = Value
-            If (Me.DataBindings.Count = 1) Then Me.DataBindings(0).WriteValue()
+            If (Me.DataBindings.Count = 1) AndAlso Not MyBase.Text.Equals(_Old) Then Me.DataBindings(0).WriteValue()
         End Set
     End Property
 #End Region

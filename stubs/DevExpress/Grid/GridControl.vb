@@ -291,6 +291,15 @@ Namespace DevExpress.XtraGrid
             DoubleBuffered = True
             ShowCellToolTips = True
         End Sub
+        ''' <summary>A new, shorter list: Mono's CurrencyManager keeps the old position, and the row reset that
+        ''' follows would move to a row the list no longer has; the position is brought inside the list first.</summary>
+        Protected Overrides Sub OnRowsRemoved(e As DataGridViewRowsRemovedEventArgs)
+            Dim bs = TryCast(DataSource, BindingSource)
+            If RowCount = 0 AndAlso bs IsNot Nothing AndAlso bs.Position >= bs.Count Then
+                GetType(CurrencyManager).GetField("listposition", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(bs.CurrencyManager, bs.Count - 1)
+            End If
+            MyBase.OnRowsRemoved(e)
+        End Sub
         Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
             If View IsNot Nothing AndAlso View.HandleDialogKey(keyData) Then Return True
             Return MyBase.ProcessDialogKey(keyData)
