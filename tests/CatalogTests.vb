@@ -209,6 +209,30 @@ Public Class CatalogTests
         Assert.IsNull(Sql($"SHOW TABLES LIKE '{tbl}'"), "the import table is used once")
     End Sub
 
+    ''' <summary>The list prints from the screens' Print button: the item list (and the service fees, whose print did
+    ''' nothing) show the company, the heading, the rows and their count.</summary>
+    <TestCase("CLI", "DANH MỤC MẶT HÀNG", "mặt hàng", "CL_tblItemList")>
+    <TestCase("CLF", "PHÂN LOẠI PHÍ DỊCH VỤ", "loại phí", "CL_tblServFee")>
+    Public Sub ListPrints(menuID As String, title As String, noun As String, table As String)
+        Sql("CALL CL_spItemList_Save('', 'ZTI1', 'Máy in thử', 'Cái', '', 2, '', '', 0, 0, 'ADMIN', 'CLI', 2)")
+        Sql("CALL CL_spServFee_Save('ZTF1', 'Phí in thử', 0, 'ADMIN', 'CLF', 2)")
+        Dim f = OpenScreen(menuID)
+        Bar(f, "btnPrint")
+        Assert.IsTrue(AppSession.Pump(Function() Main.MdiChildren.OfType(Of FR_frmPreview).Any(Function(p) p.Text <> ""), 20), "the preview shows the list")
+        Dim report = Member(Member(Main.MdiChildren.OfType(Of FR_frmPreview).First, "PrintFR"), "ReportFR")
+        Dim text = String.Join(vbLf, From pg In CType(Member(report, "PreparedPages"), IEnumerable), o In CType(Member(pg, "Objects"), IEnumerable) Select CStr(Member(o, "Text")))
+        StringAssert.Contains(title, text)
+        StringAssert.Contains(CStr(Sql("SELECT BranchName FROM AD_tblBranchList WHERE BranchID='CN01'")), text)
+        StringAssert.Contains(If(menuID = "CLI", "Máy in thử", "Phí in thử"), text)
+        StringAssert.Contains($"Tổng số {noun}: {Sql($"SELECT COUNT(*) FROM {table}")}", text)
+    End Sub
+
+    Private Shared Function Member(target As Object, name As String) As Object
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+        Dim p = target.GetType().GetProperty(name, flags)
+        Return If(p IsNot Nothing, p.GetValue(target), target.GetType().GetField(name, flags).GetValue(target))
+    End Function
+
     Private Function Stores(where As String) As String()
         Dim picker As New CL_cmbStoreList With {.Combo = New JS_Combo, .Where = where}
         picker.DataLoad()
