@@ -67,6 +67,7 @@ WHERE M.DebtCode IN ('D1', 'D2') AND M.DebtorID <> '' AND E.TransID IN ('IE', 'M
 
 DROP FUNCTION IF EXISTS IM_fnNewID;
 DROP FUNCTION IF EXISTS IM_fnLike;
+DROP PROCEDURE IF EXISTS IM_spEntry_Get;
 DROP PROCEDURE IF EXISTS IM_spItem_Find;
 DROP PROCEDURE IF EXISTS IM_spItem_Save;
 DROP PROCEDURE IF EXISTS IM_spItem_Del;
@@ -76,6 +77,7 @@ DROP PROCEDURE IF EXISTS IM_spItemDetail_Lines;
 DROP PROCEDURE IF EXISTS IM_spItemDetail_WM;
 DROP PROCEDURE IF EXISTS IM_spItemDetail_MO;
 DROP PROCEDURE IF EXISTS IM_spItemDetail_Ihr;
+DROP PROCEDURE IF EXISTS IM_spItemDetail_Imp;
 DROP PROCEDURE IF EXISTS IM_spViewBalInst_Find;
 DROP PROCEDURE IF EXISTS IM_spViewBalInst_Calc;
 DROP PROCEDURE IF EXISTS IM_spViewBalInst_Get;
@@ -117,6 +119,15 @@ BEGIN
     'LEFT JOIN CL_tblStoreList S2 ON S2.StoreID = M.StoreID2 LEFT JOIN AD_tblUserList U ON U.UserID = M.DebtorID) G ',
     IFNULL(p_Where, ''), ' ORDER BY G.EntryDate, G.EntryID');
   PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
+END$$
+
+-- AD_spEntry_Get of the IM transactions: the header with its stores, owners and memos (MI takes in an MO by it).
+CREATE PROCEDURE IM_spEntry_Get(IN p_EntryID VARCHAR(30), IN p_TransID VARCHAR(5))
+BEGIN
+  SELECT E.MRowID, E.TransID, E.EntryID, E.EntryDate, E.BranchID, E.ObjectID, E.CreatorID, E.CreatedDate, E.iClosed,
+         E.iLocked, M.StoreID1, M.StoreID2, M.OwnerID1, M.OwnerID2, M.DebtCode, M.DebtorID, M.Memo1, M.Memo2
+  FROM AD_tblEntry E JOIN IM_tblItem M ON M.MRowID = E.MRowID
+  WHERE E.EntryID = TRIM(p_EntryID) AND E.TransID = p_TransID;
 END$$
 
 -- Adds (iSave 2, new MRowID) or edits the header, then replaces the voucher's lines with those staged under
@@ -214,6 +225,35 @@ BEGIN
   CALL IM_spItemDetail_Lines('C', IFNULL((SELECT MAX(MRowID) FROM AD_tblEntry WHERE EntryID = TRIM(p_EntryID)), ''));
 END$$
 
+-- Lines of the sheet the login imported last ([z<OutputName>_<Sheet>] with an ItemID column; SeriNo, ItemQty and
+-- Remark are read when the sheet has them).
+CREATE PROCEDURE IM_spItemDetail_Imp(IN p_OutputName VARCHAR(50), IN p_CreatorID VARCHAR(20))
+BEGIN
+  DECLARE v_Tbl VARCHAR(150) DEFAULT NULL;
+  DECLARE CONTINUE HANDLER FOR NOT FOUND BEGIN END;
+  SELECT T.TABLE_NAME INTO v_Tbl FROM YX_tblExcelField X JOIN information_schema.TABLES T
+    ON T.TABLE_SCHEMA = DATABASE() AND T.TABLE_NAME = CONCAT('z', p_OutputName, '_', X.SheetName) COLLATE utf8mb4_general_ci
+  WHERE X.LoginID = p_CreatorID AND X.ColName = 'ItemID' ORDER BY X.iRowID DESC LIMIT 1;
+  SET @IM_sql = 'SELECT '''' AS SeriNo, 1 AS ItemQty, '''' AS Remark, '''' AS ItemID LIMIT 0';
+  IF v_Tbl IS NOT NULL THEN
+    SELECT CONCAT('SELECT ', IFNULL(MAX(IF(COLUMN_NAME = 'SeriNo', 'CAST(Z.SeriNo AS CHAR)', NULL)), ''''''), ' AS SeriNo, ',
+                  IFNULL(MAX(IF(COLUMN_NAME = 'ItemQty', 'Z.ItemQty', NULL)), '1'), ' AS ItemQty, ',
+                  IFNULL(MAX(IF(COLUMN_NAME = 'Remark', 'CAST(Z.Remark AS CHAR)', NULL)), ''''''), ' AS Remark, ',
+                  'CAST(Z.ItemID AS CHAR) AS ItemID FROM `', v_Tbl, '` Z WHERE IFNULL(Z.ItemID, '''') <> ''''')
+    INTO @IM_sql FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = v_Tbl;
+  END IF;
+  CREATE OR REPLACE TEMPORARY TABLE IM_tmpImp (SeriNo VARCHAR(30), ItemQty DECIMAL(18,4), Remark VARCHAR(150), ItemID VARCHAR(25));
+  SET @IM_sql = CONCAT('INSERT INTO IM_tmpImp ', @IM_sql);
+  PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
+  SELECT '' AS RowID, '' AS MRowID, Z.ItemID, IFNULL(R.SeriID, '') AS SeriID, IFNULL(Z.SeriNo, '') AS SeriNo,
+         IFNULL(Z.ItemQty, 1) AS ItemQty, IFNULL(Z.Remark, '') AS Remark, JS_fnByte(0) AS iTrans, 0 AS OffsetID,
+         '' AS WRowID, 0 AS iRow, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName,
+         JS_fnBit(I.IsSeri) AS IsSeri, '' AS WRID, IFNULL(I.Model, '') AS Model
+  FROM IM_tmpImp Z LEFT JOIN CL_tblItemList I ON I.ItemID = Z.ItemID
+  LEFT JOIN CL_tblItemSeri R ON R.ItemID = Z.ItemID AND R.SeriNo = Z.SeriNo AND IFNULL(Z.SeriNo, '') <> '';
+  DROP TEMPORARY TABLE IM_tmpImp;
+END$$
+
 -- ---- stock and debt balances -----------------------------------------------------------------------------------
 -- Balances are summed from the moves on each call, so "recalculate" only reports them.
 CREATE PROCEDURE IM_spViewBalInst_Find(IN p_StoreID VARCHAR(10), IN p_OwnerID VARCHAR(20), IN p_Where TEXT)
@@ -297,7 +337,7 @@ BEGIN
 END$$
 
 -- ---- prints and reports ------------------------------------------------------------------------------------------
--- Copies the temporary table IM_tmpOut into [z<OutputName>_<p_Name>] and returns it when p_IsReturn
+-- Copies the temporary table IM_tmpOut into [z<OutputName>_<p_Name>] (iRowID in its order) and returns it when p_IsReturn
 -- (a NULL OutputName keeps IM_tmpOut for the calling report).
 CREATE PROCEDURE IM_spReport_Out(IN p_OutputName VARCHAR(50), IN p_Name VARCHAR(40), IN p_IsReturn INT)
 BEGIN
@@ -305,7 +345,7 @@ BEGIN
   SET @IM_tbl = CONCAT('`z', REPLACE(IFNULL(p_OutputName, ''), '`', ''), '_', p_Name, '`');
   SET @IM_sql = CONCAT('DROP TABLE IF EXISTS ', @IM_tbl);
   PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
-  SET @IM_sql = CONCAT('CREATE TABLE ', @IM_tbl, ' AS SELECT * FROM IM_tmpOut');
+  SET @IM_sql = CONCAT('CREATE TABLE ', @IM_tbl, ' (iRowID INT AUTO_INCREMENT PRIMARY KEY) SELECT * FROM IM_tmpOut');
   PREPARE IM_st FROM @IM_sql; EXECUTE IM_st; DEALLOCATE PREPARE IM_st;
   IF IFNULL(p_IsReturn, 0) <> 0 THEN SELECT * FROM IM_tmpOut; END IF;
   DROP TEMPORARY TABLE IM_tmpOut;
@@ -320,7 +360,7 @@ BEGIN
          IFNULL(O.ObjectName, '') AS ObjectName, M.StoreID1, IFNULL(S1.StoreName, '') AS StoreName1, M.StoreID2,
          IFNULL(S2.StoreName, '') AS StoreName2, M.OwnerID1, IFNULL(U1.UserName, '') AS OwnerName1, M.OwnerID2,
          IFNULL(U2.UserName, '') AS OwnerName2, M.DebtCode, M.DebtorID, IFNULL(U3.UserName, '') AS DebtorName,
-         M.Memo1, M.Memo2, E.CreatorID, D.iRow, D.ItemID, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName,
+         M.Memo1, M.Memo2, E.CreatorID, ROW_NUMBER() OVER (ORDER BY D.iRow) AS iRow, D.ItemID, IFNULL(I.ItemName, '') AS ItemName, IFNULL(I.UMName, '') AS UMName,
          IFNULL(I.Model, '') AS Model, D.SeriNo, D.ItemQty, D.Remark
   FROM AD_tblEntry E JOIN IM_tblItem M ON M.MRowID = E.MRowID JOIN IM_tblItemDetail D ON D.MRowID = E.MRowID
   LEFT JOIN AD_tblTransList T ON T.TransID = E.TransID LEFT JOIN CL_tblObjectList O ON O.ObjectID = E.ObjectID
@@ -389,7 +429,7 @@ BEGIN
   DROP TEMPORARY TABLE IM_tmpMove;
 END$$
 
--- Stock on hand at Date2: D in all, of it QtyWM from the warranty screens (WM, WS) and QtyIM from the vouchers.
+-- Stock on hand at Date2: D in all, of it QtyWM from the warranty documents (W...) and QtyIM from the vouchers.
 CREATE PROCEDURE IM_rptStoreEnd(IN p_SessionID VARCHAR(25), IN p_Date2 DATETIME(3), IN p_StoreID VARCHAR(100),
   IN p_OwnerID VARCHAR(100), IN p_CateID VARCHAR(100), IN p_ItemID VARCHAR(100), IN p_SeriNo VARCHAR(100),
   IN p_IsReturn INT, IN p_OutputName VARCHAR(50))
@@ -399,7 +439,7 @@ BEGIN
   CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
   SELECT M.StoreID, M.StoreName, M.OwnerID, M.UserName, M.ItemCateID, M.ItemCateName, M.ItemID, M.ItemName, M.UMName,
          M.Model, M.SeriID, M.Serial, M.SoldEntry, M.SoldDate, M.ExpDate,
-         SUM(IF(B.TransID IN ('WM', 'WS'), B.ItemQty, 0)) AS QtyWM, SUM(IF(B.TransID IN ('WM', 'WS'), 0, B.ItemQty)) AS QtyIM,
+         SUM(IF(B.TransID LIKE 'W%', B.ItemQty, 0)) AS QtyWM, SUM(IF(B.TransID LIKE 'W%', 0, B.ItemQty)) AS QtyIM,
          SUM(B.ItemQty) AS ItemQtyD,
          IFNULL((SELECT O.ObjectName FROM IM_vwStock L JOIN CL_tblObjectList O ON O.ObjectID = L.ObjectID
                  WHERE L.StoreID = M.StoreID AND L.OwnerID = M.OwnerID AND L.ItemID = M.ItemID AND L.SeriID = M.SeriID
@@ -496,16 +536,14 @@ BEGIN
   CALL IM_spReport_Out(p_OutputName, 'IM_tmpSeriInfo', p_IsReturn);
 END$$
 
--- Warranty jobs of the serial (IM191): the warranty module's jobs are read where it keeps them.
+-- Warranty jobs of the serial (IM191), from the warranty module's tickets.
 CREATE PROCEDURE IM_rptSeriWarr(IN p_SeriID VARCHAR(20), IN p_IsReturn INT, IN p_OutputName VARCHAR(50))
 BEGIN
-  IF EXISTS (SELECT 1 FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA = DATABASE() AND ROUTINE_NAME = 'WM_rptSeriWarr') THEN
-    SET @IM_sql = 'CALL WM_rptSeriWarr(?, ?, ?)', @IM_p1 = p_SeriID, @IM_p2 = p_IsReturn, @IM_p3 = p_OutputName;
-    PREPARE IM_st FROM @IM_sql; EXECUTE IM_st USING @IM_p1, @IM_p2, @IM_p3; DEALLOCATE PREPARE IM_st;
-  ELSE
-    SELECT CAST('' AS CHAR(15)) AS WRowID, CAST('' AS CHAR(30)) AS EntryID, CAST(NULL AS DATETIME(3)) AS EntryDate,
-           CAST('' AS CHAR(200)) AS Memo1 LIMIT 0;
-  END IF;
+  CREATE OR REPLACE TEMPORARY TABLE IM_tmpOut AS
+  SELECT W.WRowID, W.WRID AS EntryID, W.WRDate AS EntryDate, W.ObjectName, W.ItemID, W.ItemName, W.Serial, W.ErrorName,
+         W.RepairName, W.WStatusName, W.WTID, W.Memo1
+  FROM WM_vwWarranty W WHERE W.SeriID = p_SeriID ORDER BY W.WRDate, W.WRID;
+  CALL IM_spReport_Out(p_OutputName, 'IM_tmpSeriWarr', p_IsReturn);
 END$$
 
 CREATE PROCEDURE IM_rptSeriSold(IN p_SeriID VARCHAR(20))
@@ -649,9 +687,14 @@ INSERT INTO IM_zzCol (Src, ColName, Caption, Width, ColType, ColEditor, ColForma
   ('IM192', 'QtyIn',     'Nhập',       60,  2, 0, 'N0', ''),
   ('IM192', 'QtyOut',    'Xuất',       60,  2, 0, 'N0', ''),
   ('IM192', 'Memo1',     'Diễn giải',  220, 4, 0, '', ''),
-  ('IM191', 'EntryID',   'Số phiếu',   110, 4, 0, '', ''),
+  ('IM191', 'EntryID',   'Phiếu nhận', 110, 4, 0, '', ''),
   ('IM191', 'EntryDate', 'Ngày',       85,  3, 0, 'dd/MM/yyyy', ''),
-  ('IM191', 'Memo1',     'Diễn giải',  220, 4, 0, '', ''),
+  ('IM191', 'ObjectName', 'Khách hàng', 160, 4, 0, '', ''),
+  ('IM191', 'ErrorName', 'Lỗi',        120, 4, 0, '', ''),
+  ('IM191', 'RepairName', 'Xử lý',     110, 4, 0, '', ''),
+  ('IM191', 'WStatusName', 'Trả',      90,  4, 0, '', ''),
+  ('IM191', 'WTID',      'Phiếu trả',  110, 4, 0, '', ''),
+  ('IM191', 'Memo1',     'Diễn giải',  200, 4, 0, '', ''),
   ('IM191', 'WRowID',    'WRowID',     80,  4, 0, '', 'H');
 DELETE FROM IM_zzGrid WHERE GridID IN (SELECT GridID FROM AD_tblGridDetail);
 REPLACE INTO AD_tblGrid (GridID, GridName, IsReadOnly, IsCount, ColCount, IsFilterRow, IsGroupPanel, IsShowFooter)
@@ -667,6 +710,9 @@ DELETE FROM AD_tblGridDetail WHERE (GridID = 'IM12' AND ColName IN ('ItemQtyA', 
   OR (GridID = 'IM13' AND ColName = 'UserName');
 DROP TEMPORARY TABLE IM_zzGrid;
 DROP TEMPORARY TABLE IM_zzCol;
+
+-- the pictures item of the serial's warranty grid
+REPLACE INTO AD_tblGridMenu (GridID, MenuID, MenuText, IsGroup, iRow) VALUES ('IM191', 'WWP', 'Hình ảnh', 0, 1);
 
 -- find bars (aliases: G voucher list, I item, C category, V balance, R serial)
 DELETE FROM AD_tblFindBar WHERE FindID IN ('II', 'IE', 'IT', 'MO', 'MI', 'ID', 'IMVB', 'IMVD', 'CZMO');
