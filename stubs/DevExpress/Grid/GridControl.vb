@@ -295,7 +295,7 @@ Namespace DevExpress.XtraGrid
         ''' follows would move to a row the list no longer has; the position is brought inside the list first.</summary>
         Protected Overrides Sub OnRowsRemoved(e As DataGridViewRowsRemovedEventArgs)
             Dim bs = TryCast(DataSource, BindingSource)
-            If RowCount = 0 AndAlso bs IsNot Nothing AndAlso bs.Position >= bs.Count Then
+            If RowCount = 0 AndAlso bs IsNot Nothing AndAlso bs.Count > 0 AndAlso bs.Position >= bs.Count Then
                 GetType(CurrencyManager).GetField("listposition", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(bs.CurrencyManager, bs.Count - 1)
             End If
             MyBase.OnRowsRemoved(e)
