@@ -21,9 +21,9 @@ Public Class CatalogTests
         AppSession.Messages.Clear()
     End Sub
 
-    ''' <summary>Each catalog from its menu: add a row and save, edit it, copy it (Ctrl+N) under another code, find
-    ''' both through the find bar, delete one after the confirmation. The first field is the code, the second the
-    ''' name.</summary>
+    ''' <summary>Each catalog from its menu: add a row and save, edit and lock it, undo an edit, copy it (Ctrl+N) under
+    ''' another code, find both through the find bar, delete one after the confirmation. The first field is the code,
+    ''' the second the name.</summary>
     <TestCase("CLS", "StoreList", "txtStoreID|txtStoreName|cmbBranchID|cmbKindID", "ZTS1|Kho thử|CN01|1KH")>
     <TestCase("CLG", "ItemGrp", "txtItemGrpID|txtItemGrpName|txtUMName", "ZTG1|Máy giặt|Cái")>
     <TestCase("CLC", "ItemCate", "txtItemCateID|txtItemCateName|cmbItemGrpID|txtUMName", "ZTC1|Máy giặt cửa trước|ZTG1|Cái")>
@@ -56,8 +56,14 @@ Public Class CatalogTests
 
         Bar(f, "btnEdit")
         Ctl(f, names(1)).Text = vals(1) & " mới"
+        CallByName(Ctl(f, "chkIsLocked"), "Checked", CallType.Let, True)
         Bar(f, "btnSave")
-        Assert.AreEqual(vals(1) & " mới", Sql($"SELECT {nameCol} FROM CL_tbl{table} WHERE {key}='{vals(0)}'"), "edited")
+        Assert.AreEqual(vals(1) & " mới|1", Sql($"SELECT CONCAT({nameCol}, '|', IsLocked) FROM CL_tbl{table} WHERE {key}='{vals(0)}'"), "edited and locked")
+        Bar(f, "btnEdit")
+        Ctl(f, names(1)).Text = "?"
+        Bar(f, "btnUndo")
+        Assert.AreEqual(vals(1) & " mới", GridView(f).GetRowCellValue(GridView(f).FocusedRowHandle, nameCol), "undone")
+        Assert.AreEqual(1, f.iStatus)
 
         AppSession.CallPrivate(f, "Copy")
         Ctl(f, names(0)).Text = vals(0) & "C"

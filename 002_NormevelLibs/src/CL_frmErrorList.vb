@@ -179,6 +179,7 @@ Public Class CL_frmErrorList
         With List
             If .ListSave() Then
                 iStatus = 1
+                .ListData.AcceptChanges()
             End If
         End With
     End Sub

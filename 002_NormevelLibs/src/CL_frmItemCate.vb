@@ -159,7 +159,7 @@ Public Class CL_frmItemCate
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSave
         If Not BefSave() Then Return
         With List
-            If .ListSave() Then iStatus = 1
+            If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo

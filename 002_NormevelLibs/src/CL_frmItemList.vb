@@ -261,6 +261,7 @@ Public Class CL_frmItemList
         With Me.List
             If .ListSave Then
                 Me.iStatus = 1
+                .ListData.AcceptChanges()
             Else
                 Exit Sub
             End If

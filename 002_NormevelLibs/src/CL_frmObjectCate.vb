@@ -169,7 +169,7 @@ Public Class CL_frmObjectCate
         If Not BefSave() Then Exit Sub
 
         With List
-            If .ListSave() Then iStatus = 1
+            If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo

@@ -261,6 +261,7 @@ Public Class CL_frmObjectList
         With List
             If .ListSave() Then
                 iStatus = 1
+                .ListData.AcceptChanges()
             End If
         End With
     End Sub

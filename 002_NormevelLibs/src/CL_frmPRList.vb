@@ -216,7 +216,7 @@ Public Class CL_frmPRList : Inherits JS_Form
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSave
         '-----------------------------------------------------------------------------------------------------------------------------------------
         If Not BefSave() Then Return
-        With List : If .ListSave() Then iStatus = 1
+        With List : If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
 

@@ -188,7 +188,7 @@ Public Class CL_frmReasonList
     Private Sub JS_ActionBar1_ClickSave(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSave
         If BefSave() Then
             With List
-                If .ListSave Then iStatus = 1
+                If .ListSave Then iStatus = 1 : .ListData.AcceptChanges()
             End With
         End If
     End Sub

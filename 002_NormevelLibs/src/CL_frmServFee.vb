@@ -171,7 +171,7 @@ Public Class CL_frmServFee
         If BefSave() = False Then Exit Sub
         'Ghi
         With List
-            If .ListSave Then iStatus = 1
+            If .ListSave Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo

@@ -218,6 +218,7 @@ Public Class CL_frmStoreList
         With List
             If .ListSave() Then
                 iStatus = 1
+                .ListData.AcceptChanges()
             End If
         End With
     End Sub
