@@ -223,6 +223,7 @@ Public Class CatalogTests
         Sql("CALL CL_spItemList_Save('', 'ZTI1', 'Máy in thử', 'Cái', '', 2, '', '', 0, 0, 'ADMIN', 'CLI', 2)")
         Sql("CALL CL_spServFee_Save('ZTF1', 'Phí in thử', 0, 'ADMIN', 'CLF', 2)")
         Dim f = OpenScreen(menuID)
+        Dim counts = {CInt(Sql($"SELECT COUNT(*) FROM {table}"))}.ToList     ' rows other sessions add meanwhile may count
         Bar(f, "btnPrint")
         Assert.IsTrue(AppSession.Pump(Function() Main.MdiChildren.OfType(Of FR_frmPreview).Any(Function(p) p.Text <> ""), 20), "the preview shows the list")
         Dim report = Member(Member(Main.MdiChildren.OfType(Of FR_frmPreview).First, "PrintFR"), "ReportFR")
@@ -230,7 +231,8 @@ Public Class CatalogTests
         StringAssert.Contains(title, text)
         StringAssert.Contains(CStr(Sql("SELECT BranchName FROM AD_tblBranchList WHERE BranchID='CN01'")), text)
         StringAssert.Contains(If(menuID = "CLI", "Máy in thử", "Phí in thử"), text)
-        StringAssert.Contains($"Tổng số {noun}: {Sql($"SELECT COUNT(*) FROM {table}")}", text)
+        counts.Add(CInt(Sql($"SELECT COUNT(*) FROM {table}")))
+        Assert.IsTrue(Enumerable.Range(counts.Min, counts.Max - counts.Min + 1).Any(Function(n) text.Contains($"Tổng số {noun}: {n}")), text)
     End Sub
 
     Private Shared Function Member(target As Object, name As String) As Object
