@@ -22,8 +22,8 @@ Public Class CatalogTests
     End Sub
 
     ''' <summary>Each catalog from its menu: add a row and save, edit and lock it, undo an edit, copy it (Ctrl+N) under
-    ''' another code, find both through the find bar, delete one after the confirmation. The first field is the code,
-    ''' the second the name.</summary>
+    ''' another code, find both through the find bar, delete one after the confirmation; Ctrl+N on an empty list does
+    ''' nothing. The first field is the code, the second the name.</summary>
     <TestCase("CLS", "StoreList", "txtStoreID|txtStoreName|cmbBranchID|cmbKindID", "ZTS1|Kho thử|CN01|1KH")>
     <TestCase("CLG", "ItemGrp", "txtItemGrpID|txtItemGrpName|txtUMName", "ZTG1|Máy giặt|Cái")>
     <TestCase("CLC", "ItemCate", "txtItemCateID|txtItemCateName|cmbItemGrpID|txtUMName", "ZTC1|Máy giặt cửa trước|ZTG1|Cái")>
@@ -75,6 +75,9 @@ Public Class CatalogTests
         Bar(f, "btnDel")
         Assert.AreEqual(1, count(), "deleted")
         Assert.AreEqual(1, GridView(f).RowCount)
+        Find(f, key, "ZZZZ*")
+        AppSession.CallPrivate(f, "Copy")
+        Assert.AreEqual(0, f.iStatus, "nothing to copy in an empty list")
     End Sub
 
     ''' <summary>The screen's own checks: a required field left empty and a code that exists are refused before

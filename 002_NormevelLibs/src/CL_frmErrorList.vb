@@ -227,7 +227,7 @@ Public Class CL_frmErrorList
 
     Private Sub Copy()
         ' Copy follows the Add permission, so Ctrl+N cannot get past a disabled Add.
-        If Not JS_ActionBar1.AddEnable Then Exit Sub
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
         iStatus = 2 ' Chuyển sang trạng thái
         List.ListCopy()
         txtErrorID.Focus()

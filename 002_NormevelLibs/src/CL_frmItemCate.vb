@@ -192,7 +192,7 @@ Public Class CL_frmItemCate
     End Sub
     Private Sub Copy()
         ' Ctrl+N goes through the same Add permission as the menu item.
-        If Not JS_ActionBar1.AddEnable Then Exit Sub
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
         iStatus = 2 : List.ListCopy() : txtItemCateID.Focus()
     End Sub
 #End Region

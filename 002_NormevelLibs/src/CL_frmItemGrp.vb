@@ -209,7 +209,7 @@ Public Class CL_frmItemGrp
    End Sub
    Private Sub Copy()
       ' Both the menu item and Ctrl+N come here, so copying follows the same enable state as Add.
-      If Not JS_ActionBar1.AddEnable Then Exit Sub
+      If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
       iStatus = 2
       List.ListCopy()
       txtItemGrpID.Focus()

@@ -327,7 +327,7 @@ Public Class CL_frmItemList
     Private Sub Copy()
 
         ' Tính năng bị cấm.
-        If Not Me.JS_ActionBar1.AddEnable Then Exit Sub
+        If Not Me.JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
 
         ' Kiểm tra trước khi Copy
         Me.iStatus = 2

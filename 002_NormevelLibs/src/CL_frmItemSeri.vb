@@ -217,7 +217,7 @@ Public Class CL_frmItemSeri
     Private Sub Copy()
         ' Ctrl+N and the menu both respect AddEnable, so copying is blocked wherever adding is
         ' blocked.
-        If JS_ActionBar1.AddEnable = False Then Exit Sub
+        If JS_ActionBar1.AddEnable = False OrElse iStatus = 0 Then Exit Sub
 
         iStatus = 2
         List.ListCopy()

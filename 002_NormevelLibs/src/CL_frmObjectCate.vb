@@ -213,7 +213,7 @@ Public Class CL_frmObjectCate
     Private Sub Copy()
         ' The Ctrl+N shortcut also comes here, so this check keeps a copy from starting when
         ' adding is not allowed.
-        If Not JS_ActionBar1.AddEnable Then Exit Sub
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
 
         iStatus = 2
         List.ListCopy()

@@ -311,7 +311,7 @@ Public Class CL_frmObjectList
     Private Sub Copy()
         ' Ctrl+N and the menu both go through this check, so copying is blocked whenever adding is
         ' not allowed.
-        If Not JS_ActionBar1.AddEnable Then
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then
             Exit Sub
         End If
         iStatus = 2

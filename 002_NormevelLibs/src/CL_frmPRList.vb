@@ -268,7 +268,7 @@ Public Class CL_frmPRList : Inherits JS_Form
     Private Sub Copy()
         ' Ctrl+N and the menu item both come here. Checking AddEnable stops either one from
         ' copying when Add is disabled.
-        If Not JS_ActionBar1.AddEnable Then Return
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Return
         '-------------------------------------------------------------------------------------------------------------------------------------------------------------
         iStatus = 2
         List.ListCopy()

@@ -189,7 +189,7 @@ Public Class CL_frmProvinceList
     End Sub
     Private Sub Copy()
         ' Ctrl+N and the menu both honour AddEnable, so copy cannot bypass a disabled Add.
-        If Not JS_ActionBar1.AddEnable Then Return
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Return
         iStatus = 2
         List.ListCopy()
         txtProvinceID.Focus()

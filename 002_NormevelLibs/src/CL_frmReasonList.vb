@@ -238,7 +238,7 @@ Public Class CL_frmReasonList
 
     Private Sub Copy()
         ' The Ctrl+N shortcut and the copy menu follow the same permission as Add.
-        If JS_ActionBar1.AddEnable = False Then Exit Sub
+        If JS_ActionBar1.AddEnable = False OrElse iStatus = 0 Then Exit Sub
 
         iStatus = 2
         List.ListCopy()

@@ -211,7 +211,7 @@ Public Class CL_frmServFee
     End Sub
     Private Sub Copy()
         ' Ctrl+N reaches here without the button, so the Add permission is checked here too.
-        If JS_ActionBar1.AddEnable = False Then Exit Sub
+        If JS_ActionBar1.AddEnable = False OrElse iStatus = 0 Then Exit Sub
         iStatus = 2
         List.ListCopy()
         txtServFeeID.Focus()

@@ -273,7 +273,7 @@ Public Class CL_frmStoreList
 #Region "Procedure_Utils"
     Private Sub Copy()
         ' Ctrl+N reaches this without the menu, so the Add permission is checked here as well.
-        If Not JS_ActionBar1.AddEnable Then Exit Sub
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
         iStatus = 2
         List.ListCopy()
         txtStoreID.Focus()
