@@ -5,8 +5,19 @@ Imports Normevel.Libs
 ' items, so runs start from no stock.
 <TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class InventoryTests
+    ' Worktrees share one database: a named lock on a connection of its own keeps two runs of this fixture from
+    ' moving each other's stock.
+    Private Shared LockSvr As SV.SqlSvr
+
     <SetUp> Public Sub Catalog()
         AppSession.SignIn()
+        If LockSvr Is Nothing Then LockSvr = JS_Common.Js_Svr
+        With LockSvr
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT GET_LOCK('InventoryTests', 300)"
+            .SqlParaClear()
+            Assert.AreEqual("1", .ReturnDataTable().Rows(0)(0).ToString)
+        End With
         Exec("DELETE FROM AD_tblEntry WHERE MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%')")
         Exec("DELETE FROM IM_tblItem WHERE MRowID NOT IN (SELECT MRowID FROM AD_tblEntry)")
         Exec("DELETE FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
@@ -22,6 +33,12 @@ Public Class InventoryTests
     End Sub
 
     <TearDown> Public Sub CloseForms()
+        With LockSvr
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT RELEASE_LOCK('InventoryTests')"
+            .SqlParaClear()
+            .ReturnDataTable()
+        End With
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If TypeOf f Is JS_Form Then CType(f, JS_Form).CanClose = True
             f.Dispose()
