@@ -1,7 +1,7 @@
 Imports Normevel.Libs
 
-' The inventory vouchers and reports behind the login (issue 15): stores IMK1/IMK2, items IMTA (plain) and IMTB
-' (serials IMTB-1, IMTB-2) and object IMTO are this fixture's own rows; each test first removes the vouchers on its
+' The inventory vouchers and reports behind the login (issue 15): stores IMS1/IMS2, items IMUA (plain) and IMUB
+' (serials IMUB-1, IMUB-2) and object IMUO are this fixture's own rows; each test first removes the vouchers on its
 ' items, so runs start from no stock.
 <TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class InventoryTests
@@ -18,18 +18,18 @@ Public Class InventoryTests
             .SqlParaClear()
             Assert.AreEqual("1", .ReturnDataTable().Rows(0)(0).ToString)
         End With
-        Exec("DELETE FROM AD_tblEntry WHERE MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%')")
+        Exec("DELETE FROM AD_tblEntry WHERE MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE ItemID LIKE 'IMU%')")
         Exec("DELETE FROM IM_tblItem WHERE MRowID NOT IN (SELECT MRowID FROM AD_tblEntry)")
-        Exec("DELETE FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
-        Exec("DELETE FROM WM_tblWarrantyPic WHERE WRowID = 'IMTW1'")
-        Exec("DELETE FROM WM_tblWarranty WHERE WRowID = 'IMTW1'")
-        Exec("DELETE FROM WM_tblReceipt WHERE MRowID = 'IMTWR1'")
-        Exec("DELETE FROM CL_tblStoreList WHERE StoreID IN ('IMK1','IMK2')")
-        Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMK1','Kho IM 1','CN01','1KH',NOW()), ('IMK2','Kho IM 2','CN01','1KH',NOW())")
-        Exec("REPLACE INTO CL_tblItemCate (ItemCateID, ItemCateName, KindID, CreatedDate) VALUES ('IMTC','Nhóm IM','1HH',NOW())")
-        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName, ItemCateID, UMName, Model, IsSeri, CreatedDate) VALUES ('IMTA','Hàng A','IMTC','Cái','MA',0,NOW()), ('IMTB','Hàng B','IMTC','Cái','MB',1,NOW())")
-        Exec("REPLACE INTO CL_tblItemSeri (SeriID, ItemID, SeriNo, CreatedDate) VALUES ('IMTS1','IMTB','IMTB-1',NOW()), ('IMTS2','IMTB','IMTB-2',NOW())")
-        Exec("REPLACE INTO CL_tblObjectList (ObjectID, ObjectName, IsVendor, IsDepart, CreatedDate) VALUES ('IMTO','Nhà cung cấp IM',1,1,NOW())")
+        Exec("DELETE FROM IM_tblItemDetail WHERE ItemID LIKE 'IMU%'")
+        Exec("DELETE FROM WM_tblWarrantyPic WHERE WRowID = 'IMUW1'")
+        Exec("DELETE FROM WM_tblWarranty WHERE WRowID = 'IMUW1'")
+        Exec("DELETE FROM WM_tblReceipt WHERE MRowID = 'IMUWR1'")
+        Exec("DELETE FROM CL_tblStoreList WHERE StoreID IN ('IMS1','IMS2')")
+        Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMS1','Kho IM 1','CN01','1KH',NOW()), ('IMS2','Kho IM 2','CN01','1KH',NOW())")
+        Exec("REPLACE INTO CL_tblItemCate (ItemCateID, ItemCateName, KindID, CreatedDate) VALUES ('IMUC','Nhóm IM','1HH',NOW())")
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName, ItemCateID, UMName, Model, IsSeri, CreatedDate) VALUES ('IMUA','Hàng A','IMUC','Cái','MA',0,NOW()), ('IMUB','Hàng B','IMUC','Cái','MB',1,NOW())")
+        Exec("REPLACE INTO CL_tblItemSeri (SeriID, ItemID, SeriNo, CreatedDate) VALUES ('IMUS1','IMUB','IMUB-1',NOW()), ('IMUS2','IMUB','IMUB-2',NOW())")
+        Exec("REPLACE INTO CL_tblObjectList (ObjectID, ObjectName, IsVendor, IsDepart, CreatedDate) VALUES ('IMUO','Nhà cung cấp IM',1,1,NOW())")
     End Sub
 
     <TearDown> Public Sub CloseForms()
@@ -45,59 +45,60 @@ Public Class InventoryTests
         Next
         JS_Common.JS_MainForm = Nothing
         AppSession.Messages.Clear()
+        AppSession.Answer()
     End Sub
 
-    ' The walk of a new user: receive three items (one with two serials) into IMK1, move part to IMK2, issue one out
+    ' The walk of a new user: receive three items (one with two serials) into IMS1, move part to IMS2, issue one out
     ' to NV01 as a goods debt; the stock trial, stock card, serial history and debt trial show what they give.
     <Test> Public Sub VouchersMoveTheStockThatTheReportsShow()
         Dim main = AppSession.OpenMain()
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
-        ii.cmbObjectID.EditValue = "IMTO"
-        ii.cmbStoreID.EditValue = "IMK1"
-        AddLine(ii, "IMTA", "", 3)
-        Scan(ii, "IMTB-1")
-        Scan(ii, "IMTB-2")
+        ii.cmbObjectID.EditValue = "IMUO"
+        ii.cmbStoreID.EditValue = "IMS1"
+        AddLine(ii, "IMUA", "", 3)
+        Scan(ii, "IMUB-1")
+        Scan(ii, "IMUB-2")
         Save(ii)
         Assert.That(ii.txtEntryID.Text, Does.StartWith("II01" & Date.Today.ToString("yyMM")), "numbered by AD_tblTransList")
 
         Dim it = Voucher(Of IM_frmMove)(main, "IT")
-        it.cmbObjectID.EditValue = "IMTO"
-        it.cmbStoreID1.EditValue = "IMK1"
-        it.cmbStoreID2.EditValue = "IMK2"
+        it.cmbObjectID.EditValue = "IMUO"
+        it.cmbStoreID1.EditValue = "IMS1"
+        it.cmbStoreID2.EditValue = "IMS2"
         it.txtMemo1.Text = "Chuyển kho"
-        AddLine(it, "IMTA", "", 2)
-        AddLine(it, "IMTB", "IMTB-1", 1)
+        AddLine(it, "IMUA", "", 2)
+        AddLine(it, "IMUB", "IMUB-1", 1)
         Save(it)
 
         Dim ie = Voucher(Of IM_frmInside)(main, "IE")
-        ie.cmbObjectID.EditValue = "IMTO"
-        ie.cmbStoreID.EditValue = "IMK1"
+        ie.cmbObjectID.EditValue = "IMUO"
+        ie.cmbStoreID.EditValue = "IMS1"
         ie.cmbDebtCode.EditValue = "D1"
         ie.cmbDebtorID.EditValue = "NV01"
-        AddLine(ie, "IMTA", "", 1)
+        AddLine(ie, "IMUA", "", 1)
         Save(ie)
 
         Dim trial = Report(Of IM_rptStoreTrial)(main, "IM11")
         Assert.That(Rows(trial, "StoreID", "ItemID", "Serial", "ItemQtyA", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({
-            "IMK1 IMTA  0 3 3 0", "IMK1 IMTB IMTB-1 0 1 1 0", "IMK1 IMTB IMTB-2 0 1 0 1",
-            "IMK2 IMTA  0 2 0 2", "IMK2 IMTB IMTB-1 0 1 0 1"}))
+            "IMS1 IMUA  0 3 3 0", "IMS1 IMUB IMUB-1 0 1 1 0", "IMS1 IMUB IMUB-2 0 1 0 1",
+            "IMS2 IMUA  0 2 0 2", "IMS2 IMUB IMUB-1 0 1 0 1"}))
         ' From tomorrow on everything is opening stock: A = D, nothing in or out.
         trial.JS_PeriodDate1.Date1 = Date.Today.AddDays(1)
         trial.JS_PeriodDate1.Date2 = Date.Today.AddDays(2)
         CallPrivate(trial, "Print", CByte(2))
         Assert.That(Rows(trial, "StoreID", "Serial", "ItemQtyA", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({
-            "IMK1 IMTB-2 1 0 0 1", "IMK2  2 0 0 2", "IMK2 IMTB-1 1 0 0 1"}))
+            "IMS1 IMUB-2 1 0 0 1", "IMS2  2 0 0 2", "IMS2 IMUB-1 1 0 0 1"}))
         Dim card = Report(Of IM_rptStoreCard)(main, "IM13")
-        Assert.That(Rows(card, "StoreID", "ItemID", "TransID", "ItemQtyB", "ItemQtyC", "ItemQtyD").Where(Function(r) r.StartsWith("IMK1 IMTA")),
-                    [Is].EqualTo({"IMK1 IMTA II 3 0 3", "IMK1 IMTA IT 0 2 1", "IMK1 IMTA IE 0 1 0"}))
+        Assert.That(Rows(card, "StoreID", "ItemID", "TransID", "ItemQtyB", "ItemQtyC", "ItemQtyD").Where(Function(r) r.StartsWith("IMS1 IMUA")),
+                    [Is].EqualTo({"IMS1 IMUA II 3 0 3", "IMS1 IMUA IT 0 2 1", "IMS1 IMUA IE 0 1 0"}))
         Dim debts = Report(Of IM_rptDebtTrial)(main, "IM31")
-        Assert.That(Rows(debts, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyD"), [Is].EqualTo({"NV01 IMTA 1 1"}))
+        Assert.That(Rows(debts, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyD"), [Is].EqualTo({"NV01 IMUA 1 1"}))
 
-        JS_Subs.JS_ShowEntry("IM19", "IMTB-1", "IMTS1")
+        JS_Subs.JS_ShowEntry("IM19", "IMUB-1", "IMUS1")
         AppSession.Pump(Function() False, 1)
         Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
-        Assert.That(Rows(seri.dgvStore, "TransID", "StoreID", "QtyIn", "QtyOut"), [Is].EqualTo({"II IMK1 1 0", "IT IMK1 0 1", "IT IMK2 1 0"}))
-        Assert.AreEqual("IMK2", seri.txtStoreID.Text, "where the serial is now")
+        Assert.That(Rows(seri.dgvStore, "TransID", "StoreID", "QtyIn", "QtyOut"), [Is].EqualTo({"II IMS1 1 0", "IT IMS1 0 1", "IT IMS2 1 0"}))
+        Assert.AreEqual("IMS2", seri.txtStoreID.Text, "where the serial is now")
         Assert.IsEmpty(AppSession.Messages)
     End Sub
 
@@ -111,34 +112,34 @@ Public Class InventoryTests
                               Return True
                           End Function)
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
-        ii.cmbObjectID.EditValue = "IMTO"
-        AddLine(ii, "IMTA", "", 2)
+        ii.cmbObjectID.EditValue = "IMUO"
+        AddLine(ii, "IMUA", "", 2)
         Press(ii, "btnSave_Click")
         Assert.AreEqual(2, ii.iStatus)
         Assert.IsNotEmpty(JS_Common.JS_ErrorPro.GetError(ii.cmbStoreID), "the store field tells what is missing")
-        ii.cmbStoreID.EditValue = "IMK1"
+        ii.cmbStoreID.EditValue = "IMS1"
         Save(ii)
 
         Dim ie = Voucher(Of IM_frmInside)(main, "IE")
-        ie.cmbObjectID.EditValue = "IMTO"
-        ie.cmbStoreID.EditValue = "IMK1"
-        AddLine(ie, "IMTA", "", 3)
+        ie.cmbObjectID.EditValue = "IMUO"
+        ie.cmbStoreID.EditValue = "IMS1"
+        AddLine(ie, "IMUA", "", 3)
         Press(ie, "btnSave_Click")
         Assert.AreEqual(2, ie.iStatus, "refused")
-        Assert.AreEqual("IMTA 2", String.Join(";", shortage.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyBal")).ToString("0"))))
-        Assert.AreEqual("", Scalar("SELECT MRowID FROM IM_tblItemDetail WHERE ItemID = 'IMTA' AND ItemQty = 3"))
+        Assert.AreEqual("IMUA 2", String.Join(";", shortage.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyBal")).ToString("0"))))
+        Assert.AreEqual("", Scalar("SELECT MRowID FROM IM_tblItemDetail WHERE ItemID = 'IMUA' AND ItemQty = 3"))
         CType(Member(ie, "List"), IM_clsItem).ItemData.Rows(0)("ItemQty") = 2
         Save(ie)
         shortage = Nothing
         CallPrivate(ie, "Copy")
         Press(ie, "btnSave_Click")
-        Assert.AreEqual("IMTA 0", String.Join(";", shortage.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyBal")).ToString("0"))), "a copy is checked too")
+        Assert.AreEqual("IMUA 0", String.Join(";", shortage.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyBal")).ToString("0"))), "a copy is checked too")
         Press(ie, "btnUndo_Click")
 
         shortage = Nothing
         ii.Activate()
         Press(ii, "btnDel_Click")
-        Assert.IsNotNull(shortage, "deleting the receipt would leave IMK1 below zero")
+        Assert.IsNotNull(shortage, "deleting the receipt would leave IMS1 below zero")
         Assert.AreEqual(ii.txtEntryID.Text, Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
     End Sub
 
@@ -147,13 +148,13 @@ Public Class InventoryTests
     <Test> Public Sub VoucherIsEditedCopiedClosedRenumberedAndDeleted()
         Dim main = AppSession.OpenMain()
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
-        ii.cmbObjectID.EditValue = "IMTO"
-        ii.cmbStoreID.EditValue = "IMK1"
-        AddLine(ii, "IMTA", "", 3)
-        Scan(ii, "IMT-UNKNOWN")
+        ii.cmbObjectID.EditValue = "IMUO"
+        ii.cmbStoreID.EditValue = "IMS1"
+        AddLine(ii, "IMUA", "", 3)
+        Scan(ii, "IMU-UNKNOWN")
         Save(ii)
         Dim key = ii.txtMRowID.Text
-        Dim lines = Function() Scalar("SELECT CONCAT(COUNT(*), ' ', CAST(SUM(ItemQty) AS INT)) FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
+        Dim lines = Function() Scalar("SELECT CONCAT(COUNT(*), ' ', CAST(SUM(ItemQty) AS INT)) FROM IM_tblItemDetail WHERE ItemID LIKE 'IMU%'")
         Dim List = CType(Member(ii, "List"), IM_clsItem)
         Assert.AreEqual("0", Scalar("SELECT COUNT(*) FROM IM_tblItemTmp WHERE SessionID = '" & List.SessionID & "'"), "the staged lines were taken")
         Assert.AreEqual("1", Scalar("SELECT COUNT(*) FROM IM_tblItemDetail WHERE MRowID = '" & key & "'"), "a line without an item is not kept")
@@ -188,17 +189,17 @@ Public Class InventoryTests
 
         AppSession.Answer(Function(f)
                               If TypeOf f Is AD_frmChangeKey Then
-                                  CType(f, AD_frmChangeKey).txtEntryID2.Text = "IMT-R1"
+                                  CType(f, AD_frmChangeKey).txtEntryID2.Text = "IMU-R1"
                                   CallPrivate(f, "JS_ActionBar1_ClickSave", f, EventArgs.Empty)
                               End If
                               Return True
                           End Function)
         ii.btnAutoID.PerformClick()
-        Assert.AreEqual("IMT-R1", ii.txtEntryID.Text)
-        Assert.AreEqual("IMT-R1", Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
+        Assert.AreEqual("IMU-R1", ii.txtEntryID.Text)
+        Assert.AreEqual("IMU-R1", Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
 
         Press(ii, "btnDel_Click")
-        Assert.AreEqual("", Scalar("SELECT EntryID FROM AD_tblEntry WHERE EntryID = 'IMT-R1'"))
+        Assert.AreEqual("", Scalar("SELECT EntryID FROM AD_tblEntry WHERE EntryID = 'IMU-R1'"))
         Assert.AreEqual("1 4", lines())
     End Sub
 
@@ -206,14 +207,14 @@ Public Class InventoryTests
     ' voucher settles part of them from the goods still owed (IM_frmViewDebt) and is refused for more than is owed.
     <Test> Public Sub PickersFillLinesFromStockAndDebts()
         Dim main = AppSession.OpenMain()
-        Receive(main, "IMK1", 3)
+        Receive(main, "IMS1", 3)
         Dim refused As DataTable = Nothing
         AppSession.Answer(Function(f)
                               If TypeOf f Is IM_frmViewInst Then
                                   Dim v = CType(f, IM_frmViewInst)
                                   Dim find = CType(Member(v.JS_FindBar1, "dgvList"), JS_GridView)
                                   Dim h = Enumerable.Range(0, find.RowCount).First(Function(i) find.GetRowCellValue(i, "DataField").Equals("ItemID"))
-                                  find.SetRowCellValue(h, "DataValue", "IMT*")
+                                  find.SetRowCellValue(h, "DataValue", "IMU*")
                                   v.JS_FindBar1.Find()
                                   v.dgvList.CheckSelection.SelectAll()
                                   CallPrivate(v, "JS_PrintBar1_ClickPrint", v, EventArgs.Empty)
@@ -228,63 +229,63 @@ Public Class InventoryTests
                               Return True
                           End Function)
         Dim ie = Voucher(Of IM_frmInside)(main, "IE")
-        ie.cmbObjectID.EditValue = "IMTO"
-        ie.cmbStoreID.EditValue = "IMK1"
+        ie.cmbObjectID.EditValue = "IMUO"
+        ie.cmbStoreID.EditValue = "IMS1"
         ie.cmbDebtCode.EditValue = "D1"
         ie.cmbDebtorID.EditValue = "NV01"
         CallPrivate(ie, "btnViewInst_Click", ie, EventArgs.Empty)
-        Assert.That(Rows(ie.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMTA  3", "IMTB IMTB-1 1"}))
+        Assert.That(Rows(ie.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMUA  3", "IMUB IMUB-1 1"}))
         Save(ie)
 
         Dim id = Voucher(Of IM_frmDebt)(main, "ID")
-        id.cmbObjectID.EditValue = "IMTO"
+        id.cmbObjectID.EditValue = "IMUO"
         id.cmbDebtCode.EditValue = "D1"
         id.cmbDebtorID.EditValue = "NV01"
         CallPrivate(id, "btnViewDebt_Click", id, EventArgs.Empty)
-        Assert.That(Rows(id.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMTA  3", "IMTB IMTB-1 1"}))
+        Assert.That(Rows(id.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMUA  3", "IMUB IMUB-1 1"}))
         Dim lines = CType(Member(id, "List"), IM_clsItem).ItemData
         lines.Rows(0)("ItemQty") = 2
         Save(id)
         Dim owed = Report(Of IM_rptDebtEnd)(main, "IM32")
-        Assert.That(Rows(owed, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"NV01 IMTA 3 2 1"}))
+        Assert.That(Rows(owed, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"NV01 IMUA 3 2 1"}))
 
         Press(id, "btnAdd_Click")
-        id.cmbObjectID.EditValue = "IMTO"
+        id.cmbObjectID.EditValue = "IMUO"
         id.cmbDebtCode.EditValue = "D1"
         id.cmbDebtorID.EditValue = "NV01"
-        AddLine(id, "IMTA", "", 2)
+        AddLine(id, "IMUA", "", 2)
         Press(id, "btnSave_Click")
-        Assert.AreEqual(2, id.iStatus, "NV01 owes one IMTA only")
-        Assert.AreEqual("IMTA", refused.Rows(0)("ItemID"))
+        Assert.AreEqual(2, id.iStatus, "NV01 owes one IMUA only")
+        Assert.AreEqual("IMUA", refused.Rows(0)("ItemID"))
         Dim card = Report(Of IM_rptDebtCard)(main, "IM33")
-        Assert.That(Rows(card, "TransID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"IE IMTA 3 0 3", "ID IMTA 0 2 1", "IE IMTB 1 0 1", "ID IMTB 0 1 0"}))
+        Assert.That(Rows(card, "TransID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"IE IMUA 3 0 3", "ID IMUA 0 2 1", "IE IMUB 1 0 1", "ID IMUB 0 1 0"}))
     End Sub
 
     ' Lines from Excel: the sheet the import dialog left in [z<OutputName>_<Sheet>] becomes the issue's lines.
     <Test> Public Sub ExcelSheetBecomesTheLines()
-        Exec("DROP TABLE IF EXISTS zADMIN1_IMTSheet")
-        Exec("CREATE TABLE zADMIN1_IMTSheet (ItemID VARCHAR(25), SeriNo VARCHAR(30), ItemQty DECIMAL(18,4))")
-        Exec("INSERT INTO zADMIN1_IMTSheet VALUES ('IMTA', NULL, 2), ('IMTB', 'IMTB-2', 1)")
-        Exec("INSERT INTO YX_tblExcelField (SessionID, LoginID, SheetName, ColName, CreatedDate) VALUES ('IMT', 'ADMIN', 'IMTSheet', 'ItemID', NOW())")
+        Exec("DROP TABLE IF EXISTS zADMIN1_IMUSheet")
+        Exec("CREATE TABLE zADMIN1_IMUSheet (ItemID VARCHAR(25), SeriNo VARCHAR(30), ItemQty DECIMAL(18,4))")
+        Exec("INSERT INTO zADMIN1_IMUSheet VALUES ('IMUA', NULL, 2), ('IMUB', 'IMUB-2', 1)")
+        Exec("INSERT INTO YX_tblExcelField (SessionID, LoginID, SheetName, ColName, CreatedDate) VALUES ('IMU', 'ADMIN', 'IMUSheet', 'ItemID', NOW())")
         Dim main = AppSession.OpenMain()
         AppSession.Answer(Function(f)
                               If TypeOf f Is JS_ImportExcel Then f.DialogResult = DialogResult.OK
                               Return True
                           End Function)
         Dim ie = Voucher(Of IM_frmInside)(main, "IE")
-        ie.cmbObjectID.EditValue = "IMTO"
-        ie.cmbStoreID.EditValue = "IMK1"
+        ie.cmbObjectID.EditValue = "IMUO"
+        ie.cmbStoreID.EditValue = "IMS1"
         ie.btnExcel.PerformClick()
-        Exec("DROP TABLE zADMIN1_IMTSheet")
-        Assert.That(Rows(ie.dgvItem, "ItemID", "ItemName", "SeriID", "ItemQty"), [Is].EqualTo({"IMTA Hàng A  2", "IMTB Hàng B IMTS2 1"}))
+        Exec("DROP TABLE zADMIN1_IMUSheet")
+        Assert.That(Rows(ie.dgvItem, "ItemID", "ItemName", "SeriID", "ItemQty"), [Is].EqualTo({"IMUA Hàng A  2", "IMUB Hàng B IMUS2 1"}))
     End Sub
 
     ' Goods lent out through a transit store: the MO takes its lines from the receipt (lines of another voucher), the
     ' MI takes the MO in (closing it) and its delete opens the MO again.
     <Test> Public Sub TransferOutIsTakenInByItsTransferIn()
-        Exec("REPLACE INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMKT','Kho đi đường IM','CN01','2TC',NOW())")
+        Exec("REPLACE INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMST','Kho đi đường IM','CN01','2TC',NOW())")
         Dim main = AppSession.OpenMain()
-        Dim receipt = Receive(main, "IMK1", 2).txtEntryID.Text
+        Dim receipt = Receive(main, "IMS1", 2).txtEntryID.Text
         Dim pick = receipt
         AppSession.Answer(Function(f)
                               If TypeOf f Is AD_frmPrintListed AndAlso f.DialogResult = DialogResult.None Then
@@ -298,25 +299,25 @@ Public Class InventoryTests
                               Return True
                           End Function)
         Dim mo = Voucher(Of IM_frmMove)(main, "MO")
-        mo.cmbObjectID.EditValue = "IMTO"
-        mo.cmbStoreID1.EditValue = "IMK1"
-        mo.cmbStoreID2.EditValue = "IMKT"
+        mo.cmbObjectID.EditValue = "IMUO"
+        mo.cmbStoreID1.EditValue = "IMS1"
+        mo.cmbStoreID2.EditValue = "IMST"
         mo.txtMemo1.Text = "Cho mượn"
         CallPrivate(mo, "btnInherit_Click", mo, EventArgs.Empty)
-        Assert.That(Rows(mo.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMTA 2", "IMTB 1"}))
+        Assert.That(Rows(mo.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMUA 2", "IMUB 1"}))
         Save(mo)
 
         pick = mo.txtEntryID.Text
         Dim mi = Voucher(Of IM_frmMove)(main, "MI")
         CallPrivate(mi, "btnMO_Click", mi, EventArgs.Empty)
-        Assert.AreEqual("IMKT", mi.cmbStoreID1.Text, "the MO's transit store")
-        Assert.That(Rows(mi.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMTA 2", "IMTB 1"}))
-        mi.cmbObjectID.EditValue = "IMTO"
-        mi.cmbStoreID2.EditValue = "IMK2"
+        Assert.AreEqual("IMST", mi.cmbStoreID1.Text, "the MO's transit store")
+        Assert.That(Rows(mi.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMUA 2", "IMUB 1"}))
+        mi.cmbObjectID.EditValue = "IMUO"
+        mi.cmbStoreID2.EditValue = "IMS2"
         Save(mi)
         Dim closed = Function() Scalar("SELECT iClosed FROM AD_tblEntry WHERE EntryID = '" & pick & "'")
         Assert.AreEqual("2", closed())
-        Assert.That(Rows(Report(Of IM_rptStoreEnd)(main, "IM12"), "StoreID", "ItemID", "ItemQtyD"), [Is].EqualTo({"IMK2 IMTA 2", "IMK2 IMTB 1"}))
+        Assert.That(Rows(Report(Of IM_rptStoreEnd)(main, "IM12"), "StoreID", "ItemID", "ItemQtyD"), [Is].EqualTo({"IMS2 IMUA 2", "IMS2 IMUB 1"}))
 
         Press(mi, "btnDel_Click")
         Assert.AreEqual("0", closed(), "the MO is open again")
@@ -326,31 +327,31 @@ Public Class InventoryTests
     ' figures of their grids.
     <Test> Public Sub VoucherAndReportsPrintTheirFigures()
         Dim main = AppSession.OpenMain()
-        Dim ii = Receive(main, "IMK1", 3)
+        Dim ii = Receive(main, "IMS1", 3)
         Dim slip = ReportTests.PageText(ReportTests.Preview(main, Sub() Press(ii, "btnPrint_Click")))
-        Assert.That(slip.Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP KHO").And.Member("Số: " & ii.txtEntryID.Text).And.Member("IMTB-1").And.Member("Tổng cộng").And.Member("4"))
+        Assert.That(slip.Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP KHO").And.Member("Số: " & ii.txtEntryID.Text).And.Member("IMUB-1").And.Member("Tổng cộng").And.Member("4"))
 
         Dim trial = Report(Of IM_rptStoreTrial)(main, "IM11")
         Dim sheet = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(trial, "Print", CByte(1))))
-        Assert.That(sheet.Split(CChar(vbLf)), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMK1 - Kho IM 1").And.Member("IMTB-1").And.Member("Cộng nhóm"))
+        Assert.That(sheet.Split(CChar(vbLf)), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMS1 - Kho IM 1").And.Member("IMUB-1").And.Member("Cộng nhóm"))
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
         Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
-        seri.txtSeriScan.Text = "IMTB-1"
+        seri.txtSeriScan.Text = "IMUB-1"
         Dim history = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(seri, "ClickPrint", seri, EventArgs.Empty)))
         Assert.That(history.Split(CChar(vbLf)), Has.Member("THÔNG TIN SERIAL").And.Member(ii.txtEntryID.Text))
     End Sub
 
     ' IM19 finds a serial by its scan box and shows its warranty jobs; the row menu's pictures item shows the job's photos.
     <Test> Public Sub SerialInfoShowsWarrantyJobsAndTheirPictures()
-        Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, CreatedDate) VALUES ('IMTWR1', 'IMT-WR1', NOW(), 'IMTO', 'CN01', NOW())")
-        Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriID, SeriNo, CreatedDate) VALUES ('IMTW1', 'IMTWR1', 'IMTB', 'IMTS1', 'IMTB-1', NOW())")
-        Exec("INSERT INTO WM_tblWarrantyPic (WRowID, ItemPic) VALUES ('IMTW1', FROM_BASE64('iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mNk+M9QDwADhgGAWjR9awAAAABJRU5ErkJggg=='))")
+        Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, CreatedDate) VALUES ('IMUWR1', 'IMU-WR1', NOW(), 'IMUO', 'CN01', NOW())")
+        Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriID, SeriNo, CreatedDate) VALUES ('IMUW1', 'IMUWR1', 'IMUB', 'IMUS1', 'IMUB-1', NOW())")
+        Exec("INSERT INTO WM_tblWarrantyPic (WRowID, ItemPic) VALUES ('IMUW1', FROM_BASE64('iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mNk+M9QDwADhgGAWjR9awAAAABJRU5ErkJggg=='))")
         Dim main = AppSession.OpenMain()
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
         Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
-        seri.txtSeriScan.Text = "IMTB-1"
+        seri.txtSeriScan.Text = "IMUB-1"
         CallPrivate(seri, "txtSerial_KeyDown", seri.txtSeriScan, New KeyEventArgs(Keys.Enter))
-        Assert.That(Rows(seri.dgvWarr, "EntryID", "ObjectName"), [Is].EqualTo({"IMT-WR1 Nhà cung cấp IM"}))
+        Assert.That(Rows(seri.dgvWarr, "EntryID", "ObjectName"), [Is].EqualTo({"IMU-WR1 Nhà cung cấp IM"}))
 
         Dim pictures = -1
         AppSession.Answer(Function(f)
@@ -380,13 +381,13 @@ Public Class InventoryTests
         Assert.AreEqual(1, f.iStatus, f.MenuAllow.MenuID & " saved " & String.Join("|", AppSession.Messages))
     End Sub
 
-    ''' <summary>Receives qty IMTA and serial IMTB-1 into the store through the receipt screen.</summary>
+    ''' <summary>Receives qty IMUA and serial IMUB-1 into the store through the receipt screen.</summary>
     Private Function Receive(main As AD_frmMain, store As String, qty As Integer) As IM_frmInside
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
-        ii.cmbObjectID.EditValue = "IMTO"
+        ii.cmbObjectID.EditValue = "IMUO"
         ii.cmbStoreID.EditValue = store
-        AddLine(ii, "IMTA", "", qty)
-        Scan(ii, "IMTB-1")
+        AddLine(ii, "IMUA", "", qty)
+        Scan(ii, "IMUB-1")
         Save(ii)
         Return ii
     End Function
@@ -421,7 +422,7 @@ Public Class InventoryTests
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menu})
         AppSession.Pump(Function() False, 1)
         Dim f = main.MdiChildren.OfType(Of T).Single
-        CType(Member(f, "JS_ItemListed"), JS_PrintListed).Text = "IMT*"
+        CType(Member(f, "JS_ItemListed"), JS_PrintListed).Text = "IMU*"
         CallPrivate(f, "Print", CByte(2))
         Return f
     End Function
