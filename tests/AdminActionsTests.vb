@@ -31,6 +31,7 @@ Public Class AdminActionsTests
         Exec("DELETE FROM AD_tblBranchList WHERE BranchID LIKE 'TB%'")
         Exec("DELETE FROM AD_tblSetup WHERE BranchID LIKE 'TB%'")
         Exec("DELETE FROM AD_tblEntry WHERE MRowID LIKE 'TEST-%'")
+        Exec("DELETE FROM AD_tblGridHide WHERE UserID='ADMIN' AND GridID='ADB'")
     End Sub
 
     <Test> Public Sub BranchAddEditDuplicateAndDelete()
@@ -66,6 +67,12 @@ Public Class AdminActionsTests
         f.JS_ActionBar1.btnDel.PerformClick()
         Assert.That(AppSession.Messages, Has.Some.Contain("muốn xóa"))
         Assert.AreEqual(0, Count("SELECT * FROM AD_tblBranchList WHERE BranchID='TB1'"))
+
+        ' Today's audit log shows the actions.
+        Dim l = Screen(Of AD_rptAuditLogs)("ADL")
+        Dim acts = Enumerable.Range(0, l.dgvList.RowCount).Where(Function(i) l.dgvList.GetRowCellValue(i, "EntryID") = "TB1") _
+                             .Select(Function(i) CStr(l.dgvList.GetRowCellValue(i, "ActionID"))).ToList
+        Assert.That(acts, [Is].SupersetOf({"Add", "Edit", "Delete"}))
     End Sub
 
     <Test> Public Sub GroupUsersRightsCopyResetAndSignIn()
@@ -143,7 +150,197 @@ Public Class AdminActionsTests
         Assert.IsTrue(AppSession.Pump(Function() main2.MdiChildren.OfType(Of AD_frmUserGrp).Any, 5))
     End Sub
 
+    <Test> Public Sub UserFindRenameKeyDeleteAndGuards()
+        Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG1', 'Nhóm thử', NOW(3))")
+        For Each row In {"'TU1', 'An thử', 7", "'TU2', 'Bình thử', 1"}
+            Exec("INSERT INTO AD_tblUserList (UserID, UserName, UserRoles, IsAdmin, BranchID, UserGrpID, EmailAddr, CreatedDate) VALUES (" & row & ", 1, 'CN01', 'TG1', 'a@example.com', NOW(3))")
+        Next
+        Exec("INSERT INTO AD_tblMenuAllow (UserID, BranchID, MenuID, IsRun, IsAdd, IsEdit, IsDel) VALUES ('TU1', 'CN01', 'ADU', 1, 1, 1, 1), ('TU1', 'CN01', 'AUG', 1, 1, 1, 1), ('TU2', 'CN01', 'ADB', 1, 0, 0, 0)")
+        Dim u = Screen(Of AD_frmUserList)("ADU")
+        With u.JS_FindBar1.dgvList
+            .SetRowCellValue(Enumerable.Range(0, .RowCount).Single(Function(i) .GetRowCellValue(i, "DataField") = "UserName"), "DataValue", "*Bình*")
+        End With
+        u.JS_FindBar1.btnFind.PerformClick()
+        Assert.AreEqual(1, u.dgvList.RowCount, "found by name")
+        Assert.AreEqual("TU2", u.dgvList.GetRowCellValue(0, "UserID"))
+
+        Dim refused As String = Nothing
+        Dialog(Of AD_frmChangeKey)(Sub() u.btnID.PerformClick(),
+            Sub(k)
+                k.txtEntryID2.Text = "TU1"
+                k.JS_ActionBar1.btnSave.PerformClick()
+                refused = JS_Common.JS_ErrorPro.GetError(k.txtEntryID2)
+                k.txtEntryID2.Text = "TU3"
+                k.JS_ActionBar1.btnSave.PerformClick()
+            End Sub)
+        Assert.AreEqual("Mã này đã tồn tại. Anh/Chị vui lòng kiểm tra lại", refused)
+        Assert.AreEqual("TU3", u.txtUserID.Text)
+        Assert.AreEqual("Bình thử", Value("SELECT UserName FROM AD_tblUserList WHERE UserID='TU3'"), "the code is renamed")
+        Assert.AreEqual(1, Count("SELECT * FROM AD_tblMenuAllow WHERE UserID='TU3' AND MenuID='ADB'"), "its rights go with it")
+
+        u.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblUserList WHERE UserID='TU3'"))
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblMenuAllow WHERE UserID='TU3'"))
+        Assert.AreEqual(0, u.dgvList.RowCount)
+
+        ' Signed in as TU1 (role 7): its own account is not deleted, nor a group that TU1 belongs to.
+        CloseForms()
+        Main = AppSession.OpenMain("TU1")
+        u = Screen(Of AD_frmUserList)("ADU")
+        Focus(u, "UserID", "TU1")
+        u.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(1, Count("SELECT * FROM AD_tblUserList WHERE UserID='TU1'"), "own account kept")
+        Dim g = Screen(Of AD_frmUserGrp)("AUG")
+        Focus(g, "UserGrpID", "TG1")
+        g.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(1, Count("SELECT * FROM AD_tblUserGrp WHERE UserGrpID='TG1'"), "a group in use is kept")
+        Assert.IsTrue(g.dgvList.RowCount > 0 AndAlso g.txtUserGrpID.Text = "TG1", "the screen keeps its row")
+    End Sub
+
+    <Test> Public Sub HiddenColumnIsGoneAfterReload()
+        Dim f = Screen(Of AD_frmBranchList)("ADB")
+        Assert.IsTrue(f.dgvList.Columns("Tel").Visible)
+        Dialog(Of AD_frmGridHide)(Sub() Call New AD_frmGridHide With {.GridID = "ADB"}.ShowDialog(),
+            Sub(h)
+                Assert.AreEqual("ADMIN", h.cmbUserID.Text)
+                h.JS_ActionBar1.btnEdit.PerformClick()
+                h.dgvList.SetRowCellValue(Enumerable.Range(0, h.dgvList.RowCount).Single(Function(i) h.dgvList.GetRowCellValue(i, "ColName") = "Tel"), "IsVisible", False)
+                h.JS_ActionBar1.btnSave.PerformClick()
+                Assert.IsTrue(h.IsSaved)
+            End Sub)
+        f.Close()
+        AppSession.CallPrivate(Main, "btnReload_Click", Main, Nothing)
+        f = Screen(Of AD_frmBranchList)("ADB")
+        Assert.IsFalse(f.dgvList.Columns("Tel").Visible, "the hidden column is gone")
+        Assert.IsTrue(f.dgvList.Columns("Email").Visible)
+    End Sub
+
+    <Test> Public Sub NextDocumentNumberPerBranchAndPeriod()
+        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CodeID, CreatedDate) VALUES ('TB1', 'Thử', 'T1', NOW(3))")
+        Exec("INSERT INTO AD_tblEntry (MRowID, TransID, BranchID, EntryID, EntryDate, CreatorID, CreatedDate) VALUES " &
+             "('TEST-1', 'CR', 'CN01', 'PT0126120001', '2026-12-15', 'ADMIN', NOW(3)), ('TEST-2', 'CR', 'CN01', 'PT0126120002', '2026-12-15', 'ADMIN', NOW(3))")
+        Dim nextID = Function(branch As String, day As Date) New AD_clsTransAuto With {.TransID = "CR", .BranchID = branch, .EntryDate = day}.GetNextID()
+        Assert.AreEqual("PT0126120003", nextID("CN01", #12/15/2026#))
+        Assert.AreEqual("PTT126120001", nextID("TB1", #12/15/2026#), "each branch counts on its own")
+        Assert.AreEqual("PT0127010001", nextID("CN01", #1/3/2027#), "each period counts on its own")
+        Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "CN01", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
+    End Sub
+
+    <Test> Public Sub EditorChangesShowOnTheirScreens()
+        Dim b = Screen(Of AD_frmBranchList)("ADB")
+        Try
+            Dialog(Of AD_frmGridEditor)(Sub() Call New AD_frmGridEditor With {.GridID = "ADB", .GridView = b.dgvList}.ShowDialog(),
+                Sub(f) EditRow(f.JS_ActionBar1, "ColName", "BranchName", Sub() f.txtColCaption.Text = "Tên thử"))
+            Dialog(Of AD_frmComboEditor)(Sub() Call New AD_frmComboEditor With {.ComboID = "BranchID"}.ShowDialog(),
+                Sub(f) EditRow(f.JS_ActionBar1, "ColField", "BranchName", Sub() f.txtColCaption.Text = "Tên thử"))
+            Dialog(Of AD_frmFindBarEditor)(Sub() Call New AD_frmFindBarEditor With {.FindID = "ADU"}.ShowDialog(),
+                Sub(f) EditRow(f.JS_ActionBar1, "DataField", "UserName", Sub() f.txtDataCaption.Text = "Tên thử"))
+            Dialog(Of AD_frmDefaultValue)(Sub() Call New AD_frmDefaultValue With {.TransID = "CR"}.ShowDialog(),
+                Sub(f)
+                    f.JS_ActionBar1.btnEdit.PerformClick()
+                    f.dgvList.SetRowCellValue(Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "ColumnID") = "ObjectID"), "DefaultValue", "KH-THU")
+                    f.JS_ActionBar1.btnSave.PerformClick()
+                End Sub)
+            Main.btnMenu1.PerformClick()
+            AppSession.Pump(Function() Main.MdiChildren.OfType(Of AD_frmMenuEditor).Any, 5)
+            Dim m = Main.MdiChildren.OfType(Of AD_frmMenuEditor).Single
+            EditRow(m.JS_ActionBar1, "MenuID", "ADL", Sub() m.txtMenuName.Text = "Nhật ký thử")
+
+            Dim entry As New DataTable
+            entry.Columns.Add("ObjectID")
+            Dim row = entry.Rows.Add("")
+            JS_Common.JS_Defaults.ListSet(row, "CR", "List")
+            Assert.AreEqual("KH-THU", row("ObjectID"), "a new entry takes the default value")
+            AppSession.CallPrivate(Main, "btnMenu2_Click", Main, Nothing)
+            Dim tree = CType(Main.AD_ucMenu1.navMenuERP.Groups.Cast(Of Object).First(Function(x) x.Name = "AD").ControlContainer.Controls(0), TreeView)
+            Assert.AreEqual("Nhật ký thử", tree.Nodes.Find("ADL", True).First.Text)
+            CloseForms()
+            Main = AppSession.OpenMain()
+            b = Screen(Of AD_frmBranchList)("ADB")
+            Assert.AreEqual("Tên thử", b.dgvList.Columns("BranchName").Caption, "grid column caption")
+            Dim u = Screen(Of AD_frmUserList)("ADU")
+            Assert.AreEqual("Tên thử", u.cmbBranchID.Properties.Columns("BranchName").Caption, "combo column caption")
+            With u.JS_FindBar1.dgvList
+                Assert.AreEqual("Tên thử", .GetRowCellValue(Enumerable.Range(0, .RowCount).Single(Function(i) .GetRowCellValue(i, "DataField") = "UserName"), "DataCaption"), "find bar caption")
+            End With
+        Finally
+            Exec("UPDATE AD_tblGridDetail SET ColCaption='Tên đơn vị' WHERE GridID='ADB' AND ColName='BranchName'")
+            Exec("UPDATE AD_tblCombo SET ColCaption='Tên đơn vị' WHERE ComboID='BranchID' AND ColField='BranchName'")
+            Exec("UPDATE AD_tblFindBar SET DataCaption='Họ tên' WHERE FindID='ADU' AND DataField='UserName'")
+            Exec("UPDATE AD_tblMenuList SET MenuName='Nhật ký sử dụng' WHERE MenuID='ADL'")
+            Exec("DELETE FROM AD_tblDefaultValue WHERE UserID='ADMIN' AND MRowID='CR01'")
+        End Try
+    End Sub
+
+    <Test> Public Sub SetupLinesPickersAndRefresh()
+        Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG1', 'Nhóm thử', NOW(3))")
+        Exec("INSERT INTO AD_tblUserList (UserID, UserName, BranchID, UserGrpID, CreatedDate) VALUES ('TU1', 'An thử', 'CN01', 'TG1', NOW(3)), ('TU2', 'Bình thử', 'CN01', 'TG1', NOW(3))")
+        Try
+            ' ADS: the branch parameters are saved.
+            Dialog(Of AD_frmSetup)(Sub() JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADS"}),
+                Sub(f)
+                    f.JS_ActionBar1.btnEdit.PerformClick()
+                    f.cmbMStoreID.EditValue = "IMKT"
+                    f.nudReturnDay.Value = 5
+                    f.JS_ActionBar1.btnSave.PerformClick()
+                End Sub)
+            Assert.AreEqual("IMKT|5", Value("SELECT CONCAT(MStoreID,'|',ReturnDay) FROM AD_tblSetup WHERE BranchID='CN01'"))
+        Finally
+            Exec("UPDATE AD_tblSetup SET MStoreID='', ReturnDay=3 WHERE BranchID='CN01'")
+        End Try
+
+        ' Connection lines per user, from the user screen's header button.
+        Dim u = Screen(Of AD_frmUserList)("ADU")
+        Dialog(Of AD_frmUserLine)(Sub() AppSession.CallPrivate(u, "CustomButtonClick", u.grbList, New DevExpress.XtraBars.Docking2010.BaseButtonEventArgs(u.grbList.CustomHeaderButtons(1))),
+            Sub(f)
+                f.JS_ActionBar1.btnEdit.PerformClick()
+                f.dgvList.SetRowCellValue(Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "UserID") = "TU1"), "LineID1", "L2")
+                f.JS_ActionBar1.btnSave.PerformClick()
+            End Sub)
+        Assert.AreEqual("L2", Value("SELECT LineID1 FROM AD_tblUserList WHERE UserID='TU1'"))
+
+        ' F5 on a picker reloads its list.
+        Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG2', 'Nhóm mới', NOW(3))")
+        Dim groups = Function() CType(u.cmbUserGrpID.DataSource, DataTable).Select("UserGrpID='TG2'").Length
+        Assert.AreEqual(0, groups())
+        AppSession.CallPrivate(u.cmbUserGrpID, "OnKeyDown", New KeyEventArgs(Keys.F5))
+        Assert.AreEqual(1, groups(), "F5 brings the new group")
+
+        ' Codes picked from a list: several ticked, or the focused one.
+        Dim picked As DataTable = Nothing, one As String = Nothing
+        Dim listed As New CZ_clsPrintListed With {.FilterID = "ADU"}
+        Dialog(Of AD_frmPrintListed)(Sub() Call New AD_frmPrintListed With {.Listed = listed}.ShowDialog(),
+            Sub(f)
+                f.JS_FindBar1.btnFind.PerformClick()
+                For Each id In {"TU1", "TU2"}
+                    f.dgvList.SelectRow(Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "PrintID") = id))
+                Next
+                f.JS_ActionBar1.btnSave.PerformClick()
+                Assert.AreEqual(DialogResult.OK, f.DialogResult)
+                Assert.AreEqual("", f.MenuAllow.ParaFR.EntryID, "several codes")
+            End Sub)
+        Assert.AreEqual({"TU1", "TU2"}, listed.ListData.Select("IsSelected=1").Select(Function(r) r("PrintID")).ToArray)
+        Dialog(Of AD_frmPrintListed)(Sub() Call New AD_frmPrintListed With {.Listed = New CZ_clsPrintListed With {.FilterID = "ADU"}, .IsMultiSelect = False}.ShowDialog(),
+            Sub(f)
+                f.JS_FindBar1.btnFind.PerformClick()
+                f.dgvList.FocusedRowHandle = Enumerable.Range(0, f.dgvList.RowCount).Single(Function(i) f.dgvList.GetRowCellValue(i, "PrintID") = "TU2")
+                f.JS_ActionBar1.btnSave.PerformClick()
+                one = f.MenuAllow.ParaFR.EntryID
+            End Sub)
+        Assert.AreEqual("TU2", one)
+    End Sub
+
     ' ---- helpers -------------------------------------------------------------------------------------------------
+    ''' <summary>Moves an editor to the row whose column holds the value, edits it and saves.</summary>
+    Private Shared Sub EditRow(bar As JS_ActionBar, col As String, value As String, change As Action)
+        Dim bind = CType(bar.DataSource, BindingSource)
+        bind.Position = bind.Find(col, value)
+        Assert.That(bind.Position, [Is].GreaterThanOrEqualTo(0), value & " is listed")
+        bar.btnEdit.PerformClick()
+        change()
+        bar.btnSave.PerformClick()
+    End Sub
+
     Private Shared Sub FillUser(u As AD_frmUserList, name As String, pass As String)
         u.txtUserName.Text = name
         u.txtEmailAddr.Text = "thu@example.com"

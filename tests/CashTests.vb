@@ -2,7 +2,7 @@ Imports Normevel.Libs
 
 ' Cash and debts behind the login: receipts CR and payments CP on CD_frmCash (numbering, lines, debt picker, close
 ' and reopen, history, print), and the reports CD11-CD14, CD51-CD53 with the balances their procedures compute.
-' Test rows: customers CDT01/CDT02, reasons CDTT (receipt)/CDTC (payment), debts on warranty lines CDTW*; every
+' Test rows: customers CDT01/CDT02, reasons CDTTHU1 (receipt)/CDTCHI1 (payment), debts on warranty lines CDTW*; every
 ' test starts by removing the vouchers and debts of those customers.
 <TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class CashTests
@@ -18,10 +18,10 @@ Public Class CashTests
         Exec("REPLACE INTO CL_tblObjectList (ObjectID, ObjectName, Addr, Mobile, IsCustomer, IsLocked, CreatedDate) VALUES " &
              "('CDT01', N'Khách thu chi 1', N'1 Lê Lợi', '0901', 1, 0, NOW(3)), ('CDT02', N'Khách thu chi 2', N'2 Lê Lợi', '0902', 1, 0, NOW(3))")
         Exec("REPLACE INTO CL_tblPRList (PRID, PRName, KindID, IsLocked, CreatedDate) VALUES " &
-             "('CDTT', N'Thu phí sửa chữa', 'T', 0, NOW(3)), ('CDTC', N'Chi hoàn tiền', 'C', 0, NOW(3))")
+             "('CDTTHU1', N'Thu phí sửa chữa', 'T', 0, NOW(3)), ('CDTCHI1', N'Chi hoàn tiền', 'C', 0, NOW(3))")
         ' What a warranty document posts: CDT01 owes 300 000 on line CDTW1, the shop owes CDT02 80 000 on CDTW2.
         Exec("CALL CD_spDebt_Post('WR', 'CDTW1', 'CDTM1', 'WR-CDT-1', CURDATE() - INTERVAL 40 DAY, 'CN01', 'CDT01', 'CDTI1', 'SN-CDT-1', 300000, N'Phí sửa')")
-        Exec("CALL CD_spDebt_Post('WT', 'CDTW2', 'CDTM2', 'WT-CDT-2', CURDATE(), 'CN01', 'CDT02', 'CDTI1', 'SN-CDT-2', -80000, N'Hoàn tiền')")
+        Exec("CALL CD_spDebt_Post('WR', 'CDTW2', 'CDTM2', 'WR-CDT-2', CURDATE(), 'CN01', 'CDT02', 'CDTI1', 'SN-CDT-2', -80000, N'Hoàn tiền')")
     End Sub
 
     <TearDown> Public Sub CloseForms()
@@ -37,7 +37,7 @@ Public Class CashTests
         Dim main = AppSession.OpenMain()
         Dim f = Open(Of CD_frmCash)(main, "CR")
         ' A voucher with no object is refused with the field's error.
-        AddVoucher(f, "", "Anh Nam", "Thu tiền sửa", {("CDTT", 100000D)})
+        AddVoucher(f, "", "Anh Nam", "Thu tiền sửa", {("CDTTHU1", 100000D)})
         Assert.AreEqual(2, f.iStatus, "the voucher stays in adding")
         Assert.IsNotEmpty(JS_Common.JS_ErrorPro.GetError(f.cmbObjectID))
         f.cmbObjectID.Text = "CDT01"
@@ -49,27 +49,31 @@ Public Class CashTests
 
         ' The second receipt takes a line from the open debt of CDT01 through the debt picker.
         AddVoucher(f, "CDT01", "Anh Nam", "Thu nợ bảo hành", {})
-        Dim picked As Integer = 0
+        Dim picked As Integer = 0, refusal As String = ""
         AppSession.Answer(Function(d)
                               If Not TypeOf d Is CD_frmDebtBal Then Return False
                               Dim bal = CType(d, CD_frmDebtBal)
                               picked = bal.dgvList.RowCount
+                              bal.JS_PrintBar1.btnPrint.PerformClick()
+                              refusal = bal.JS_PrintBar1.Msg
                               bal.dgvList.CheckSelection.SelectRow(bal.dgvList.GetDataRow(0), True)
                               bal.JS_PrintBar1.btnPrint.PerformClick()
                               Return True
                           End Function)
         f.btnDebtBal.PerformClick()
         Assert.AreEqual(1, picked, "the picker lists the one open debt of CDT01")
+        Assert.AreEqual("Anh/Chị phải chọn ít nhất 1 dòng.", refusal, "choosing nothing is refused")
         Dim lines = Detail(f)
         Assert.AreEqual(1, lines.Rows.Count)
         Assert.AreEqual(300000D, CDec(lines.Rows(0)("Amount")))
         Assert.AreEqual("CDTW1", lines.Rows(0)("WRowID"))
-        f.dgvDetail.SetRowCellValue(0, "PRID", "CDTT")
+        f.dgvDetail.SetRowCellValue(0, "PRID", "CDTTHU1")
         Assert.AreEqual("Thu phí sửa chữa", lines.Rows(0)("PRName"))
         f.dgvDetail.SetRowCellValue(0, "Amount", 120000D)
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreNotEqual(first, f.txtEntryID.Text)
+        Assert.AreEqual("CDTTHU1", Detail(f).Rows(0)("PRID"), "a reason code of 7 characters is saved whole")
         Dim slip = PageText(Preview(main, Sub() f.JS_ActionBar1.btnPrint.PerformClick()))
         StringAssert.Contains("PHIẾU THU", slip)
         StringAssert.Contains("Số: " & f.txtEntryID.Text, slip)
@@ -79,9 +83,12 @@ Public Class CashTests
 
         ' Closed, the voucher can't be edited until it is reopened.
         CloseVoucher(f, True)
+        Assert.AreEqual(2, CInt(f.dgvList.GetFocusedDataRow()("iClosed")), "the list shows the voucher closed")
         f.JS_ActionBar1.btnEdit.PerformClick()
         Assert.AreEqual(1, f.iStatus, "a closed voucher is not edited")
         StringAssert.Contains("Đóng", f.JS_ActionBar1.lblMsg.Text)
+        f.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(1, CInt(Scalar("SELECT COUNT(*) FROM AD_tblEntry WHERE EntryID = '" & f.txtEntryID.Text & "'")), "nor deleted")
         CloseVoucher(f, False)
         f.JS_ActionBar1.btnEdit.PerformClick()
         Assert.AreEqual(3, f.iStatus, "reopened, it is edited")
@@ -107,27 +114,47 @@ Public Class CashTests
         Dim main = AppSession.OpenMain()
         Dim f = Open(Of CD_frmCash)(main, "CP")
         Assert.AreEqual("PHIẾU CHI", f.grbList.Text)
-        ' Last month's payment is numbered in last month's series.
-        Dim lastMonth = Today.AddMonths(-1)
-        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTC", 80000D)}, lastMonth)
+        ' A payment of another month is numbered in that month's series.
+        Dim lastMonth = If(Today.Month = 1, Today.AddMonths(1), Today.AddMonths(-1))   ' the open periods are this year's
+        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTCHI1", 80000D)}, lastMonth)
         Dim first = f.txtEntryID.Text
         StringAssert.StartsWith("PC01" & lastMonth.ToString("yyMM"), first)
         ' A number that is taken meanwhile is replaced by the next free one on save.
         AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {}, lastMonth)
         f.txtEntryID.Text = first
-        AddLine(f, "CDTC", 20000D)
+        AddLine(f, "CDTCHI1", 20000D)
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual(1, f.iStatus)
         Assert.AreEqual(first.Substring(0, 8) & (CInt(first.Substring(8)) + 1).ToString("0000"), f.txtEntryID.Text)
+        ' Renumbered (btnAutoID on a saved voucher), it is found under its new number.
+        AppSession.Answer(Function(d)
+                              If Not TypeOf d Is AD_frmChangeKey Then Return False
+                              CType(d, AD_frmChangeKey).txtEntryID2.Text = "PC-CDT-NEW"
+                              CType(d, AD_frmChangeKey).JS_ActionBar1.btnSave.PerformClick()
+                              Return True
+                          End Function)
+        Assert.IsTrue(f.btnAutoID.Enabled, "the branch allows renumbering")
+        f.btnAutoID.PerformClick()
+        Assert.AreEqual("PC-CDT-NEW", f.txtEntryID.Text)
+        Dim found As New CD_clsCash With {.TransID = "CP"}
+        found.ListLoad(" WHERE (G.EntryID='PC-CDT-NEW')")
+        Assert.AreEqual(1, found.ListCount, "the list reads the new number")
+        ' A date outside the open periods is refused; Undo drops the unsaved voucher.
+        Dim count = f.dgvList.RowCount
+        AddVoucher(f, "CDT02", "Chị Lan", "Hoàn tiền", {("CDTCHI1", 10000D)}, Today.AddYears(2))
+        Assert.AreEqual(2, f.iStatus)
+        StringAssert.StartsWith("Khoảng thời gian làm việc", f.JS_ActionBar1.lblMsg.Text)
+        f.JS_ActionBar1.btnUndo.PerformClick()
+        Assert.AreEqual({1, count}, {f.iStatus, f.dgvList.RowCount})
     End Sub
 
     <Test> Public Sub ReportScreensShowTheVouchers()
         Dim main = AppSession.OpenMain()
         ' Two receipts and one payment this month for two customers; one receipt line settles part of CDT01's debt.
-        SaveVoucher("CR", "CDT01", Today, ("CDTT", 100000D, ""))
-        SaveVoucher("CR", "CDT01", Today, ("CDTT", 120000D, "CDTW1"), ("CDTT", 30000D, ""))
-        SaveVoucher("CR", "CDT02", Today, ("CDTT", 50000D, ""))
-        SaveVoucher("CP", "CDT02", Today, ("CDTC", 80000D, "CDTW2"))
+        SaveVoucher("CR", "CDT01", Today, ("CDTTHU1", 100000D, ""))
+        SaveVoucher("CR", "CDT01", Today, ("CDTTHU1", 120000D, "CDTW1"), ("CDTTHU1", 30000D, ""))
+        SaveVoucher("CR", "CDT02", Today, ("CDTTHU1", 50000D, ""))
+        SaveVoucher("CP", "CDT02", Today, ("CDTCHI1", 80000D, "CDTW2"))
         Dim grids As New Dictionary(Of String, DataTable)
         For Each id In {"CD11", "CD12", "CD13", "CD14", "CD51", "CD52", "CD53"}
             JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = id})
@@ -156,6 +183,60 @@ Public Class CashTests
         Dim sheet = PageText(Preview(main, Sub() AppSession.CallPrivate(trial, "Print", CByte(1))))
         StringAssert.Contains("CÂN ĐỐI CÔNG NỢ", sheet)
         StringAssert.Contains("Khách thu chi 1" & vbLf & "300.000" & vbLf & "0" & vbLf & "120.000" & vbLf & "180.000", sheet)
+        ' Its pivot reads the work table the procedure wrote.
+        Dim pivot = IO.Path.Combine(Environment.CurrentDirectory, "CD_rptDebtTrial.xlsx")
+        If IO.File.Exists(pivot) Then IO.File.Delete(pivot)
+        AppSession.CallPrivate(trial, "Print", CByte(3))
+        Using wb As New ClosedXML.Excel.XLWorkbook(pivot)
+            Assert.IsTrue(wb.Worksheet("Data").CellsUsed().Any(Function(c) c.GetString() = "CDT01"))
+        End Using
+    End Sub
+
+    <Test> Public Sub BalancesCarryFromPeriodToPeriod()
+        Dim m0 = New Date(Today.Year, Today.Month, 1), m1 = m0.AddMonths(-1), m2 = m0.AddMonths(-2)
+        Exec("CALL CD_spDebt_Post('WR', 'CDTW1', 'CDTM1', 'WR-CDT-1', '" & m2.ToString("yyyy-MM-dd") & "', 'CN01', 'CDT01', 'CDTI1', 'SN-CDT-1', 300000, N'Phí sửa')")
+        Dim cashBefore = Report("CD_rptCashTrial", m0, "BranchID = 'CN01'")
+        ' Last month: in 200 000 (100 000 of it on the debt), out 50 000; this month: in 30 000 on the debt.
+        SaveVoucher("CR", "CDT01", m1.AddDays(3), ("CDTTHU1", 100000D, ""), ("CDTTHU1", 100000D, "CDTW1"))
+        SaveVoucher("CP", "CDT01", m1.AddDays(9), ("CDTCHI1", 50000D, ""))
+        SaveVoucher("CR", "CDT01", m0, ("CDTTHU1", 30000D, "CDTW1"))
+        Dim cash = Report("CD_rptCashTrial", m0, "BranchID = 'CN01'")
+        Assert.AreEqual({150000D, 30000D, 0D, 180000D}, {"AmountA", "AmountB", "AmountC", "AmountD"}.Select(Function(c) CDec(cash(c)) - CDec(If(cashBefore?(c), 0D))),
+                        "opening = earlier in - out; closing = opening + in - out")
+        Dim last = Report("CD_rptDebtTrial", m1, "ObjectID = 'CDT01'"), this = Report("CD_rptDebtTrial", m0, "ObjectID = 'CDT01'")
+        Assert.AreEqual({300000D, 0D, 100000D, 200000D}, {"DebtA", "DebtB", "DebtC", "DebtD"}.Select(Function(c) CDec(last(c))))
+        Assert.AreEqual({200000D, 0D, 30000D, 170000D}, {"DebtA", "DebtB", "DebtC", "DebtD"}.Select(Function(c) CDec(this(c))), "last month's closing opens this month")
+    End Sub
+
+    <Test> Public Sub ScanBoxTakesTheFeeOfAReturn()
+        ' A warranty return WT-CDT-9 of CDT01 leaves a 250 000 service fee on its line CDTW9.
+        Dim rows = {"WM_tblReceipt WHERE MRowID = 'CDTR9'", "WM_tblWarranty WHERE WRowID = 'CDTW9'", "WM_tblReturn WHERE MRowID = 'CDTTHU19'",
+                    "WM_tblReturnItem WHERE MRowID = 'CDTTHU19'", "AD_tblEntry WHERE MRowID = 'CDTTHU19'"}
+        For Each r In rows : Exec("DELETE FROM " & r) : Next
+        Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, Contact, Mobile, Memo1, CreatedDate) " &
+             "VALUES ('CDTR9', 'WR-CDT-9', NOW(3), 'CDT01', 'CN01', N'Chị Hoa', '0909', N'Máy in', NOW(3))")
+        Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriNo, CreatedDate) VALUES ('CDTW9', 'CDTR9', 'CDTI1', 'SN-CDT-9', NOW(3))")
+        Exec("INSERT INTO WM_tblReturn (MRowID, EntryID, EntryDate, WRMRowID, ObjectID, BranchID, Memo1, CreatedDate) " &
+             "VALUES ('CDTTHU19', 'WT-CDT-9', NOW(3), 'CDTR9', 'CDT01', 'CN01', N'Trả máy', NOW(3))")
+        Exec("INSERT INTO WM_tblReturnItem (RowID, MRowID, WRowID, ItemID, ItemQty, ServiceAmt) VALUES ('CDTI9', 'CDTTHU19', 'CDTW9', 'CDTI1', 1, 250000)")
+        Exec("CALL AD_spEntry_Reg('WT', 'CDTTHU19', 'CN01', 'WT-CDT-9', NOW(3), 'CDT01', 'ADMIN', '', '')")
+        Try
+            Dim main = AppSession.OpenMain()
+            Dim f = Open(Of CD_frmCash)(main, "CR")
+            f.JS_ActionBar1.btnAdd.PerformClick()
+            f.txtEntryScan.Text = "WT-CDT-9"
+            AppSession.CallPrivate(f, "txtEntryScan_KeyDown", f.txtEntryScan, New KeyEventArgs(Keys.Enter))
+            Assert.AreEqual({"CDT01", "Chị Hoa", "Trả máy", "WT-CDT-9"}, {f.cmbObjectID.Text, f.txtContact.Text, f.txtMemo1.Text, f.txtMemo2.Text})
+            Dim line = Detail(f).Rows.Cast(Of DataRow).Single
+            Assert.AreEqual({"CDTW9", "WT-CDT-9"}, {line("WRowID"), line("WRID")})
+            Assert.AreEqual(250000D, CDec(line("Amount")))
+            f.dgvDetail.SetRowCellValue(0, "PRID", "CDTTHU1")
+            f.JS_ActionBar1.btnSave.PerformClick()
+            Assert.AreEqual(1, f.iStatus)
+            Assert.IsNull(Report("CD_rptDebtList", Today, "Serial = 'SN-CDT-9'"), "the fee is paid")
+        Finally
+            For Each r In rows : Exec("DELETE FROM " & r) : Next
+        End Try
     End Sub
 
     ' ---- helpers -------------------------------------------------------------------------------------------------
@@ -224,6 +305,23 @@ Public Class CashTests
             Next
         Next
         Return String.Join(vbLf, lines)
+    End Function
+
+    ''' <summary>The row of a report procedure (month of <paramref name="month"/>, every branch) matching the filter.</summary>
+    Private Shared Function Report(proc As String, month As Date, filter As String) As DataRow
+        With JS_Common.Js_Svr
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = proc
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", JS_Funs.JS_NewID())
+            If proc <> "CD_rptDebtList" Then .SqlParaAdd("@Date1", month)
+            .SqlParaAdd("@Date2", month.AddMonths(1).AddDays(-1))
+            If proc <> "CD_rptCashTrial" Then .SqlParaAdd("@ObjectID", "CDT0%")
+            If proc = "CD_rptDebtList" Then .SqlParaAdd("@CateID", "%") : .SqlParaAdd("@ItemID", "%")
+            .SqlParaAdd("@IsReturn", True)
+            .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+            Return .ReturnDataTable().Select(filter).FirstOrDefault
+        End With
     End Function
 
     Private Shared Function Sum(rows As DataRow(), col As String) As Decimal
