@@ -123,7 +123,8 @@ Public Class AD_clsZaloLormenix
                 _Data = ""
         End Select
         If _Data.Equals("") Then Return True
-        Dim _client = New RestClient("https://api-sms.lormenix.vn/")
+        ' The gateway address is the setting NORMEVEL_ZALO_URL (runs and tests point it at stubs/Zalo), by default the gateway's own.
+        Dim _client = New RestClient(If(Environment.GetEnvironmentVariable("NORMEVEL_ZALO_URL"), "https://api-sms.lormenix.vn/"))
         Dim _request = New RestRequest("v1/zalo/send")
         _request.Method = Method.POST
         _request.AddHeader("Content-Type", "application/json")

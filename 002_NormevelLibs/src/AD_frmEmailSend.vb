@@ -181,5 +181,10 @@ Public Class AD_frmEmailSend
         If blnCheck Then DialogResult = System.Windows.Forms.DialogResult.OK
 
     End Sub
+
+    Private Sub Me_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The attachments keep their files open; let go of them, so that the same report can be exported and sent again.
+        SMTP.Recipient.Files.ForEach(Sub(a) a.Dispose())
+    End Sub
 #End Region
 End Class
