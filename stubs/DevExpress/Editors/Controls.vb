@@ -212,7 +212,8 @@ Namespace DevExpress.XtraEditors
             Dim content = New Rectangle(r.X + 3, r.Y + 2, r.Width - 6 - ArrowWidth, r.Height - 4)
             Dim img = ImageOptions.GetImage()
             If img IsNot Nothing Then
-                Dim onlyImage = String.IsNullOrEmpty(Text) OrElse ImageOptions.Location = ImageLocation.MiddleCenter OrElse ImageOptions.Location = ImageLocation.TopCenter
+                ' An image-to-text alignment puts the image beside the text, whatever its Location says.
+                Dim onlyImage = String.IsNullOrEmpty(Text) OrElse ImageOptions.ImageToTextAlignment = ImageAlignToText.None AndAlso (ImageOptions.Location = ImageLocation.MiddleCenter OrElse ImageOptions.Location = ImageLocation.TopCenter)
                 Dim isz = New Size(Math.Min(img.Width, content.Height), Math.Min(img.Height, content.Height))
                 Dim ix = If(onlyImage AndAlso String.IsNullOrEmpty(Text), content.X + (content.Width - isz.Width) \ 2, content.X)
                 If onlyImage AndAlso Not String.IsNullOrEmpty(Text) AndAlso ImageOptions.Location = ImageLocation.TopCenter Then
