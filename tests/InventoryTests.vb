@@ -10,6 +10,9 @@ Public Class InventoryTests
         Exec("DELETE FROM AD_tblEntry WHERE MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%')")
         Exec("DELETE FROM IM_tblItem WHERE MRowID NOT IN (SELECT MRowID FROM AD_tblEntry)")
         Exec("DELETE FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
+        Exec("DELETE FROM WM_tblWarrantyPic WHERE WRowID = 'IMTW1'")
+        Exec("DELETE FROM WM_tblWarranty WHERE WRowID = 'IMTW1'")
+        Exec("DELETE FROM WM_tblReceipt WHERE MRowID = 'IMTWR1'")
         Exec("DELETE FROM CL_tblStoreList WHERE StoreID IN ('IMK1','IMK2')")
         Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMK1','Kho IM 1','CN01','1KH',NOW()), ('IMK2','Kho IM 2','CN01','1KH',NOW())")
         Exec("REPLACE INTO CL_tblItemCate (ItemCateID, ItemCateName, KindID, CreatedDate) VALUES ('IMTC','Nhóm IM','1HH',NOW())")
@@ -35,8 +38,8 @@ Public Class InventoryTests
         ii.cmbObjectID.EditValue = "IMTO"
         ii.cmbStoreID.EditValue = "IMK1"
         AddLine(ii, "IMTA", "", 3)
-        AddLine(ii, "IMTB", "IMTB-1", 1)
-        AddLine(ii, "IMTB", "IMTB-2", 1)
+        Scan(ii, "IMTB-1")
+        Scan(ii, "IMTB-2")
         Save(ii)
         Assert.That(ii.txtEntryID.Text, Does.StartWith("II01" & Date.Today.ToString("yyMM")), "numbered by AD_tblTransList")
 
@@ -61,6 +64,12 @@ Public Class InventoryTests
         Assert.That(Rows(trial, "StoreID", "ItemID", "Serial", "ItemQtyA", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({
             "IMK1 IMTA  0 3 3 0", "IMK1 IMTB IMTB-1 0 1 1 0", "IMK1 IMTB IMTB-2 0 1 0 1",
             "IMK2 IMTA  0 2 0 2", "IMK2 IMTB IMTB-1 0 1 0 1"}))
+        ' From tomorrow on everything is opening stock: A = D, nothing in or out.
+        trial.JS_PeriodDate1.Date1 = Date.Today.AddDays(1)
+        trial.JS_PeriodDate1.Date2 = Date.Today.AddDays(2)
+        CallPrivate(trial, "Print", CByte(2))
+        Assert.That(Rows(trial, "StoreID", "Serial", "ItemQtyA", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({
+            "IMK1 IMTB-2 1 0 0 1", "IMK2  2 0 0 2", "IMK2 IMTB-1 1 0 0 1"}))
         Dim card = Report(Of IM_rptStoreCard)(main, "IM13")
         Assert.That(Rows(card, "StoreID", "ItemID", "TransID", "ItemQtyB", "ItemQtyC", "ItemQtyD").Where(Function(r) r.StartsWith("IMK1 IMTA")),
                     [Is].EqualTo({"IMK1 IMTA II 3 0 3", "IMK1 IMTA IT 0 2 1", "IMK1 IMTA IE 0 1 0"}))
@@ -116,17 +125,21 @@ Public Class InventoryTests
         Assert.AreEqual(ii.txtEntryID.Text, Scalar("SELECT EntryID FROM AD_tblEntry WHERE MRowID = '" & ii.txtMRowID.Text & "'"))
     End Sub
 
-    ' One voucher through its life: edit, undo, copy, close (no edit) and reopen, renumber, delete.
+    ' One voucher through its life: saved (lines staged, then kept under the header), edited, undone, copied, closed (no
+    ' edit) and reopened, renumbered, deleted.
     <Test> Public Sub VoucherIsEditedCopiedClosedRenumberedAndDeleted()
         Dim main = AppSession.OpenMain()
         Dim ii = Voucher(Of IM_frmInside)(main, "II")
         ii.cmbObjectID.EditValue = "IMTO"
         ii.cmbStoreID.EditValue = "IMK1"
         AddLine(ii, "IMTA", "", 3)
+        Scan(ii, "IMT-UNKNOWN")
         Save(ii)
         Dim key = ii.txtMRowID.Text
         Dim lines = Function() Scalar("SELECT CONCAT(COUNT(*), ' ', CAST(SUM(ItemQty) AS INT)) FROM IM_tblItemDetail WHERE ItemID LIKE 'IMT%'")
         Dim List = CType(Member(ii, "List"), IM_clsItem)
+        Assert.AreEqual("0", Scalar("SELECT COUNT(*) FROM IM_tblItemTmp WHERE SessionID = '" & List.SessionID & "'"), "the staged lines were taken")
+        Assert.AreEqual("1", Scalar("SELECT COUNT(*) FROM IM_tblItemDetail WHERE MRowID = '" & key & "'"), "a line without an item is not kept")
 
         Press(ii, "btnEdit_Click")
         Assert.AreEqual(3, ii.iStatus)
@@ -172,6 +185,168 @@ Public Class InventoryTests
         Assert.AreEqual("1 4", lines())
     End Sub
 
+    ' The pickers: an issue takes its lines from the stock on hand (IM_frmViewInst) and owes them to NV01; a goods-debt
+    ' voucher settles part of them from the goods still owed (IM_frmViewDebt) and is refused for more than is owed.
+    <Test> Public Sub PickersFillLinesFromStockAndDebts()
+        Dim main = AppSession.OpenMain()
+        Receive(main, "IMK1", 3)
+        Dim refused As DataTable = Nothing
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is IM_frmViewInst Then
+                                  Dim v = CType(f, IM_frmViewInst)
+                                  Dim find = CType(Member(v.JS_FindBar1, "dgvList"), JS_GridView)
+                                  Dim h = Enumerable.Range(0, find.RowCount).First(Function(i) find.GetRowCellValue(i, "DataField").Equals("ItemID"))
+                                  find.SetRowCellValue(h, "DataValue", "IMT*")
+                                  v.JS_FindBar1.Find()
+                                  v.dgvList.CheckSelection.SelectAll()
+                                  CallPrivate(v, "JS_PrintBar1_ClickPrint", v, EventArgs.Empty)
+                              ElseIf TypeOf f Is IM_frmViewDebt Then
+                                  Dim v = CType(f, IM_frmViewDebt)
+                                  v.JS_FindBar1.Find()
+                                  v.dgvList.CheckSelection.SelectAll()
+                                  CallPrivate(v, "JS_PrintBar1_ClickPrint", v, EventArgs.Empty)
+                              ElseIf TypeOf f Is JS_ShowData Then
+                                  refused = CType(f, JS_ShowData).Data : f.Close()
+                              End If
+                              Return True
+                          End Function)
+        Dim ie = Voucher(Of IM_frmInside)(main, "IE")
+        ie.cmbObjectID.EditValue = "IMTO"
+        ie.cmbStoreID.EditValue = "IMK1"
+        ie.cmbDebtCode.EditValue = "D1"
+        ie.cmbDebtorID.EditValue = "NV01"
+        CallPrivate(ie, "btnViewInst_Click", ie, EventArgs.Empty)
+        Assert.That(Rows(ie.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMTA  3", "IMTB IMTB-1 1"}))
+        Save(ie)
+
+        Dim id = Voucher(Of IM_frmDebt)(main, "ID")
+        id.cmbObjectID.EditValue = "IMTO"
+        id.cmbDebtCode.EditValue = "D1"
+        id.cmbDebtorID.EditValue = "NV01"
+        CallPrivate(id, "btnViewDebt_Click", id, EventArgs.Empty)
+        Assert.That(Rows(id.dgvItem, "ItemID", "SeriNo", "ItemQty"), [Is].EqualTo({"IMTA  3", "IMTB IMTB-1 1"}))
+        Dim lines = CType(Member(id, "List"), IM_clsItem).ItemData
+        lines.Rows(0)("ItemQty") = 2
+        Save(id)
+        Dim owed = Report(Of IM_rptDebtEnd)(main, "IM32")
+        Assert.That(Rows(owed, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"NV01 IMTA 3 2 1"}))
+
+        Press(id, "btnAdd_Click")
+        id.cmbObjectID.EditValue = "IMTO"
+        id.cmbDebtCode.EditValue = "D1"
+        id.cmbDebtorID.EditValue = "NV01"
+        AddLine(id, "IMTA", "", 2)
+        Press(id, "btnSave_Click")
+        Assert.AreEqual(2, id.iStatus, "NV01 owes one IMTA only")
+        Assert.AreEqual("IMTA", refused.Rows(0)("ItemID"))
+        Dim card = Report(Of IM_rptDebtCard)(main, "IM33")
+        Assert.That(Rows(card, "TransID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"IE IMTA 3 0 3", "ID IMTA 0 2 1", "IE IMTB 1 0 1", "ID IMTB 0 1 0"}))
+    End Sub
+
+    ' Lines from Excel: the sheet the import dialog left in [z<OutputName>_<Sheet>] becomes the issue's lines.
+    <Test> Public Sub ExcelSheetBecomesTheLines()
+        Exec("DROP TABLE IF EXISTS zADMIN1_IMTSheet")
+        Exec("CREATE TABLE zADMIN1_IMTSheet (ItemID VARCHAR(25), SeriNo VARCHAR(30), ItemQty DECIMAL(18,4))")
+        Exec("INSERT INTO zADMIN1_IMTSheet VALUES ('IMTA', NULL, 2), ('IMTB', 'IMTB-2', 1)")
+        Exec("INSERT INTO YX_tblExcelField (SessionID, LoginID, SheetName, ColName, CreatedDate) VALUES ('IMT', 'ADMIN', 'IMTSheet', 'ItemID', NOW())")
+        Dim main = AppSession.OpenMain()
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is JS_ImportExcel Then f.DialogResult = DialogResult.OK
+                              Return True
+                          End Function)
+        Dim ie = Voucher(Of IM_frmInside)(main, "IE")
+        ie.cmbObjectID.EditValue = "IMTO"
+        ie.cmbStoreID.EditValue = "IMK1"
+        ie.btnExcel.PerformClick()
+        Exec("DROP TABLE zADMIN1_IMTSheet")
+        Assert.That(Rows(ie.dgvItem, "ItemID", "ItemName", "SeriID", "ItemQty"), [Is].EqualTo({"IMTA Hàng A  2", "IMTB Hàng B IMTS2 1"}))
+    End Sub
+
+    ' Goods lent out through a transit store: the MO takes its lines from the receipt (lines of another voucher), the
+    ' MI takes the MO in (closing it) and its delete opens the MO again.
+    <Test> Public Sub TransferOutIsTakenInByItsTransferIn()
+        Exec("REPLACE INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('IMKT','Kho đi đường IM','CN01','2TC',NOW())")
+        Dim main = AppSession.OpenMain()
+        Dim receipt = Receive(main, "IMK1", 2).txtEntryID.Text
+        Dim pick = receipt
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is AD_frmPrintListed AndAlso f.DialogResult = DialogResult.None Then
+                                  Dim p = CType(f, AD_frmPrintListed)
+                                  p.DialogResult = DialogResult.Abort
+                                  p.JS_FindBar1.Find()
+                                  p.dgvList.FocusedRowHandle = Enumerable.Range(0, p.dgvList.RowCount).First(Function(i) p.dgvList.GetRowCellValue(i, "PrintID").Equals(pick))
+                                  p.DialogResult = DialogResult.None
+                                  CallPrivate(p, "Save")
+                              End If
+                              Return True
+                          End Function)
+        Dim mo = Voucher(Of IM_frmMove)(main, "MO")
+        mo.cmbObjectID.EditValue = "IMTO"
+        mo.cmbStoreID1.EditValue = "IMK1"
+        mo.cmbStoreID2.EditValue = "IMKT"
+        mo.txtMemo1.Text = "Cho mượn"
+        CallPrivate(mo, "btnInherit_Click", mo, EventArgs.Empty)
+        Assert.That(Rows(mo.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMTA 2", "IMTB 1"}))
+        Save(mo)
+
+        pick = mo.txtEntryID.Text
+        Dim mi = Voucher(Of IM_frmMove)(main, "MI")
+        CallPrivate(mi, "btnMO_Click", mi, EventArgs.Empty)
+        Assert.AreEqual("IMKT", mi.cmbStoreID1.Text, "the MO's transit store")
+        Assert.That(Rows(mi.dgvItem, "ItemID", "ItemQty"), [Is].EqualTo({"IMTA 2", "IMTB 1"}))
+        mi.cmbObjectID.EditValue = "IMTO"
+        mi.cmbStoreID2.EditValue = "IMK2"
+        Save(mi)
+        Dim closed = Function() Scalar("SELECT iClosed FROM AD_tblEntry WHERE EntryID = '" & pick & "'")
+        Assert.AreEqual("2", closed())
+        Assert.That(Rows(Report(Of IM_rptStoreEnd)(main, "IM12"), "StoreID", "ItemID", "ItemQtyD"), [Is].EqualTo({"IMK2 IMTA 2", "IMK2 IMTB 1"}))
+
+        Press(mi, "btnDel_Click")
+        Assert.AreEqual("0", closed(), "the MO is open again")
+    End Sub
+
+    ' Prints: the receipt's own template shows its lines and total; the stock trial and the serial history print the
+    ' figures of their grids.
+    <Test> Public Sub VoucherAndReportsPrintTheirFigures()
+        Dim main = AppSession.OpenMain()
+        Dim ii = Receive(main, "IMK1", 3)
+        Dim slip = ReportTests.PageText(ReportTests.Preview(main, Sub() Press(ii, "btnPrint_Click")))
+        Assert.That(slip.Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP KHO").And.Member("Số: " & ii.txtEntryID.Text).And.Member("IMTB-1").And.Member("Tổng cộng").And.Member("4"))
+
+        Dim trial = Report(Of IM_rptStoreTrial)(main, "IM11")
+        Dim sheet = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(trial, "Print", CByte(1))))
+        Assert.That(sheet.Split(CChar(vbLf)), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMK1 - Kho IM 1").And.Member("IMTB-1").And.Member("Cộng nhóm"))
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
+        Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
+        seri.txtSeriScan.Text = "IMTB-1"
+        Dim history = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(seri, "ClickPrint", seri, EventArgs.Empty)))
+        Assert.That(history.Split(CChar(vbLf)), Has.Member("THÔNG TIN SERIAL").And.Member(ii.txtEntryID.Text))
+    End Sub
+
+    ' IM19 finds a serial by its scan box and shows its warranty jobs; the row menu's pictures item shows the job's photos.
+    <Test> Public Sub SerialInfoShowsWarrantyJobsAndTheirPictures()
+        Exec("INSERT INTO WM_tblReceipt (MRowID, EntryID, EntryDate, ObjectID, BranchID, CreatedDate) VALUES ('IMTWR1', 'IMT-WR1', NOW(), 'IMTO', 'CN01', NOW())")
+        Exec("INSERT INTO WM_tblWarranty (WRowID, MRowID, ItemID, SeriID, SeriNo, CreatedDate) VALUES ('IMTW1', 'IMTWR1', 'IMTB', 'IMTS1', 'IMTB-1', NOW())")
+        Exec("INSERT INTO WM_tblWarrantyPic (WRowID, ItemPic) VALUES ('IMTW1', FROM_BASE64('iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mNk+M9QDwADhgGAWjR9awAAAABJRU5ErkJggg=='))")
+        Dim main = AppSession.OpenMain()
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
+        Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
+        seri.txtSeriScan.Text = "IMTB-1"
+        CallPrivate(seri, "txtSerial_KeyDown", seri.txtSeriScan, New KeyEventArgs(Keys.Enter))
+        Assert.That(Rows(seri.dgvWarr, "EntryID", "ObjectName"), [Is].EqualTo({"IMT-WR1 Nhà cung cấp IM"}))
+
+        Dim pictures = -1
+        AppSession.Answer(Function(f)
+                              If TypeOf f Is WM_frmWarrantyPic Then pictures = CType(f, WM_frmWarrantyPic).iStatus : f.Close()
+                              Return True
+                          End Function)
+        Dim menu As New DevExpress.XtraGrid.Menu.GridViewMenu(seri.dgvWarr)
+        CallPrivate(seri.dgvWarr, "RaisePopupMenuShowing", New DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs(
+            DevExpress.XtraGrid.Views.Grid.GridMenuType.Row, menu, New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = 0}, Point.Empty))
+        menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(i) "WWP".Equals(i.Tag)).OnClick()
+        Assert.AreEqual(1, pictures, "the job's picture is shown")
+    End Sub
+
     ''' <summary>Opens the voucher screen from the menu and presses Add.</summary>
     Private Function Voucher(Of T As JS_Form)(main As AD_frmMain, menu As String) As T
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menu})
@@ -186,6 +361,24 @@ Public Class InventoryTests
     Private Sub Save(f As JS_Form)
         Press(f, "btnSave_Click")
         Assert.AreEqual(1, f.iStatus, f.MenuAllow.MenuID & " saved " & String.Join("|", AppSession.Messages))
+    End Sub
+
+    ''' <summary>Receives qty IMTA and serial IMTB-1 into the store through the receipt screen.</summary>
+    Private Function Receive(main As AD_frmMain, store As String, qty As Integer) As IM_frmInside
+        Dim ii = Voucher(Of IM_frmInside)(main, "II")
+        ii.cmbObjectID.EditValue = "IMTO"
+        ii.cmbStoreID.EditValue = store
+        AddLine(ii, "IMTA", "", qty)
+        Scan(ii, "IMTB-1")
+        Save(ii)
+        Return ii
+    End Function
+
+    ''' <summary>Scans a serial (or an MO number on MI) into the screen's scan box.</summary>
+    Private Shared Sub Scan(f As Form, text As String)
+        Dim box As JS_TextBox = Member(f, "txtSeriScan")
+        box.Text = text
+        CallPrivate(f, "txtSeriScan_KeyDown", box, New KeyEventArgs(Keys.Enter))
     End Sub
 
     ''' <summary>Presses a button of the screen's action bar.</summary>
