@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 Imports NUnit.Framework
 Imports Normevel.Libs
 
-<TestFixture>
+<TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
 Public Class GridTests
     Private SavedList, SavedCols As DataTable
 
