@@ -73,7 +73,9 @@ Public Class ReportTests
     <Test> Public Sub RightsPrintShowsEachUsersMenusWithTheirCount()
         Dim main = AppSession.OpenMain()
         Dim since = CDate(Scalar("SELECT GETDATE()"))
-        Dim text = PageText(Preview(main, Sub() Call New AD_clsMenuAllow().ListPrint()))
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADA"})
+        Dim rights = main.MdiChildren.OfType(Of AD_frmMenuAllow).Single
+        Dim text = PageText(Preview(main, Sub() rights.JS_ActionBar1.btnPrint.PerformClick()))
         Dim count = Function(where As String) CInt(Scalar("SELECT COUNT(*) FROM AD_tblMenuAllow A INNER JOIN AD_tblUserList U ON U.UserID = A.UserID " &
                                                             "INNER JOIN AD_tblMenuList M ON M.MenuID = A.MenuID WHERE A.IsRun = 1" & where))
         StringAssert.Contains("BẢNG PHÂN QUYỀN SỬ DỤNG CHỨC NĂNG", text)
