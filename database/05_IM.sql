@@ -372,8 +372,8 @@ BEGIN
 END$$
 
 -- Stock rows of the filters (branch, store, owner, category, item from the session's picks and the texts).
--- p_Card 0: per store/owner/item/serial opening (A), in (B), out (C), closing (D) for Date1..Date2;
--- p_Card 1: the moves of Date1..Date2 with an opening row per group and the running balance in D.
+-- The trial (IM11): per store/owner/item/serial opening (A), in (B), out (C), closing (D) for Date1..Date2;
+-- the card (IM13): the moves of Date1..Date2 with an opening row per group and the running balance in D.
 CREATE PROCEDURE IM_rptStoreTrial(IN p_SessionID VARCHAR(25), IN p_Date1 DATETIME(3), IN p_Date2 DATETIME(3),
   IN p_StoreID VARCHAR(100), IN p_OwnerID VARCHAR(100), IN p_CateID VARCHAR(100), IN p_ItemID VARCHAR(100),
   IN p_SeriNo VARCHAR(100), IN p_IsReturn INT, IN p_OutputName VARCHAR(50))
@@ -381,7 +381,7 @@ BEGIN
   CALL IM_rptStoreCard(p_SessionID, p_Date1, p_Date2, p_StoreID, p_OwnerID, p_CateID, p_ItemID, p_SeriNo, -1 - IFNULL(p_IsReturn, 0), p_OutputName);
 END$$
 
--- (p_IsReturn below 0 = the trial balance, called from IM_rptStoreTrial with -1 - IsReturn.)
+-- (p_IsReturn below 0 asks for the trial: IM_rptStoreTrial passes -1 - IsReturn.)
 CREATE PROCEDURE IM_rptStoreCard(IN p_SessionID VARCHAR(25), IN p_Date1 DATETIME(3), IN p_Date2 DATETIME(3),
   IN p_StoreID VARCHAR(100), IN p_OwnerID VARCHAR(100), IN p_CateID VARCHAR(100), IN p_ItemID VARCHAR(100),
   IN p_SeriNo VARCHAR(100), IN p_IsReturn INT, IN p_OutputName VARCHAR(50))
