@@ -93,6 +93,8 @@ Public Class InventoryTests
                     [Is].EqualTo({"IMS1 IMUA II 3 0 3", "IMS1 IMUA IT 0 2 1", "IMS1 IMUA IE 0 1 0"}))
         Dim debts = Report(Of IM_rptDebtTrial)(main, "IM31")
         Assert.That(Rows(debts, "DebtorID", "ItemID", "ItemQtyB", "ItemQtyD"), [Is].EqualTo({"NV01 IMUA 1 1"}))
+        Assert.That(Printed(main, card), Has.Member("THẺ KHO CHI TIẾT").And.Member("Kho IMS1 - Kho IM 1"))
+        Assert.That(Printed(main, debts), Has.Member("CÂN ĐỐI CÔNG NỢ HÀNG").And.Member("Người nợ NV01 - " & Scalar("SELECT UserName FROM AD_tblUserList WHERE UserID = 'NV01'")))
 
         JS_Subs.JS_ShowEntry("IM19", "IMUB-1", "IMUS1")
         AppSession.Pump(Function() False, 1)
@@ -259,6 +261,8 @@ Public Class InventoryTests
         Assert.AreEqual("IMUA", refused.Rows(0)("ItemID"))
         Dim card = Report(Of IM_rptDebtCard)(main, "IM33")
         Assert.That(Rows(card, "TransID", "ItemID", "ItemQtyB", "ItemQtyC", "ItemQtyD"), [Is].EqualTo({"IE IMUA 3 0 3", "ID IMUA 0 2 1", "IE IMUB 1 0 1", "ID IMUB 0 1 0"}))
+        Assert.That(Printed(main, owed), Has.Member("SỐ DƯ CÔNG NỢ HÀNG"))
+        Assert.That(Printed(main, card), Has.Member("SỔ CHI TIẾT CÔNG NỢ HÀNG"))
     End Sub
 
     ' Lines from Excel: the sheet the import dialog left in [z<OutputName>_<Sheet>] becomes the issue's lines.
@@ -317,7 +321,10 @@ Public Class InventoryTests
         Save(mi)
         Dim closed = Function() Scalar("SELECT iClosed FROM AD_tblEntry WHERE EntryID = '" & pick & "'")
         Assert.AreEqual("2", closed())
-        Assert.That(Rows(Report(Of IM_rptStoreEnd)(main, "IM12"), "StoreID", "ItemID", "ItemQtyD"), [Is].EqualTo({"IMS2 IMUA 2", "IMS2 IMUB 1"}))
+        Dim onHand = Report(Of IM_rptStoreEnd)(main, "IM12")
+        Assert.That(Rows(onHand, "StoreID", "ItemID", "ItemQtyD"), [Is].EqualTo({"IMS2 IMUA 2", "IMS2 IMUB 1"}))
+        Assert.That(Printed(main, onHand), Has.Member("BÁO CÁO TỒN KHO").And.Member("Kho IMS2 - Kho IM 2"))
+        Assert.That(ReportTests.PageText(ReportTests.Preview(main, Sub() Press(mi, "btnPrint_Click"))).Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP TRẢ HÀNG MƯỢN"))
 
         Press(mi, "btnDel_Click")
         Assert.AreEqual("0", closed(), "the MO is open again")
@@ -332,8 +339,7 @@ Public Class InventoryTests
         Assert.That(slip.Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP KHO").And.Member("Số: " & ii.txtEntryID.Text).And.Member("IMUB-1").And.Member("Tổng cộng").And.Member("4"))
 
         Dim trial = Report(Of IM_rptStoreTrial)(main, "IM11")
-        Dim sheet = ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(trial, "Print", CByte(1))))
-        Assert.That(sheet.Split(CChar(vbLf)), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMS1 - Kho IM 1").And.Member("IMUB-1").And.Member("Cộng nhóm"))
+        Assert.That(Printed(main, trial), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMS1 - Kho IM 1").And.Member("IMUB-1").And.Member("Cộng nhóm"))
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
         Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
         seri.txtSeriScan.Text = "IMUB-1"
@@ -425,6 +431,11 @@ Public Class InventoryTests
         CType(Member(f, "JS_ItemListed"), JS_PrintListed).Text = "IMU*"
         CallPrivate(f, "Print", CByte(2))
         Return f
+    End Function
+
+    ''' <summary>Prints the report screen ("Xem In") and gives the preview's text lines.</summary>
+    Private Shared Function Printed(main As AD_frmMain, f As Form) As String()
+        Return ReportTests.PageText(ReportTests.Preview(main, Sub() CallPrivate(f, "Print", CByte(1)))).Split(CChar(vbLf))
     End Function
 
     Private Shared Function Rows(f As Form, ParamArray cols() As String) As String()
