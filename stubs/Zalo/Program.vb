@@ -81,7 +81,7 @@ Public Module Program
         Dim id = Guid.NewGuid().ToString("N")
         Dim line As New JsonObject From {{"msg_id", id}, {"received", DateTime.Now.ToString("yyyy-MM-ddTHH:mm:ss.fff")}, {"message", msg.DeepClone()}}
         SyncLock OutboxLock
-            IO.File.AppendAllText(Settings("Outbox"), line.ToJsonString() & Environment.NewLine)
+            IO.File.AppendAllText(Settings("Outbox"), line.ToJsonString(New JsonSerializerOptions With {.Encoder = Encodings.Web.JavaScriptEncoder.UnsafeRelaxedJsonEscaping}) & Environment.NewLine)
         End SyncLock
         Return New JsonObject From {{"error", 0}, {"status", "success"}, {"message", "Success"}, {"data", New JsonObject From {{"msg_id", id}}}}.ToJsonString()
     End Function
