@@ -134,7 +134,7 @@ INSERT INTO AD_tblMenuAllow (UserID, BranchID, MenuID, IsRun, IsAdd, IsEdit, IsD
 DELETE FROM AD_tblPeriodList;
 INSERT INTO AD_tblPeriodList (PeriodID, PeriodName, Date1, Date2, iPeriodic)
 SELECT DATE_FORMAT(D, '%Y/%m'), CONCAT('Tháng ', DATE_FORMAT(D, '%m/%Y')), D,
-       TIMESTAMP(LAST_DAY(D), '23:59:59.999'), 1
+       TIMESTAMP(LAST_DAY(D), '23:59:59.997'), 1
 FROM (SELECT MAKEDATE(YEAR(CURDATE()) - 1, 1) + INTERVAL seq MONTH AS D FROM seq_0_to_35) X;
 
 DELETE FROM AD_tblSetup;
