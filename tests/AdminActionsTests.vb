@@ -129,6 +129,8 @@ Public Class AdminActionsTests
             End Sub)
         Assert.AreEqual("ADB,AUG", Value("SELECT GROUP_CONCAT(MenuID ORDER BY MenuID) FROM AD_tblMenuAllow WHERE UserID='TU2' AND IsRun=1"))
         Assert.AreEqual(adminRights, Count("SELECT * FROM AD_tblMenuAllow WHERE UserID='ADMIN'"), "only the ticked user gets the copy")
+        a.JS_ActionBar1.btnPrint.PerformClick()
+        Assert.IsTrue(AppSession.Pump(Function() Main.MdiChildren.OfType(Of FR_frmPreview).Any, 20), "the rights print shows its report")
 
         ' Password reset for TU2, then TU2 signs in and sees only its two menus.
         Focus(u, "UserID", "TU2")
@@ -142,6 +144,7 @@ Public Class AdminActionsTests
         Dim main2 = SignInWith("TU2", "tu2pass")
         AppSession.Pump(Function() main2.btnLogin.Caption <> "UserName", 10)
         Assert.AreEqual("Người thử hai", main2.btnLogin.Caption, "the status bar names the user")
+        Assert.AreEqual("thu@example.com", JS_Common.JS_LoginEmail)
         Dim tree = CType(main2.AD_ucMenu1.navMenuERP.Groups.Cast(Of Object).First(Function(x) x.Name = "AD").ControlContainer.Controls(0), TreeView)
         Assert.AreEqual({"ADB", "AUG"}, tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Name).OrderBy(Function(n) n).ToArray)
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADU"})
@@ -216,14 +219,14 @@ Public Class AdminActionsTests
     End Sub
 
     <Test> Public Sub NextDocumentNumberPerBranchAndPeriod()
-        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CodeID, CreatedDate) VALUES ('TB1', 'Thử', 'T1', NOW(3))")
+        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CodeID, CreatedDate) VALUES ('TB1', 'Thử 1', 'Q1', NOW(3)), ('TB2', 'Thử 2', 'Q2', NOW(3))")
         Exec("INSERT INTO AD_tblEntry (MRowID, TransID, BranchID, EntryID, EntryDate, CreatorID, CreatedDate) VALUES " &
-             "('TEST-1', 'CR', 'CN01', 'PT0126120001', '2026-12-15', 'ADMIN', NOW(3)), ('TEST-2', 'CR', 'CN01', 'PT0126120002', '2026-12-15', 'ADMIN', NOW(3))")
+             "('TEST-1', 'CR', 'TB1', 'PTQ126120001', '2026-12-15', 'ADMIN', NOW(3)), ('TEST-2', 'CR', 'TB1', 'PTQ126120002', '2026-12-15', 'ADMIN', NOW(3))")
         Dim nextID = Function(branch As String, day As Date) New AD_clsTransAuto With {.TransID = "CR", .BranchID = branch, .EntryDate = day}.GetNextID()
-        Assert.AreEqual("PT0126120003", nextID("CN01", #12/15/2026#))
-        Assert.AreEqual("PTT126120001", nextID("TB1", #12/15/2026#), "each branch counts on its own")
-        Assert.AreEqual("PT0127010001", nextID("CN01", #1/3/2027#), "each period counts on its own")
-        Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "CN01", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
+        Assert.AreEqual("PTQ126120003", nextID("TB1", #12/15/2026#))
+        Assert.AreEqual("PTQ226120001", nextID("TB2", #12/15/2026#), "each branch counts on its own")
+        Assert.AreEqual("PTQ127010001", nextID("TB1", #1/3/2027#), "each period counts on its own")
+        Assert.AreEqual("ZZ26120001", New AD_clsTransAuto With {.TransID = "ZZ", .BranchID = "TB1", .EntryDate = #12/15/2026#}.GetNextID(), "no pattern: code and yyMM")
     End Sub
 
     <Test> Public Sub EditorChangesShowOnTheirScreens()
@@ -245,6 +248,14 @@ Public Class AdminActionsTests
             AppSession.Pump(Function() Main.MdiChildren.OfType(Of AD_frmMenuEditor).Any, 5)
             Dim m = Main.MdiChildren.OfType(Of AD_frmMenuEditor).Single
             EditRow(m.JS_ActionBar1, "MenuID", "ADL", Sub() m.txtMenuName.Text = "Nhật ký thử")
+            For Each name In {"Menu thử", "Trùng"}
+                m.JS_ActionBar1.btnAdd.PerformClick()
+                m.txtMenuID.Text = "TM1" : m.txtMenuName.Text = name : m.txtParentID.Text = "TM1"
+                m.JS_ActionBar1.btnSave.PerformClick()
+            Next
+            Assert.AreEqual("Mã Menu bị trùng.", JS_Common.JS_ErrorPro.GetError(m.txtMenuID))
+            Assert.AreEqual("Menu thử", Value("SELECT MenuName FROM AD_tblMenuList WHERE MenuID='TM1' AND ModuleID='AD'"))
+            m.JS_ActionBar1.btnUndo.PerformClick()
 
             Dim entry As New DataTable
             entry.Columns.Add("ObjectID")
@@ -254,6 +265,7 @@ Public Class AdminActionsTests
             AppSession.CallPrivate(Main, "btnMenu2_Click", Main, Nothing)
             Dim tree = CType(Main.AD_ucMenu1.navMenuERP.Groups.Cast(Of Object).First(Function(x) x.Name = "AD").ControlContainer.Controls(0), TreeView)
             Assert.AreEqual("Nhật ký thử", tree.Nodes.Find("ADL", True).First.Text)
+            Assert.IsNotEmpty(tree.Nodes.Find("TM1", True), "the added menu is in the tree")
             CloseForms()
             Main = AppSession.OpenMain()
             b = Screen(Of AD_frmBranchList)("ADB")
@@ -269,24 +281,27 @@ Public Class AdminActionsTests
             Exec("UPDATE AD_tblFindBar SET DataCaption='Họ tên' WHERE FindID='ADU' AND DataField='UserName'")
             Exec("UPDATE AD_tblMenuList SET MenuName='Nhật ký sử dụng' WHERE MenuID='ADL'")
             Exec("DELETE FROM AD_tblDefaultValue WHERE UserID='ADMIN' AND MRowID='CR01'")
+            Exec("DELETE FROM AD_tblMenuList WHERE MenuID='TM1'")
         End Try
     End Sub
 
-    <Test> Public Sub SetupLinesPickersAndRefresh()
+    <Test> Public Sub SetupLinesPickersRefreshAndMerge()
         Exec("INSERT INTO AD_tblUserGrp (UserGrpID, UserGrpName, CreatedDate) VALUES ('TG1', 'Nhóm thử', NOW(3))")
         Exec("INSERT INTO AD_tblUserList (UserID, UserName, BranchID, UserGrpID, CreatedDate) VALUES ('TU1', 'An thử', 'CN01', 'TG1', NOW(3)), ('TU2', 'Bình thử', 'CN01', 'TG1', NOW(3))")
+        Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('TS2TC', 'Kho thử', 'CN01', '2TC', NOW(3))")
         Try
             ' ADS: the branch parameters are saved.
             Dialog(Of AD_frmSetup)(Sub() JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "ADS"}),
                 Sub(f)
                     f.JS_ActionBar1.btnEdit.PerformClick()
-                    f.cmbMStoreID.EditValue = "IMKT"
+                    f.cmbMStoreID.EditValue = "TS2TC"
                     f.nudReturnDay.Value = 5
                     f.JS_ActionBar1.btnSave.PerformClick()
                 End Sub)
-            Assert.AreEqual("IMKT|5", Value("SELECT CONCAT(MStoreID,'|',ReturnDay) FROM AD_tblSetup WHERE BranchID='CN01'"))
+            Assert.AreEqual("TS2TC|5", Value("SELECT CONCAT(MStoreID,'|',ReturnDay) FROM AD_tblSetup WHERE BranchID='CN01'"))
         Finally
             Exec("UPDATE AD_tblSetup SET MStoreID='', ReturnDay=3 WHERE BranchID='CN01'")
+            Exec("DELETE FROM CL_tblStoreList WHERE StoreID='TS2TC'")
         End Try
 
         ' Connection lines per user, from the user screen's header button.
@@ -305,6 +320,19 @@ Public Class AdminActionsTests
         Assert.AreEqual(0, groups())
         AppSession.CallPrivate(u.cmbUserGrpID, "OnKeyDown", New KeyEventArgs(Keys.F5))
         Assert.AreEqual(1, groups(), "F5 brings the new group")
+
+        ' A group merged into another: its users go with it, the old code is gone.
+        Exec("UPDATE AD_tblUserList SET UserGrpID='TG2' WHERE UserID='TU2'")
+        Dim g = Screen(Of AD_frmUserGrp)("AUG")
+        Focus(g, "UserGrpID", "TG2")
+        Dialog(Of AD_frmChangeKey)(Sub() g.btnID.PerformClick(),
+            Sub(k)
+                k.txtEntryID2.Text = "TG1"
+                k.chkIsDel.Checked = True
+                k.JS_ActionBar1.btnSave.PerformClick()
+            End Sub)
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblUserGrp WHERE UserGrpID='TG2'"))
+        Assert.AreEqual("TG1", Value("SELECT UserGrpID FROM AD_tblUserList WHERE UserID='TU2'"))
 
         ' Codes picked from a list: several ticked, or the focused one.
         Dim picked As DataTable = Nothing, one As String = Nothing
@@ -328,6 +356,12 @@ Public Class AdminActionsTests
                 one = f.MenuAllow.ParaFR.EntryID
             End Sub)
         Assert.AreEqual("TU2", one)
+    End Sub
+
+    <Test> Public Sub DemoListsTheOracleSource()
+        Dim f = Screen(Of AD_frmDemo)("DM")
+        f.btnItem.PerformClick()
+        Assert.That(CType(f.JS_GridControl1.DataSource, DataTable).Rows.Count, [Is].GreaterThan(0))
     End Sub
 
     ' ---- helpers -------------------------------------------------------------------------------------------------

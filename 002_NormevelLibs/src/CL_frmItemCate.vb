@@ -159,7 +159,7 @@ Public Class CL_frmItemCate
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSave
         If Not BefSave() Then Return
         With List
-            If .ListSave() Then iStatus = 1
+            If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
@@ -192,7 +192,7 @@ Public Class CL_frmItemCate
     End Sub
     Private Sub Copy()
         ' Ctrl+N goes through the same Add permission as the menu item.
-        If Not JS_ActionBar1.AddEnable Then Exit Sub
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
         iStatus = 2 : List.ListCopy() : txtItemCateID.Focus()
     End Sub
 #End Region

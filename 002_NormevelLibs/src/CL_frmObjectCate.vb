@@ -169,7 +169,7 @@ Public Class CL_frmObjectCate
         If Not BefSave() Then Exit Sub
 
         With List
-            If .ListSave() Then iStatus = 1
+            If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
@@ -213,7 +213,7 @@ Public Class CL_frmObjectCate
     Private Sub Copy()
         ' The Ctrl+N shortcut also comes here, so this check keeps a copy from starting when
         ' adding is not allowed.
-        If Not JS_ActionBar1.AddEnable Then Exit Sub
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Exit Sub
 
         iStatus = 2
         List.ListCopy()

@@ -188,7 +188,7 @@ Public Class CL_frmReasonList
     Private Sub JS_ActionBar1_ClickSave(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSave
         If BefSave() Then
             With List
-                If .ListSave Then iStatus = 1
+                If .ListSave Then iStatus = 1 : .ListData.AcceptChanges()
             End With
         End If
     End Sub
@@ -238,7 +238,7 @@ Public Class CL_frmReasonList
 
     Private Sub Copy()
         ' The Ctrl+N shortcut and the copy menu follow the same permission as Add.
-        If JS_ActionBar1.AddEnable = False Then Exit Sub
+        If JS_ActionBar1.AddEnable = False OrElse iStatus = 0 Then Exit Sub
 
         iStatus = 2
         List.ListCopy()
