@@ -176,6 +176,32 @@ Public Class WarrantyTests
         Assert.AreEqual(r.EntryID, f.dgbList.GetRowCellValue(0, "WRID"))
     End Sub
 
+    <Test> Public Sub ReportScreensListTheirRowsAndReceiptAndReturnReportsShowTheTickets()
+        Dim r = NewReceipt("K")
+        Move(r, "WMT4TN", "WMT5SC")
+        Repair(r.Tickets(0), "1PRT")
+        Move(r, "WMT5SC", "WMT7TH")
+        Proc("WM_spReturnItem_Save", "@SessionID", "WMTK" & Stamp, "@RowID", "", "@MRowID", "", "@WRowID", r.Tickets(0), "@WStatus", "1T",
+             "@ItemID", "WMT-PHONE", "@SeriID", r.SeriIDs(0), "@ItemQty", 1, "@ServiceAmt", 0, "@ReturnAmt", 0, "@RebateAmt", 0, "@Remark", "", "@iRow", 1)
+        Proc("WM_spReturn_Save", "@MRowID", "", "@WRMRowID", r.MRowID, "@EntryID", "WMTT" & Stamp, "@EntryDate", Date.Today, "@ObjectID", "WMTKH",
+             "@StoreID", "WMT7TH", "@OwnerID", "ADMIN", "@BranchID", "CN01", "@Memo1", "", "@Memo2", "", "@CreatorID", "ADMIN", "@MenuID", "WT",
+             "@iSave", 2, "@SessionID", "WMTK" & Stamp)
+        Dim main = AppSession.OpenMain()
+        Dim shown As New Dictionary(Of String, Object())
+        For Each menu In {"WM11", "WM12", "WM13", "WM14", "WM15", "WM16", "WM17", "WM18", "WM19", "WM31", "WM29"}
+            JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = menu})
+            Dim f = main.MdiChildren.Cast(Of JS_Form).Single(Function(x) x.MenuAllow.MenuID = menu)
+            Dim bar = CType(f.GetType().GetField("_JS_PrintBar1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), JS_PrintBar)
+            bar.btnGrid.PerformClick()
+            Dim grid = CType(f.GetType().GetField("_dgbGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), JS_GridBanded)
+            shown(menu) = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EntryID")).ToArray
+        Next
+        Assert.IsEmpty(AppSession.Messages, "no report complains")
+        Assert.That(shown("WM13"), Does.Contain(r.EntryID), "the receipt report lists the receipt")
+        Assert.That(shown("WM15"), Does.Contain("WMTT" & Stamp), "the return report lists the return")
+        Assert.That(shown("WM11"), Does.Contain(r.EntryID))
+    End Sub
+
     ' ---- helpers ---------------------------------------------------------------------------------------------------
     Private Class Receipt
         Public MRowID, EntryID As String
