@@ -168,6 +168,24 @@ Public Class WarrantyTests
         Assert.AreEqual(1, zalo)
     End Sub
 
+    <Test> Public Sub StoredTakesOnlyUnrepairableTicketsIntoStock()
+        Dim r = NewReceipt("H", "I")
+        Move(r, "WMT4TN", "WMT5SC")
+        Repair(r.Tickets(0), "3RPR2")
+        Repair(r.Tickets(1), "1PRT")
+        Move(r, "WMT5SC", "WMT7TH")
+        Dim offered As New List(Of String)
+        Dim f = Open(Of WM_frmStored)("WS", Pick(r, offered))
+        f.JS_ActionBar1.btnAdd.PerformClick()
+        f.cmbObjectID.EditValue = "WMTBP"
+        f.cmbStoreID1.EditValue = "WMT7TH" : f.cmbStoreID2.EditValue = "WMT1KH" : f.cmbDebtCode.EditValue = "D0"
+        AppSession.CallPrivate(f, "btnSelect_Click", f, EventArgs.Empty)
+        Assert.AreEqual({r.Serials(0)}, offered.ToArray, "only the can't-repair unit is offered")
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, f.iStatus, AppSession.Messages.LastOrDefault)
+        Assert.AreEqual({"WMT1KH", "WMT7TH"}, Where(r))
+    End Sub
+
     <Test> Public Sub SearchFindsTicketsBySerial()
         Dim r = NewReceipt("J")
         Dim f = Open(Of WM_frmSearch)("WZF")
