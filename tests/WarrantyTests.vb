@@ -130,10 +130,7 @@ Public Class WarrantyTests
     End Sub
 
     <Test> Public Sub RetestRecordsTheTestResult()
-        Dim r = NewReceipt("F")
-        Move(r, "WMT4TN", "WMT5SC")
-        Repair(r.Tickets(0), "1PRT")
-        Move(r, "WMT5SC", "WMT6KT")
+        Dim r = Repaired("F", "1PRT", "WMT6KT")
         Dim f = Open(Of WM_frmRetest)("WC")
         AppSession.CallPrivate(f, "DataFind", " WHERE (T.SeriNo='" & r.Serials(0) & "')")
         Assert.AreEqual(1, f.dgvList.RowCount)
@@ -145,10 +142,7 @@ Public Class WarrantyTests
     End Sub
 
     <Test> Public Sub ReturnHandsBackTheRepairedUnitAndClosesTheReceipt()
-        Dim r = NewReceipt("G")
-        Move(r, "WMT4TN", "WMT5SC")
-        Repair(r.Tickets(0), "2RPR1")
-        Move(r, "WMT5SC", "WMT7TH")
+        Dim r = Repaired("G", "2RPR1", "WMT7TH")
         Dim zalo = 0
         Dim f = Open(Of WM_frmReturn)("WT", Function(d)
                                                If TypeOf d Is AD_frmZaloLormenix Then zalo += 1 : d.DialogResult = DialogResult.No
@@ -195,10 +189,7 @@ Public Class WarrantyTests
     End Sub
 
     <Test> Public Sub ReportScreensListTheirRowsAndReceiptAndReturnReportsShowTheTickets()
-        Dim r = NewReceipt("K")
-        Move(r, "WMT4TN", "WMT5SC")
-        Repair(r.Tickets(0), "1PRT")
-        Move(r, "WMT5SC", "WMT7TH")
+        Dim r = Repaired("K", "1PRT", "WMT7TH")
         Proc("WM_spReturnItem_Save", "@SessionID", "WMTK" & Stamp, "@RowID", "", "@MRowID", "", "@WRowID", r.Tickets(0), "@WStatus", "1T",
              "@ItemID", "WMT-PHONE", "@SeriID", r.SeriIDs(0), "@ItemQty", 1, "@ServiceAmt", 0, "@ReturnAmt", 0, "@RebateAmt", 0, "@Remark", "", "@iRow", 1)
         Proc("WM_spReturn_Save", "@MRowID", "", "@WRMRowID", r.MRowID, "@EntryID", "WMTT" & Stamp, "@EntryDate", Date.Today, "@ObjectID", "WMTKH",
@@ -218,6 +209,39 @@ Public Class WarrantyTests
         Assert.That(shown("WM13"), Does.Contain(r.EntryID), "the receipt report lists the receipt")
         Assert.That(shown("WM15"), Does.Contain("WMTT" & Stamp), "the return report lists the return")
         Assert.That(shown("WM11"), Does.Contain(r.EntryID))
+    End Sub
+
+    <Test> Public Sub PickerOffersOnlyRepairedUnitsToTestAndOnlyPassedOnesOnToReturn()
+        Dim r = NewReceipt("L", "M", "N")
+        Move(r, "WMT4TN", "WMT5SC")
+        Repair(r.Tickets(0), "1PRT") : Repair(r.Tickets(2), "2RPR1")
+        Dim offered As New List(Of String)
+        Dim f = Open(Of WM_frmMove)("WM", Pick(r, offered, False))
+        f.JS_ActionBar1.btnAdd.PerformClick()
+        f.cmbStoreID1.EditValue = "WMT5SC" : f.cmbStoreID2.EditValue = "WMT6KT"
+        HeaderClick(f, "ToolsCustomHeaderButtonClick", f.tabControl3, "Item")
+        Assert.AreEqual({r.Serials(0), r.Serials(2)}, offered.ToArray, "a unit not repaired yet stays in repair")
+        Move(r, "WMT5SC", "WMT6KT")
+        Proc("WM_spRetest_Save", "@WRowID", r.Tickets(0), "@TestID", "RTS2", "@TesterID", "ADMIN", "@TestedDate", Date.Today, "@TestedNote", "", "@MenuID", "WC")
+        offered.Clear()
+        f.cmbStoreID1.EditValue = "WMT6KT" : f.cmbStoreID2.EditValue = "WMT7TH"
+        HeaderClick(f, "ToolsCustomHeaderButtonClick", f.tabControl3, "Item")
+        Assert.AreEqual({r.Serials(2)}, offered.ToArray, "a unit that failed its test does not go on to the return store")
+    End Sub
+
+    <Test> Public Sub ReturnRefusesTheSameUnitBackWhenItCouldNotBeRepaired()
+        Dim r = Repaired("P", "3RPR2", "WMT7TH")
+        Dim f = Open(Of WM_frmReturn)("WT")
+        f.JS_ActionBar1.btnAdd.PerformClick()
+        f.cmbStoreID.EditValue = "WMT7TH"
+        f.txtBarcode.Text = r.EntryID
+        AppSession.CallPrivate(f, "txtSeriScan_KeyDown", f.txtBarcode, New KeyEventArgs(Keys.Enter))
+        Dim line = CType(CType(f.dgcItem.DataSource, BindingSource).DataSource, DataTable).Rows(0)
+        line("WStatus") = "1T"
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(2, f.iStatus)
+        Assert.AreEqual("Hàng Can't repair không được trả đúng.", line.GetColumnError("RepairName"))
+        Assert.AreEqual("00", CStr(Sql("SELECT WStatus FROM WM_tblWarranty WHERE WRowID=@W", "@W", r.Tickets(0)).Rows(0)(0)))
     End Sub
 
     ' ---- helpers ---------------------------------------------------------------------------------------------------
@@ -245,6 +269,15 @@ Public Class WarrantyTests
         Return r
     End Function
 
+    ''' <summary>A one-unit receipt handed to repair, repaired with this result and handed on to this store.</summary>
+    Private Shared Function Repaired(tag As String, result As String, store As String) As Receipt
+        Dim r = NewReceipt(tag)
+        Move(r, "WMT4TN", "WMT5SC")
+        Repair(r.Tickets(0), result)
+        Move(r, "WMT5SC", store)
+        Return r
+    End Function
+
     ''' <summary>A handover voucher (TransID WM, as WM_frmMove saves it) of every open ticket of the receipt.</summary>
     Private Shared Sub Move(r As Receipt, store1 As String, store2 As String)
         Dim session = JS_Funs.JS_NewID()
@@ -263,8 +296,9 @@ Public Class WarrantyTests
              "@ErrorID", "WMTE", "@ReasonID", "WMTR", "@RepairID", result, "@RepairedNote", "", "@CreatorID", "ADMIN", "@MenuID", "WW", "@SessionID", JS_Funs.JS_NewID())
     End Sub
 
-    ''' <summary>Answers the warranty picker: ticks the receipt's tickets it offers (noting them) and presses "Chọn".</summary>
-    Private Shared Function Pick(r As Receipt, offered As List(Of String)) As Func(Of Form, Boolean)
+    ''' <summary>Answers the warranty picker: notes the receipt's units it offers; with tick, ticks them and presses
+    ''' "Chọn", else closes it.</summary>
+    Private Shared Function Pick(r As Receipt, offered As List(Of String), Optional tick As Boolean = True) As Func(Of Form, Boolean)
         Return Function(d)
                    Dim w = TryCast(d, WM_frmWarranty)
                    If w Is Nothing Then Return False
@@ -272,7 +306,7 @@ Public Class WarrantyTests
                        Dim row = w.dgvList.GetDataRow(i)
                        If Not r.Serials.Contains(CStr(row("SeriNo"))) Then Continue For
                        offered?.Add(CStr(row("SeriNo")))
-                       w.dgvList.CheckSelection.SelectRow(row, True)
+                       If tick Then w.dgvList.CheckSelection.SelectRow(row, True)
                    Next
                    If w.dgvList.CheckSelection.SelectedCount = 0 Then w.DialogResult = DialogResult.Cancel Else w.JS_PrintBar1.btnPrint.PerformClick()
                    Return True
