@@ -216,7 +216,7 @@ Public Class CL_frmPRList : Inherits JS_Form
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSave
         '-----------------------------------------------------------------------------------------------------------------------------------------
         If Not BefSave() Then Return
-        With List : If .ListSave() Then iStatus = 1
+        With List : If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
 
@@ -268,7 +268,7 @@ Public Class CL_frmPRList : Inherits JS_Form
     Private Sub Copy()
         ' Ctrl+N and the menu item both come here. Checking AddEnable stops either one from
         ' copying when Add is disabled.
-        If Not JS_ActionBar1.AddEnable Then Return
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Return
         '-------------------------------------------------------------------------------------------------------------------------------------------------------------
         iStatus = 2
         List.ListCopy()

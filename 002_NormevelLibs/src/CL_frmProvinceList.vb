@@ -143,7 +143,7 @@ Public Class CL_frmProvinceList
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickSave
         If Not BefSave() Then Return
         With List
-            If .ListSave() Then iStatus = 1
+            If .ListSave() Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickUndo
@@ -189,7 +189,7 @@ Public Class CL_frmProvinceList
     End Sub
     Private Sub Copy()
         ' Ctrl+N and the menu both honour AddEnable, so copy cannot bypass a disabled Add.
-        If Not JS_ActionBar1.AddEnable Then Return
+        If Not JS_ActionBar1.AddEnable OrElse iStatus = 0 Then Return
         iStatus = 2
         List.ListCopy()
         txtProvinceID.Focus()

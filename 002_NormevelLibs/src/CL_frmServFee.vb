@@ -171,7 +171,7 @@ Public Class CL_frmServFee
         If BefSave() = False Then Exit Sub
         'Ghi
         With List
-            If .ListSave Then iStatus = 1
+            If .ListSave Then iStatus = 1 : .ListData.AcceptChanges()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
@@ -211,7 +211,7 @@ Public Class CL_frmServFee
     End Sub
     Private Sub Copy()
         ' Ctrl+N reaches here without the button, so the Add permission is checked here too.
-        If JS_ActionBar1.AddEnable = False Then Exit Sub
+        If JS_ActionBar1.AddEnable = False OrElse iStatus = 0 Then Exit Sub
         iStatus = 2
         List.ListCopy()
         txtServFeeID.Focus()

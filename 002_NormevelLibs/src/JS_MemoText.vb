@@ -42,8 +42,8 @@ Public Class JS_MemoText
             Dim _Old As String = MyBase.Text
             MyBase.Text = value
             ' With exactly one binding, a changed value is pushed to the source at once rather than on
-            ' validation (only a change, as JS_TextBox does).
-            If Me.DataBindings.Count = 1 AndAlso _Old <> MyBase.Text Then
+            ' validation (as JS_TextBox does).
+            If Me.DataBindings.Count = 1 AndAlso Not MyBase.Text.Equals(_Old) Then
                 Me.DataBindings(0).WriteValue()
             End If
         End Set
