@@ -3,11 +3,10 @@
 # For every ROOT/database/reports/<ReportID>/ (ROOT defaults to the tree this script lives in) it runs report.sql
 # into the normevel database, then puts each .frx file's bytes into FR_tblFastReport.FileSource of the row with
 # FolderName = the folder name and FileName = the file name. The defaults-file is $CNF (start.sh passes its own),
-# else run/my.cnf of this script's tree, else the shared /work/main/run/my.cnf.
+# else run/my.cnf of this script's tree.
 HERE="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 ROOT="$(cd "${1:-$HERE/../..}" && pwd)"
 [ -n "$CNF" ] || CNF="$HERE/../../run/my.cnf"
-[ -f "$CNF" ] || CNF=/work/main/run/my.cnf
 sql() { mariadb --defaults-file="$CNF" -uroot --default-character-set=utf8mb4 normevel "$@"; }
 q() { printf "%s" "$1" | sed "s/'/''/g"; }
 LC_COLLATE=C
