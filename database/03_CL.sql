@@ -731,7 +731,7 @@ CREATE PROCEDURE CL_spImport_Run(IN p_OutputName VARCHAR(50), IN p_CreatorID VAR
 BEGIN
   DECLARE v_Done TINYINT DEFAULT 0;
   DECLARE v_Tbl VARCHAR(150);
-  DECLARE v_Cols, v_Set, v_On, v_In, v_Drop TEXT DEFAULT '';
+  DECLARE v_Cols, v_Sel, v_Set, v_On, v_In, v_Drop TEXT DEFAULT '';
   DECLARE cTbl CURSOR FOR
     SELECT T.TABLE_NAME FROM information_schema.TABLES T
     WHERE T.TABLE_SCHEMA = DATABASE() AND T.TABLE_NAME IN (SELECT CONCAT('z', p_OutputName, '_', X.SheetName)
@@ -745,9 +745,11 @@ BEGIN
   read_loop: LOOP
     FETCH cTbl INTO v_Tbl;
     IF v_Done THEN LEAVE read_loop; END IF;
+    -- An empty cell arrives as NULL: a new row takes the column's default, an existing row keeps its value.
     SELECT GROUP_CONCAT(CONCAT('`', Z.COLUMN_NAME, '`') ORDER BY T.ORDINAL_POSITION),
-           GROUP_CONCAT(CONCAT('T.`', Z.COLUMN_NAME, '` = Z.`', Z.COLUMN_NAME, '`') ORDER BY T.ORDINAL_POSITION)
-      INTO v_Cols, v_Set
+           GROUP_CONCAT(CONCAT('IFNULL(Z.`', Z.COLUMN_NAME, '`, ', IFNULL(T.COLUMN_DEFAULT, 'NULL'), ')') ORDER BY T.ORDINAL_POSITION),
+           GROUP_CONCAT(CONCAT('T.`', Z.COLUMN_NAME, '` = IFNULL(Z.`', Z.COLUMN_NAME, '`, T.`', Z.COLUMN_NAME, '`)') ORDER BY T.ORDINAL_POSITION)
+      INTO v_Cols, v_Sel, v_Set
     FROM information_schema.COLUMNS Z JOIN information_schema.COLUMNS T
       ON T.TABLE_SCHEMA = Z.TABLE_SCHEMA AND T.TABLE_NAME = p_Target AND T.COLUMN_NAME = Z.COLUMN_NAME
     WHERE Z.TABLE_SCHEMA = DATABASE() AND Z.TABLE_NAME = v_Tbl
@@ -756,7 +758,7 @@ BEGIN
     PREPARE CL_st FROM @CL_sql; EXECUTE CL_st; DEALLOCATE PREPARE CL_st;
     SET @CL_sql = CONCAT('INSERT INTO ', p_Target, ' (', IF(IFNULL(p_NewKey, '') = '', '', CONCAT(p_NewKey, ', ')), v_Cols,
       ', CreatorID, CreatedDate) SELECT ', IF(IFNULL(p_NewKey, '') = '', '', 'CL_fnSeriID(), '),
-      'Z.', REPLACE(v_Cols, '`,`', '`, Z.`'), ', ?, NOW(3) FROM `', v_Tbl, '` Z WHERE IFNULL(Z.`', p_Key1,
+      v_Sel, ', ?, NOW(3) FROM `', v_Tbl, '` Z WHERE IFNULL(Z.`', p_Key1,
       '`, '''') <> '''' AND NOT EXISTS (SELECT 1 FROM ', p_Target, ' T WHERE ', v_On, ')');
     SET @CL_user = IFNULL(p_CreatorID, '');
     PREPARE CL_st FROM @CL_sql; EXECUTE CL_st USING @CL_user; DEALLOCATE PREPARE CL_st;
