@@ -239,9 +239,9 @@ DROP PROCEDURE IF EXISTS CL_spServFee_Imp;
 
 DELIMITER $$
 
--- A new serial key: digits that grow with time, unique on this server.
+-- A new serial key: digits that grow with time, unique on this server; 15 long, as the vouchers send serial keys.
 CREATE FUNCTION CL_fnSeriID() RETURNS VARCHAR(20) NOT DETERMINISTIC
-  RETURN CAST(UUID_SHORT() AS CHAR)$$
+  RETURN RIGHT(CAST(UUID_SHORT() AS CHAR), 15)$$
 
 -- Runs p_Select + p_Where + p_Order (the *_Find procedures).
 CREATE PROCEDURE CL_spFind_Run(IN p_Select TEXT, IN p_Where TEXT, IN p_Order VARCHAR(200))
