@@ -102,6 +102,11 @@ Public Class LiveTests
             If button = "btnLink1" Then ProSaves("DEMO", link) Else ShippedProfile("")
             Dim f = OpenLive()
             If button = "btnLink1" Then Assert.AreEqual(link, Field(f, box).Text) Else Field(f, box).Text = link
+            ' A process that ends while the updater looks for Normevel.Pro makes it show the error: answered as a user would.
+            AppSession.Answer(Function(m)
+                                  m.DialogResult = DialogResult.OK
+                                  Return True
+                              End Function)
             CType(Field(f, button), Button).PerformClick()
             Dim until = Date.Now.AddSeconds(20)
             Do While Date.Now < until AndAlso Not (File.Exists(target) AndAlso New FileInfo(target).Length = body.Length AndAlso f.Text.Contains("100"))
