@@ -430,13 +430,4 @@ Public Class AdminActionsTests
     Private Shared Function Count(text As String) As Integer
         Return Sql(text).Rows.Count
     End Function
-
-    Private Shared Sub Exec(text As String)
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = text
-            .SqlParaClear()
-            Assert.IsTrue(.ExecNonQuery(), text)
-        End With
-    End Sub
 End Class

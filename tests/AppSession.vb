@@ -110,4 +110,26 @@ Public Module AppSession
         Loop
         Return condition()
     End Function
+    ''' <summary>Runs a statement through the program's own SqlSvr; @name, value pairs follow the text.</summary>
+    Public Sub Exec(text As String, ParamArray args() As Object)
+        With JS_Common.Js_Svr
+            .SqlCmdType = CommandType.Text
+            .SqlText = text
+            .SqlParaClear()
+            For i = 0 To args.Length - 1 Step 2
+                .SqlParaAdd(CStr(args(i)), args(i + 1))
+            Next
+            Assert.IsTrue(.ExecNonQuery(), text)
+        End With
+    End Sub
+
+    ''' <summary>The first value of a query's first row.</summary>
+    Public Function Scalar(text As String) As Object
+        With JS_Common.Js_Svr
+            .SqlCmdType = CommandType.Text
+            .SqlText = text
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows(0)(0)
+        End With
+    End Function
 End Module

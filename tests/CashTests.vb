@@ -348,22 +348,4 @@ Public Class CashTests
         If close Then f.JS_EntryBar1.btnCL.PerformClick() Else f.JS_EntryBar1.btnOP.PerformClick()
         f.flpStatus.HidePopup()
     End Sub
-
-    Private Shared Function Scalar(sql As String) As Object
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = sql
-            .SqlParaClear()
-            Return .ReturnDataTable().Rows(0)(0)
-        End With
-    End Function
-
-    Private Shared Sub Exec(sql As String)
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = sql
-            .SqlParaClear()
-            Assert.IsTrue(.ExecNonQuery(), sql)
-        End With
-    End Sub
 End Class

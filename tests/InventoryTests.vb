@@ -453,15 +453,6 @@ Public Class InventoryTests
         Return o.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(o)
     End Function
 
-    Private Shared Sub Exec(sql As String)
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = sql
-            .SqlParaClear()
-            Assert.IsTrue(.ExecNonQuery(), sql)
-        End With
-    End Sub
-
     Private Shared Function Scalar(sql As String) As String
         With JS_Common.Js_Svr
             .SqlCmdType = CommandType.Text

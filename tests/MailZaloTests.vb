@@ -64,15 +64,6 @@ Public Class MailZaloTests
         Exec("DELETE FROM AD_tblZaloLogs WHERE WRowID LIKE 'MZT%'")
     End Sub
 
-    Private Shared Sub Exec(sql As String)
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = sql
-            .SqlParaClear()
-            .ExecNonQuery()
-        End With
-    End Sub
-
     ''' <summary>Sets the user's SMTP account in the ADE dialog as the user does: Edit, type, Save.</summary>
     Private Sub SetUpAccount(host As String)
         AppSession.Answer(Function(f)

@@ -215,16 +215,4 @@ Public Class MainWindowJobsTests
             Return .ReturnDataTable()
         End With
     End Function
-
-    Private Shared Sub Exec(text As String, ParamArray args() As Object)
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = text
-            .SqlParaClear()
-            For i = 0 To args.Length - 1 Step 2
-                .SqlParaAdd(CStr(args(i)), args(i + 1))
-            Next
-            Assert.IsTrue(.ExecNonQuery(), text)
-        End With
-    End Sub
 End Class

@@ -58,6 +58,9 @@ Public Class OracleTests
         Dim main = AppSession.OpenMain()
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "CLY"})
         Dim syn = main.MdiChildren.OfType(Of CL_frmOracleSyn).Single
+        ' The worker's end comes back to this thread, as under the program's one message loop (Mono's WinForms
+        ' context posts to the thread that first made one, which in a test run may be another fixture's).
+        Threading.SynchronizationContext.SetSynchronizationContext(New FormContext With {.Form = syn})
         AppSession.CallPrivate(syn, "JS_PrintBar1_ClickPrint", syn.JS_PrintBar1, EventArgs.Empty)
         AppSession.Pump(Function() syn.JS_PrintBar1.Msg <> "" AndAlso syn.CanClose, 30)
         Return syn
@@ -68,4 +71,12 @@ Public Class OracleTests
         If cnStr IsNot Nothing Then JS_Common.Js_Svr.SqlParaAdd("@CNStr", cnStr)
         Return JS_Common.Js_Svr.ReturnDataTable(text, CommandType.Text)
     End Function
+
+    Private Class FormContext
+        Inherits Threading.SynchronizationContext
+        Public Form As Form
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            Form.BeginInvoke(d, state)
+        End Sub
+    End Class
 End Class

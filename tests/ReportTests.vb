@@ -40,24 +40,6 @@ Public Class ReportTests
         Return main.MdiChildren.OfType(Of FR_frmPreview).First(Function(f) Not before.Contains(f))
     End Function
 
-    Private Shared Function Scalar(sql As String) As Object
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = sql
-            .SqlParaClear()
-            Return .ReturnDataTable().Rows(0)(0)
-        End With
-    End Function
-
-    Private Shared Sub Exec(sql As String)
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = sql
-            .SqlParaClear()
-            .ExecNonQuery()
-        End With
-    End Sub
-
     ''' <summary>A plain template: a heading and one line per row of DT1 with its UserID and UserName.</summary>
     Private Shared Function TemplateFile(name As String, title As String) As String
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), name)
