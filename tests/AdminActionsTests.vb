@@ -413,15 +413,6 @@ Public Class AdminActionsTests
         Assert.That(bind.Position, [Is].GreaterThanOrEqualTo(0), value & " is listed")
     End Sub
 
-    Private Shared Function Sql(text As String) As DataTable
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = text
-            .SqlParaClear()
-            Return .ReturnDataTable()
-        End With
-    End Function
-
     Private Shared Function Value(text As String) As Object
         Dim t = Sql(text)
         Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))

@@ -112,6 +112,22 @@ Public Module AppSession
     End Function
     ''' <summary>Runs a statement through the program's own SqlSvr; @name, value pairs follow the text.</summary>
     Public Sub Exec(text As String, ParamArray args() As Object)
+        Command(text, args)
+        Assert.IsTrue(JS_Common.Js_Svr.ExecNonQuery(), text)
+    End Sub
+
+    ''' <summary>The rows of a query through the program's own SqlSvr; @name, value pairs follow the text.</summary>
+    Public Function Sql(text As String, ParamArray args() As Object) As DataTable
+        Command(text, args)
+        Return JS_Common.Js_Svr.ReturnDataTable()
+    End Function
+
+    ''' <summary>The first value of a query's first row.</summary>
+    Public Function Scalar(text As String) As Object
+        Return Sql(text).Rows(0)(0)
+    End Function
+
+    Private Sub Command(text As String, args() As Object)
         With JS_Common.Js_Svr
             .SqlCmdType = CommandType.Text
             .SqlText = text
@@ -119,17 +135,6 @@ Public Module AppSession
             For i = 0 To args.Length - 1 Step 2
                 .SqlParaAdd(CStr(args(i)), args(i + 1))
             Next
-            Assert.IsTrue(.ExecNonQuery(), text)
         End With
     End Sub
-
-    ''' <summary>The first value of a query's first row.</summary>
-    Public Function Scalar(text As String) As Object
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = text
-            .SqlParaClear()
-            Return .ReturnDataTable().Rows(0)(0)
-        End With
-    End Function
 End Module

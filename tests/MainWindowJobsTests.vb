@@ -203,16 +203,4 @@ Public Class MainWindowJobsTests
     Private Shared Sub SetProfileBranch(branch As String)
         Call New AD_clsConfig With {.CustomerID = "DEMO", .BranchID = branch}.SessionSave()
     End Sub
-
-    Private Shared Function Sql(text As String, ParamArray args() As Object) As DataTable
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = text
-            .SqlParaClear()
-            For i = 0 To args.Length - 1 Step 2
-                .SqlParaAdd(CStr(args(i)), args(i + 1))
-            Next
-            Return .ReturnDataTable()
-        End With
-    End Function
 End Class

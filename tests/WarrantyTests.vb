@@ -356,16 +356,4 @@ Public Class WarrantyTests
         AppSession.Pump(Function() main.MdiChildren.OfType(Of T).Any, 10)
         Return main.MdiChildren.OfType(Of T).Single
     End Function
-
-    Private Shared Function Sql(text As String, ParamArray args() As Object) As DataTable
-        With JS_Common.Js_Svr
-            .SqlCmdType = CommandType.Text
-            .SqlText = text
-            .SqlParaClear()
-            For i = 0 To args.Length - 1 Step 2
-                .SqlParaAdd(CStr(args(i)), args(i + 1))
-            Next
-            Return .ReturnDataTable()
-        End With
-    End Function
 End Class
