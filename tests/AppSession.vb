@@ -110,6 +110,7 @@ Public Module AppSession
         Loop
         Return condition()
     End Function
+
     ''' <summary>Runs a statement through the program's own SqlSvr; @name, value pairs follow the text.</summary>
     Public Sub Exec(text As String, ParamArray args() As Object)
         Command(text, args)
