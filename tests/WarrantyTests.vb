@@ -188,6 +188,27 @@ Public Class WarrantyTests
         Assert.AreEqual(r.EntryID, f.dgbList.GetRowCellValue(0, "WRID"))
     End Sub
 
+    <Test> Public Sub DashboardPhoneLookUpOpensTheReceiptScreenOnThatPhone()
+        NewReceipt("S")
+        Dim look = Dashboard()
+        look.txtMobile.Text = "0900000001"
+        AppSession.CallPrivate(look, "txtMobile_KeyDown", look.txtMobile, New KeyEventArgs(Keys.Enter))
+        Dim f = Application.OpenForms.OfType(Of WM_frmReceipt).Single
+        Assert.That(f.dgvList.RowCount, [Is].GreaterThan(0))
+        Assert.AreEqual("0900000001", f.txtMobile.Text)
+    End Sub
+
+    <Test> Public Sub DashboardLookUpIntoTheOpenReceiptScreenShowsTheAskedReceipt()
+        Dim look = Dashboard()
+        For Each r In {NewReceipt("T"), NewReceipt("U")}
+            look.ParentForm.Activate() ' the user is back on the dashboard
+            look.txtWRID.Text = r.EntryID
+            AppSession.CallPrivate(look, "txtWRID_KeyDown", look.txtWRID, New KeyEventArgs(Keys.Enter))
+            AppSession.Pump(Function() False, 1)
+            Assert.AreEqual(r.EntryID, Application.OpenForms.OfType(Of WM_frmReceipt).Single.txtEntryID.Text)
+        Next
+    End Sub
+
     <Test> Public Sub ReportScreensListTheirRowsAndReceiptAndReturnReportsShowTheTickets()
         Dim r = Repaired("K", "1PRT", "WMT7TH")
         Proc("WM_spReturnItem_Save", "@SessionID", "WMTK" & Stamp, "@RowID", "", "@MRowID", "", "@WRowID", r.Tickets(0), "@WStatus", "1T",
@@ -347,6 +368,13 @@ Public Class WarrantyTests
 
     Private Shared Function Serial(tag As String) As String
         Return "WMT" & tag & Stamp
+    End Function
+
+    ''' <summary>The dashboard's look-up panel after a fresh sign-in.</summary>
+    Private Shared Function Dashboard() As AD_ucDB22
+        Dim main = AppSession.OpenMain()
+        AppSession.Pump(Function() main.MdiChildren.OfType(Of AD_frmDashboard).Any, 10)
+        Return main.MdiChildren.OfType(Of AD_frmDashboard).Single.AD_ucDB1.ucDB22
     End Function
 
     Private Shared Function Open(Of T As Form)(menu As String, Optional dialogs As Func(Of Form, Boolean) = Nothing) As T

@@ -93,10 +93,11 @@ Public Class JS_TextButton
         Set(ByVal value)
             If value Is Nothing OrElse value Is DBNull.Value Then value = ""
             If value.GetType.Name = "String" Then value = value.Trim
+            Dim _Old As String = MyBase.Text
             MyBase.Text = value
 
-            ' With exactly one binding, this pushes the value to the source at once.
-            If Me.DataBindings.Count = 1 Then
+            ' With exactly one binding, a changed value is pushed to the source at once (as JS_TextBox does).
+            If Me.DataBindings.Count = 1 AndAlso Not MyBase.Text.Equals(_Old) Then
                 Me.DataBindings(0).WriteValue()
             End If
         End Set

@@ -29,6 +29,7 @@ Namespace DevExpress.XtraTabbedMdi
         Private ReadOnly _strip As New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.Top,
             .LayoutStyle = ToolStripLayoutStyle.HorizontalStackWithOverflow, .Visible = False}
         Private ReadOnly _tabs As New Dictionary(Of Form, ToolStripButton)
+        Private _activated As Form
 
         Public Sub New()
         End Sub
@@ -122,6 +123,7 @@ Namespace DevExpress.XtraTabbedMdi
                                               tab.ToolTipText = child.Text
                                           End Sub
             AddHandler child.FormClosed, Sub(s, a) RemoveTab(child)
+            AddHandler child.Activated, Sub(s, a) _activated = child
             AddHandler child.Load, Sub(s, a) child.WindowState = FormWindowState.Maximized
             Try
                 child.WindowState = FormWindowState.Maximized
@@ -140,6 +142,10 @@ Namespace DevExpress.XtraTabbedMdi
 
         Private Sub ChildActivated(sender As Object, e As EventArgs)
             Dim active = _parent.ActiveMdiChild
+            ' A child made active gets its Activated, which Mono does not always raise for an MDI child.
+            If active IsNot Nothing AndAlso active IsNot _activated AndAlso _tabs.ContainsKey(active) Then
+                GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(active, {EventArgs.Empty})
+            End If
             For Each p In _tabs
                 p.Value.Checked = p.Key Is active
                 p.Value.Font = New Font(_strip.Font, If(p.Key Is active, FontStyle.Bold, FontStyle.Regular))
