@@ -110,6 +110,15 @@ Public Class CashTests
         Assert.AreEqual(vouchers, CInt(Scalar("SELECT COUNT(*) FROM AD_tblEntry WHERE ObjectID = 'CDT01' AND TransID = 'CR'")))
     End Sub
 
+    <Test> Public Sub StatusPanelPopsUpWholeOverTheVoucherPage()
+        Dim f = Open(Of CD_frmCash)(AppSession.OpenMain(), "CR")
+        AddVoucher(f, "CDT01", "Anh Nam", "Thu tiền", {("CDTTHU1", 50000D)})
+        f.tabControl1.SelectedTabPage = f.pageEntry
+        Header(f, "Status")
+        Assert.IsTrue(f.flpStatus.Visible, "shown over the voucher page")
+        Assert.IsTrue(f.ClientRectangle.Contains(f.RectangleToClient(f.flpStatus.RectangleToScreen(f.flpStatus.ClientRectangle))), "whole inside the form")
+    End Sub
+
     <Test> Public Sub PaymentNumbering()
         Dim main = AppSession.OpenMain()
         Dim f = Open(Of CD_frmCash)(main, "CP")

@@ -994,14 +994,15 @@ Namespace DevExpress.Utils
         End Sub
         Public Sub ShowPopup(Optional immediate As Boolean = False)
             RaiseEvent Showing(Me, EventArgs.Empty)
-            Dim host = If(Parent, CType(If(ParentForm, OwnerControl?.FindForm()), Control))
-            If host IsNot Nothing AndAlso Parent Is Nothing Then host.Controls.Add(Me)
+            ' It pops up on top of its form, whichever tab page or container it was declared in.
+            Dim host As Control = If(ParentForm, If(OwnerControl?.FindForm(), Parent?.FindForm()))
+            If host IsNot Nothing AndAlso Parent IsNot host Then host.Controls.Add(Me)
             If Parent IsNot Nothing Then
                 Dim owner = If(OwnerControl, Parent)
                 Dim ob As Rectangle = If(owner Is Parent, Parent.ClientRectangle, Parent.RectangleToClient(owner.RectangleToScreen(owner.ClientRectangle)))
                 Dim sz = Size, pt As Point
                 Select Case Options.AnchorType
-                    Case Win.PopupToolWindowAnchor.Manual : pt = Options.Location
+                    Case Win.PopupToolWindowAnchor.Manual : pt = New Point(ob.X + Options.Location.X, ob.Y + Options.Location.Y)
                     Case Win.PopupToolWindowAnchor.Top : pt = New Point(ob.X + (ob.Width - sz.Width) \ 2, ob.Y)
                     Case Win.PopupToolWindowAnchor.Bottom : pt = New Point(ob.X + (ob.Width - sz.Width) \ 2, ob.Bottom - sz.Height)
                     Case Win.PopupToolWindowAnchor.Left : pt = New Point(ob.X, ob.Y + (ob.Height - sz.Height) \ 2)
@@ -1012,7 +1013,9 @@ Namespace DevExpress.Utils
                     Case Win.PopupToolWindowAnchor.BottomRight : pt = New Point(ob.Right - sz.Width, ob.Bottom - sz.Height)
                     Case Else : pt = New Point(ob.X + (ob.Width - sz.Width) \ 2, ob.Y + (ob.Height - sz.Height) \ 2)
                 End Select
-                Location = New Point(pt.X + Options.HorzIndent, pt.Y + Options.VertIndent)
+                pt.Offset(Options.HorzIndent, Options.VertIndent)
+                ' Whole inside the form's client area.
+                Location = New Point(Math.Max(0, Math.Min(pt.X, Parent.ClientSize.Width - sz.Width)), Math.Max(0, Math.Min(pt.Y, Parent.ClientSize.Height - sz.Height)))
             End If
             fOpen = True
             Visible = True
