@@ -986,10 +986,13 @@ BEGIN
   SELECT X.*, X.ItemQtyA + X.ItemQtyB - X.ItemQtyC AS ItemQtyD FROM (
     SELECT W.WRID AS EntryID, W.WRDate AS EntryDate, W.ObjCateID, IFNULL(OC.ObjCateName, '') AS ObjCateName, W.ObjectID,
            W.ObjectName, W.ItemCateID, W.ItemCateName, W.ItemID, W.ItemName, W.SeriNo AS Serial, W.SeriID, W.History, W.TagsDate,
-           IF(DATE(W.WRDate) < DATE(p_Date1) AND (W.WTDate IS NULL OR DATE(W.WTDate) >= DATE(p_Date1)), W.ItemQty, 0) AS ItemQtyA,
+           IF(DATE(W.WRDate) < DATE(p_Date1) AND (IFNULL(W.WTDate, S.WSDate) IS NULL
+              OR DATE(IFNULL(W.WTDate, S.WSDate)) >= DATE(p_Date1)), W.ItemQty, 0) AS ItemQtyA,
            IF(DATE(W.WRDate) BETWEEN DATE(p_Date1) AND DATE(p_Date2), W.ItemQty, 0) AS ItemQtyB,
-           IF(DATE(W.WTDate) BETWEEN DATE(p_Date1) AND DATE(p_Date2), W.ItemQty, 0) AS ItemQtyC
+           IF(DATE(IFNULL(W.WTDate, S.WSDate)) BETWEEN DATE(p_Date1) AND DATE(p_Date2), W.ItemQty, 0) AS ItemQtyC
     FROM WM_tmpSrc W LEFT JOIN CL_tblObjectCate OC ON OC.ObjCateID = W.ObjCateID
+    LEFT JOIN (SELECT D.WRowID, MAX(E.EntryDate) AS WSDate FROM IM_tblItemDetail D JOIN AD_tblEntry E ON E.MRowID = D.MRowID
+               WHERE E.TransID = 'WS' AND D.WRowID <> '' GROUP BY D.WRowID) S ON S.WRowID = W.WRowID
     WHERE DATE(W.WRDate) <= DATE(p_Date2)) X
   WHERE X.ItemQtyA + X.ItemQtyB + X.ItemQtyC <> 0
   ORDER BY X.ObjectID, X.EntryDate, X.EntryID;

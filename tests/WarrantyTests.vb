@@ -244,6 +244,25 @@ Public Class WarrantyTests
         Assert.AreEqual("00", CStr(Sql("SELECT WStatus FROM WM_tblWarranty WHERE WRowID=@W", "@W", r.Tickets(0)).Rows(0)(0)))
     End Sub
 
+    <Test> Public Sub MovePrintShowsBothSignerTitles()
+        Dim r = NewReceipt("Q")
+        Move(r, "WMT4TN", "WMT5SC")
+        Dim f = Open(Of WM_frmMove)("WM")
+        AppSession.CallPrivate(f, "DataFind", " WHERE (G.TransID='WM' AND G.MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE WRowID='" & r.Tickets(0) & "'))")
+        Dim text = ReportTests.PageText(ReportTests.Preview(CType(f.MdiParent, AD_frmMain), Sub() f.JS_ActionBar1.btnPrint.PerformClick()))
+        StringAssert.Contains("Người giao", text)
+        StringAssert.Contains("Người nhận", text)
+    End Sub
+
+    <Test> Public Sub DebtTrialCountsAUnitPutIntoStockAsNoLongerHeld()
+        Dim r = Repaired("R", "3RPR2", "WMT7TH")
+        Move(r, "WMT7TH", "WMT1KH", "WS")
+        Dim f = Open(Of WM_rptDebtTrial)("WM31")
+        f.JS_PrintBar1.btnGrid.PerformClick()
+        Dim i = Enumerable.Range(0, f.dgbGrid.RowCount).Single(Function(n) r.EntryID.Equals(f.dgbGrid.GetRowCellValue(n, "EntryID")))
+        Assert.AreEqual({1D, 0D}, {CDec(f.dgbGrid.GetRowCellValue(i, "ItemQtyC")), CDec(f.dgbGrid.GetRowCellValue(i, "ItemQtyD"))}, "returned / still held")
+    End Sub
+
     ' ---- helpers ---------------------------------------------------------------------------------------------------
     Private Class Receipt
         Public MRowID, EntryID As String
@@ -278,8 +297,8 @@ Public Class WarrantyTests
         Return r
     End Function
 
-    ''' <summary>A handover voucher (TransID WM, as WM_frmMove saves it) of every open ticket of the receipt.</summary>
-    Private Shared Sub Move(r As Receipt, store1 As String, store2 As String)
+    ''' <summary>A handover voucher (TransID WM, as WM_frmMove saves it; WS as WM_frmStored does) of every open ticket of the receipt.</summary>
+    Private Shared Sub Move(r As Receipt, store1 As String, store2 As String, Optional trans As String = "WM")
         Dim session = JS_Funs.JS_NewID()
         For i = 0 To r.Tickets.Count - 1
             Proc("IM_spItemDetail_Save", "@SessionID", session, "@RowID", "", "@MRowID", "", "@ItemID", "WMT-PHONE", "@SeriID", r.SeriIDs(i),
@@ -287,7 +306,7 @@ Public Class WarrantyTests
         Next
         Proc("IM_spItem_Save", "@MRowID", "", "@EntryID", "WMTM" & JS_Funs.JS_NewID(), "@EntryDate", Date.Today, "@ObjectID", "WMTBP", "@StoreID1", store1,
              "@StoreID2", store2, "@OwnerID1", "ADMIN", "@OwnerID2", "ADMIN", "@DebtCode", "D0", "@DebtorID", "", "@MOMRowID", "", "@BranchID", "CN01",
-             "@TransID", "WM", "@Memo1", "", "@Memo2", "", "@CreatorID", "ADMIN", "@MenuID", "WM", "@iSave", 2, "@SessionID", session)
+             "@TransID", trans, "@Memo1", "", "@Memo2", "", "@CreatorID", "ADMIN", "@MenuID", trans, "@iSave", 2, "@SessionID", session)
     End Sub
 
     ''' <summary>The repair result of a ticket, as WM_frmWork saves it (no parts).</summary>
