@@ -177,5 +177,6 @@ Public Class AD_clsBranchList
         End If
     End Function
     Public Sub ListPrint()
+        JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ADB"})
     End Sub
 End Class

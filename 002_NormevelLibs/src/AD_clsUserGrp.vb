@@ -149,6 +149,6 @@ Public Class AD_clsUserGrp
         End If
     End Function
     Public Sub ListPrint()
-
+        JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "AUG"})
     End Sub
 End Class

@@ -225,7 +225,7 @@ Public Class AD_clsUserList
     End Function
 
     Public Sub ListPrint()
-
+        JS_Menu.JS_ReportShow(New JS_ParaFR With {.ReportID = "ADU"})
     End Sub
 
 

@@ -89,6 +89,10 @@ Public Class CL_frmUserAllow
         End If
     End Sub
 
+    Private Sub JS_ActionBar1_ClickPrint(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickPrint
+        List.ListPrint()
+    End Sub
+
     Private Sub JS_ActionBar1_StatusChanged(sender As Object, e As EventArgs) Handles JS_ActionBar1.StatusChanged
         optMenu.Enabled = CanClose
 
