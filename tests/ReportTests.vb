@@ -71,6 +71,26 @@ Public Class ReportTests
         Assert.AreEqual(2, CInt(Scalar("SELECT COUNT(DISTINCT ActionID) FROM AD_tblAuditLogs WHERE EntryID = 'ADA' AND ActionID IN ('Print', 'Preview') AND UserID = 'ADMIN' AND CreatedDate >= '" & since.ToString("yyyy-MM-dd HH:mm:ss") & "'")), "the print and the preview are logged")
         Assert.IsEmpty(AppSession.Messages)
     End Sub
+    <Test> Public Sub BranchUserGroupAndStoreRightsScreensPrintTheirLists()
+        Dim main = AppSession.OpenMain()
+        Exec("REPLACE INTO CL_tblStoreList (StoreID, StoreName, BranchID, KindID, CreatedDate) VALUES ('ZRS1', 'Kho in quyền', 'CN01', '1KH', NOW(3))")
+        Exec("REPLACE INTO CL_tblUserAllow (MenuID, UserID, EntryID, IsRead, IsWrite) VALUES ('CLS', 'ADMIN', 'ZRS1', 1, 1)")
+        Dim rights = "CL_tblUserAllow A INNER JOIN AD_tblUserList U ON U.UserID = A.UserID INNER JOIN CL_tblStoreList S ON S.StoreID = A.EntryID " &
+                     "WHERE A.MenuID = 'CLS' AND A.IsRead + A.IsWrite > 0 AND U.IsLocked = 0 AND S.IsLocked = 0"
+        For Each s In {({"ADB", "DANH MỤC ĐƠN VỊ", "Trung tâm Bảo hành Normevel", "Tổng số đơn vị", "AD_tblBranchList"}),
+                       ({"ADU", "DANH SÁCH TÀI KHOẢN NGƯỜI DÙNG", "Nhân viên tiếp nhận", "Tổng số tài khoản", "AD_tblUserList"}),
+                       ({"AUG", "DANH MỤC NHÓM NGƯỜI DÙNG", "Nhân viên", "Tổng số nhóm", "AD_tblUserGrp"}),
+                       ({"CLA", "BẢNG CẤP QUYỀN DANH MỤC KHO HÀNG", "Kho in quyền", "Tổng số quyền", rights})}
+            JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = s(0)})
+            Dim bar = main.ActiveMdiChild.Controls.Find("JS_ActionBar1", True).OfType(Of JS_ActionBar).Single
+            Dim text = PageText(Preview(main, Sub() bar.btnPrint.PerformClick()))
+            StringAssert.Contains(s(1), text)
+            StringAssert.Contains(s(2), text)
+            StringAssert.Contains(s(3) & ": " & CStr(Scalar("SELECT COUNT(*) FROM " & s(4))), text)
+            StringAssert.Contains("Người lập biểu", text)
+        Next
+        Assert.IsEmpty(AppSession.Messages)
+    End Sub
     <Test> Public Sub AuditLogPrintShowsTheRowsFoundAndExportsToPdf()
         Dim main = AppSession.OpenMain()
         JS_Common.JS_OutputName = "ADMINFR"
