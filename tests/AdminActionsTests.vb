@@ -75,6 +75,19 @@ Public Class AdminActionsTests
         Assert.That(acts, [Is].SupersetOf({"Add", "Edit", "Delete"}))
     End Sub
 
+    ''' <summary>A new branch code keeps its capital A as typed; only accented letters are folded.</summary>
+    <Test> Public Sub CodeKeepsItsCapitalA()
+        Dim f = Screen(Of AD_frmBranchList)("ADB")
+        f.JS_ActionBar1.btnAdd.PerformClick()
+        f.txtBranchID.Focus()
+        f.txtBranchID.Text = "TBAĐ1"
+        f.txtBranchName.Focus()
+        f.txtBranchName.Text = "Chi nhánh A" : f.txtBranchAddr.Text = "x"
+        f.txtPrintLine1.Text = "x" : f.txtPrintLine2.Text = "x" : f.txtPrintLine3.Text = "x"
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual("TBAd1", Value("SELECT BranchID FROM AD_tblBranchList WHERE BranchID LIKE 'TB%'"))
+    End Sub
+
     <Test> Public Sub GroupUsersRightsCopyResetAndSignIn()
         Dim g = Screen(Of AD_frmUserGrp)("AUG")
         For Each code In {"TG1", "TG1"}
