@@ -80,6 +80,20 @@ Public Class CatalogTests
         Assert.AreEqual(0, f.iStatus, "nothing to copy in an empty list")
     End Sub
 
+    ''' <summary>Undo of an edit while the name's editor still has the focus (the action bar's buttons take none):
+    ''' the editor shows the row's name again and the row keeps it.</summary>
+    <Test> Public Sub UndoWithTheEditorFocused()
+        Dim f = OpenScreen("CLS")
+        AddRow(f, {"txtStoreID", "txtStoreName", "cmbBranchID", "cmbKindID"}, {"ZTS1", "Kho A", "CN01", "4TN"})
+        Bar(f, "btnEdit")
+        Dim name = CType(Ctl(f, "txtStoreName"), DevExpress.XtraEditors.TextEdit)
+        name.Focus()
+        name.MaskBox.Text = "?"
+        Bar(f, "btnUndo")
+        Assert.AreEqual("Kho A", name.Text)
+        Assert.AreEqual("Kho A", GridView(f).GetRowCellValue(GridView(f).FocusedRowHandle, "StoreName"))
+    End Sub
+
     ''' <summary>The screen's own checks: a required field left empty and a code that exists are refused before
     ''' the save; the save procedure itself refuses an existing code too.</summary>
     <Test> Public Sub SavingAnExistingCodeIsRefused()

@@ -610,6 +610,13 @@ Public Class JS_ActionBar
                 vbYesNo, JS_MsgImage.Question, JS_MsgButton.Both) = Windows.Forms.DialogResult.No Then Exit Sub
         Try
             RaiseEvent ClickUndo(btnUndo, e)
+            ' The bound editors read the reverted row again, so text typed into a focused one is dropped: under
+            ' Mono a row change reaches them only while an edit is open on the row, and typed text is not in it yet.
+            If TypeOf DataSource Is BindingSource Then
+                For Each _bind As Binding In CType(DataSource, BindingSource).CurrencyManager.Bindings
+                    _bind.ReadValue()
+                Next
+            End If
             ' Only a form in status 2 or 3 is moved back. It goes to status 1 when the navigator
             ' is past position 0, otherwise to status 0.
             If PaForm.iStatus > 1 Then
