@@ -32,6 +32,7 @@ Public Class AdminActionsTests
         Exec("DELETE FROM AD_tblSetup WHERE BranchID LIKE 'TB%'")
         Exec("DELETE FROM AD_tblEntry WHERE MRowID LIKE 'TEST-%'")
         Exec("DELETE FROM AD_tblGridHide WHERE UserID='ADMIN' AND GridID='ADB'")
+        Exec("DELETE FROM AD_tblMenuList WHERE MenuID='TM2'")
     End Sub
 
     <Test> Public Sub BranchAddEditDuplicateAndDelete()
@@ -296,6 +297,23 @@ Public Class AdminActionsTests
             Exec("DELETE FROM AD_tblDefaultValue WHERE UserID='ADMIN' AND MRowID='CR01'")
             Exec("DELETE FROM AD_tblMenuList WHERE MenuID='TM1'")
         End Try
+    End Sub
+
+    ''' <summary>The menu editor: Undo after Add goes back to browsing, and Delete of the list's last row reloads it.</summary>
+    <Test> Public Sub MenuEditorUndoAfterAddAndDeleteOfTheLastRow()
+        Exec("INSERT INTO AD_tblMenuList (MenuID, MenuName, ModuleID, ParentID, iRow) VALUES ('TM2', 'Menu thử', 'AD', 'TM2', 9999)")
+        Main.btnMenu1.PerformClick()
+        AppSession.Pump(Function() Main.MdiChildren.OfType(Of AD_frmMenuEditor).Any, 5)
+        Dim m = Main.MdiChildren.OfType(Of AD_frmMenuEditor).Single
+        Dim bind = CType(m.JS_ActionBar1.DataSource, BindingSource)
+        m.JS_ActionBar1.btnAdd.PerformClick()
+        m.JS_ActionBar1.btnUndo.PerformClick()
+        Assert.AreEqual(1, m.iStatus, "the add is undone")
+        bind.Position = bind.Count - 1
+        Assert.AreEqual("TM2", m.txtMenuID.Text)
+        m.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual(0, Count("SELECT * FROM AD_tblMenuList WHERE MenuID='TM2'"))
+        Assert.AreEqual(bind.Count - 1, bind.Position, "the list shows its new last row")
     End Sub
 
     <Test> Public Sub SetupLinesPickersRefreshAndMerge()

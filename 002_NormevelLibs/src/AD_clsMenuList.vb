@@ -137,6 +137,9 @@ Public Class AD_clsMenuList
             ' This replaces MenuData and rebinds MenuBind, so later queries see only this module's
             ' rows.
             MenuData = .ReturnDataTable
+            ' Mono keeps the position over a shorter list and the bound boxes read past its end: the position
+            ' first goes within the new list, where .NET would put it.
+            MenuBind.Position = Math.Min(MenuBind.Position, MenuData.Rows.Count - 1)
             MenuBind.DataSource = MenuData
         End With
 
