@@ -30,27 +30,27 @@ Imports DevExpress.XtraEditors.Repository
             Dim _MyChar As String
             For i = 0 To Text.Length - 1
                 _MyChar = Text.Substring(i, 1)
-                ' Chars compare by code, not by Option Compare Text (which under Mono takes "a" for "ẳ").
+                ' The cases compare as characters, by code: a text comparison under Mono takes "a" for "ẳ".
                 Select Case CChar(_MyChar.ToLower)
-                    Case "đ"c, "ð"c
+                    Case "đ", "ð"
                         Text = Replace(Text, _MyChar, "d")
 
-                    Case "á"c, "à"c, "ả"c, "ã"c, "ạ"c, "â"c, "ă"c, "ấ"c, "ầ"c, "ẩ"c, "ẫ"c, "ậ"c, "ắ"c, "ằ"c, "ẳ"c, "ẵ"c, "ặ"c
+                    Case "á", "à", "ả", "ã", "ạ", "â", "ă", "ấ", "ầ", "ẩ", "ẫ", "ậ", "ắ", "ằ", "ẳ", "ẵ", "ặ"
                         Text = Replace(Text, _MyChar, "a")
 
-                    Case "é"c, "è"c, "ẻ"c, "ẽ"c, "ẹ"c, "ê"c, "ế"c, "ề"c, "ể"c, "ễ"c, "ệ"c
+                    Case "é", "è", "ẻ", "ẽ", "ẹ", "ê", "ế", "ề", "ể", "ễ", "ệ"
                         Text = Replace(Text, _MyChar, "e")
 
-                    Case "ó"c, "ò"c, "ỏ"c, "õ"c, "ọ"c, "ô"c, "ố"c, "ồ"c, "ổ"c, "ỗ"c, "ộ"c, "ớ"c, "ơ"c, "ờ"c, "ở"c, "ỡ"c, "ợ"c
+                    Case "ó", "ò", "ỏ", "õ", "ọ", "ô", "ố", "ồ", "ổ", "ỗ", "ộ", "ớ", "ơ", "ờ", "ở", "ỡ", "ợ"
                         Text = Replace(Text, _MyChar, "o")
 
-                    Case "ú"c, "ù"c, "ủ"c, "ũ"c, "ụ"c, "ư"c, "ứ"c, "ừ"c, "ử"c, "ữ"c, "ự"c
+                    Case "ú", "ù", "ủ", "ũ", "ụ", "ư", "ứ", "ừ", "ử", "ữ", "ự"
                         Text = Replace(Text, _MyChar, "u")
 
-                    Case "í"c, "ì"c, "ỉ"c, "ĩ"c, "ị"c
+                    Case "í", "ì", "ỉ", "ĩ", "ị"
                         Text = Replace(Text, _MyChar, "i")
 
-                    Case "ý"c, "ỳ"c, "ỷ"c, "ỹ"c, "ỵ"c
+                    Case "ý", "ỳ", "ỷ", "ỹ", "ỵ"
                         Text = Replace(Text, _MyChar, "y")
 
                 End Select

@@ -39,9 +39,9 @@ Public Class JS_TextButton
             Dim Key As String
             For i As Integer = 0 To Me.Text.Length - 1
                 Key = Me.Text.Substring(i, 1)
-                ' Option Compare Text makes these cases ignore case, so an upper-case match is
-                ' also replaced by the lower-case letter.
-                Select Case Key.ToLower
+                ' ToLower lets an upper-case letter match too; the cases compare as characters, by code (a text
+                ' comparison under Mono takes "a" for "ẳ").
+                Select Case CChar(Key.ToLower)
                     Case "đ", "ð" : Me.Text = Replace(Me.Text, Key, "d")
                     Case "á", "à", "ả", "ã", "ạ", "â", "ă", "ấ", "ầ", "ẩ", "ẫ", "ậ", "ắ", "ằ", "ẳ", "ẵ", "ặ" : Me.Text = Replace(Me.Text, Key, "a")
                     Case "é", "è", "ẻ", "ẽ", "ẹ", "ê", "ế", "ề", "ể", "ễ", "ệ" : Me.Text = Replace(Me.Text, Key, "e")
