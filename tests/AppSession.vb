@@ -1,6 +1,8 @@
 Imports System.Threading
 Imports Normevel.Libs
 
+<Assembly: CollectAfterEachTest>
+
 ' Test helper: the session that the login sets up once its checks pass. The licence check itself stays in force
 ' (the central server can't be reached); tests begin behind it, as the program's PressOK leaves things.
 Public Module AppSession
@@ -139,3 +141,26 @@ Public Module AppSession
         End With
     End Sub
 End Module
+
+''' <summary>After each test (and its TearDown), the finalizers of what the test left behind (its closed forms' controls
+''' and fonts) run while the test thread waits: under Mono one that runs while the next test draws can end the whole
+''' process (SIGSEGV on the finalizer thread).</summary>
+<AttributeUsage(AttributeTargets.Assembly)>
+Public Class CollectAfterEachTestAttribute
+    Inherits Attribute
+    Implements ITestAction
+
+    Public ReadOnly Property Targets As ActionTargets Implements ITestAction.Targets
+        Get
+            Return ActionTargets.Test
+        End Get
+    End Property
+
+    Public Sub BeforeTest(test As Interfaces.ITest) Implements ITestAction.BeforeTest
+    End Sub
+
+    Public Sub AfterTest(test As Interfaces.ITest) Implements ITestAction.AfterTest
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+End Class
