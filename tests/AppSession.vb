@@ -44,6 +44,13 @@ Public Module AppSession
         Return main
     End Function
 
+    ''' <summary>Opens AD_frmMain and returns the dashboard it opens after the login.</summary>
+    Public Function OpenDashboard() As AD_ucDB
+        Dim main = OpenMain()
+        Pump(Function() main.MdiChildren.OfType(Of AD_frmDashboard).Any, 10)
+        Return main.MdiChildren.OfType(Of AD_frmDashboard).Single.AD_ucDB1
+    End Function
+
     ''' <summary>Closes every open form, the main window too.</summary>
     Public Sub CloseForms()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList

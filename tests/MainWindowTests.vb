@@ -51,9 +51,7 @@ Public Class MainWindowTests
     End Sub
 
     <Test> Public Sub DashboardShowsItsFourPanels()
-        Dim main = AppSession.OpenMain()
-        AppSession.Pump(Function() main.MdiChildren.OfType(Of AD_frmDashboard).Any, 10)
-        Dim board = main.MdiChildren.OfType(Of AD_frmDashboard).Single.AD_ucDB1
+        Dim board = AppSession.OpenDashboard()
         Assert.IsNotNull(board.ucDB1.dgcDetail.DataSource)
         Assert.IsNotNull(board.ucDB21.dgcDetail.DataSource)
         Assert.IsTrue(board.ucDB22.Created AndAlso board.ucDB3.Created)

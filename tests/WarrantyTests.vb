@@ -190,7 +190,7 @@ Public Class WarrantyTests
 
     <Test> Public Sub DashboardPhoneLookUpOpensTheReceiptScreenOnThatPhone()
         NewReceipt("S")
-        Dim look = Dashboard()
+        Dim look = AppSession.OpenDashboard().ucDB22
         look.txtMobile.Text = "0900000001"
         AppSession.CallPrivate(look, "txtMobile_KeyDown", look.txtMobile, New KeyEventArgs(Keys.Enter))
         Dim f = Application.OpenForms.OfType(Of WM_frmReceipt).Single
@@ -199,13 +199,14 @@ Public Class WarrantyTests
     End Sub
 
     <Test> Public Sub DashboardLookUpIntoTheOpenReceiptScreenShowsTheAskedReceipt()
-        Dim look = Dashboard()
+        Dim look = AppSession.OpenDashboard().ucDB22
         For Each r In {NewReceipt("T"), NewReceipt("U")}
             look.ParentForm.Activate() ' the user is back on the dashboard
             look.txtWRID.Text = r.EntryID
             AppSession.CallPrivate(look, "txtWRID_KeyDown", look.txtWRID, New KeyEventArgs(Keys.Enter))
-            AppSession.Pump(Function() False, 1)
-            Assert.AreEqual(r.EntryID, Application.OpenForms.OfType(Of WM_frmReceipt).Single.txtEntryID.Text)
+            Dim wr = Application.OpenForms.OfType(Of WM_frmReceipt).Single
+            AppSession.Pump(Function() wr.txtEntryID.Text = r.EntryID, 5)
+            Assert.AreEqual(r.EntryID, wr.txtEntryID.Text)
         Next
     End Sub
 
@@ -387,13 +388,6 @@ Public Class WarrantyTests
 
     Private Shared Function Serial(tag As String) As String
         Return "WMT" & tag & Stamp
-    End Function
-
-    ''' <summary>The dashboard's look-up panel after a fresh sign-in.</summary>
-    Private Shared Function Dashboard() As AD_ucDB22
-        Dim main = AppSession.OpenMain()
-        AppSession.Pump(Function() main.MdiChildren.OfType(Of AD_frmDashboard).Any, 10)
-        Return main.MdiChildren.OfType(Of AD_frmDashboard).Single.AD_ucDB1.ucDB22
     End Function
 
     Private Shared Function Open(Of T As Form)(menu As String, Optional dialogs As Func(Of Form, Boolean) = Nothing) As T
