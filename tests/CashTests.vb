@@ -74,11 +74,16 @@ Public Class CashTests
         Assert.AreEqual(1, f.iStatus)
         Assert.AreNotEqual(first, f.txtEntryID.Text)
         Assert.AreEqual("CDTTHU1", Detail(f).Rows(0)("PRID"), "a reason code of 7 characters is saved whole")
-        Dim slip = PageText(Preview(main, Sub() f.JS_ActionBar1.btnPrint.PerformClick()))
+        Dim pv = Preview(main, Sub() f.JS_ActionBar1.btnPrint.PerformClick())
+        Dim slip = PageText(pv)
         StringAssert.Contains("PHIẾU THU", slip)
         StringAssert.Contains("Số: " & f.txtEntryID.Text, slip)
         StringAssert.Contains("120.000", slip)
         StringAssert.Contains("Một trăm hai mươi ngàn đồng", slip, "the amount in words")
+        Dim signed = ReportTests.SignedText(pv).Split(CChar(vbLf))
+        For n = 1 To 5
+            Assert.That(signed, Has.Member("Chức danh " & n).And.Member("Người ký " & n), "signer " & n)
+        Next
         Assert.AreEqual(180000D, CDec(Scalar("SELECT BalAmt FROM (SELECT 1) X JOIN (SELECT * FROM CD_tblDebt) D ON 1=1 JOIN (SELECT WRowID, SUM(Amount) AS BalAmt FROM CD_vwDebtMove GROUP BY WRowID) M ON M.WRowID = D.WRowID WHERE D.WRowID = 'CDTW1'")))
 
         ' Closed, the voucher can't be edited until it is reopened.

@@ -331,7 +331,7 @@ Public Class InventoryTests
     End Sub
 
     ' Prints: the receipt's own template shows its lines and total; the stock trial and the serial history print the
-    ' figures of their grids.
+    ' figures of their grids, the trial its creator or the signers saved for it.
     <Test> Public Sub VoucherAndReportsPrintTheirFigures()
         Dim main = AppSession.OpenMain()
         Dim ii = Receive(main, "IMS1", 3)
@@ -339,7 +339,10 @@ Public Class InventoryTests
         Assert.That(slip.Split(CChar(vbLf)), Has.Member("PHIẾU NHẬP KHO").And.Member("Số: " & ii.txtEntryID.Text).And.Member("IMUB-1").And.Member("Tổng cộng").And.Member("4"))
 
         Dim trial = Report(Of IM_rptStoreTrial)(main, "IM11")
-        Assert.That(Printed(main, trial), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMS1 - Kho IM 1").And.Member("IMUB-1").And.Member("Cộng nhóm"))
+        Dim sheet = ReportTests.Preview(main, Sub() CallPrivate(trial, "Print", CByte(1)))
+        Assert.That(ReportTests.PageText(sheet).Split(CChar(vbLf)), Has.Member("CÂN ĐỐI TỒN KHO").And.Member("Kho IMS1 - Kho IM 1").And.Member("IMUB-1").And.Member("Cộng nhóm").And.Member(Scalar("SELECT UserName FROM AD_tblUserList WHERE UserID = 'ADMIN'")))
+        ' A signer row: its name 1 stands under its title 1, where the creator's name was.
+        Assert.That(ReportTests.SignedText(sheet).Split(CChar(vbLf)), Has.Member("Chức danh 1").And.Member("Người ký 1"))
         JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "IM19"})
         Dim seri = main.MdiChildren.OfType(Of IM_rptSeriInfo).Single
         seri.txtSeriScan.Text = "IMUB-1"

@@ -40,6 +40,26 @@ Public Class ReportTests
         Return main.MdiChildren.OfType(Of FR_frmPreview).First(Function(f) Not before.Contains(f))
     End Function
 
+    ''' <summary>Types titles "Chức danh n" and names "Người ký n" (n = 1 to 5) into the preview's signer list, saves them,
+    ''' and gives the text of the re-print; the signer row is deleted after.</summary>
+    Friend Shared Function SignedText(pv As FR_frmPreview) As String
+        AppSession.Answer(Function(f)
+                              Dim sign = TryCast(f, FR_frmReportSign)
+                              If sign Is Nothing OrElse Not sign.Visible Then Return False
+                              sign.JS_ActionBar1.btnEdit.PerformClick()
+                              For n = 1 To 5
+                                  sign.Controls.Find("txtTitle" & n, True)(0).Text = "Chức danh " & n
+                                  sign.Controls.Find("txtSigner" & n, True)(0).Text = "Người ký " & n
+                              Next
+                              sign.JS_ActionBar1.btnSave.PerformClick()
+                              Return True
+                          End Function)
+        pv.prcFastReport.ToolBar.Items.Single(Function(i) i.Text = "Danh sách người ký báo cáo.").RaiseClick()
+        Dim text = PageText(pv)
+        Exec("DELETE FROM FR_tblFastReportSign WHERE MRowID = @M", "@M", CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListPosition()("MRowID"))
+        Return text
+    End Function
+
     ''' <summary>A plain template: a heading and one line per row of DT1 with its UserID and UserName.</summary>
     Private Shared Function TemplateFile(name As String, title As String) As String
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), name)

@@ -198,6 +198,27 @@ Public Class WarrantyTests
         Assert.AreEqual("0900000001", f.txtMobile.Text)
     End Sub
 
+    <Test> Public Sub DashboardLookUpOpensTheClosedReceiptScreenOnAnOlderReceipt()
+        Dim r = NewReceipt("V")
+        AppSession.Exec("UPDATE WM_tblReceipt SET EntryDate = @D WHERE MRowID = @M", "@D", Date.Today.AddDays(-5), "@M", r.MRowID)
+        ' The program's culture (Sub Main): in it the receipt screen's own find keeps its default "received today".
+        Dim before = Threading.Thread.CurrentThread.CurrentCulture
+        Dim culture As New Globalization.CultureInfo("en-US")
+        culture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
+        Threading.Thread.CurrentThread.CurrentCulture = culture
+        Try
+            Dim look = AppSession.OpenDashboard().ucDB22
+            look.txtWRID.Text = r.EntryID
+            AppSession.CallPrivate(look, "txtWRID_KeyDown", look.txtWRID, New KeyEventArgs(Keys.Enter))
+            Dim wr = Application.OpenForms.OfType(Of WM_frmReceipt).Single
+            AppSession.Pump(Function() wr.txtEntryID.Text = r.EntryID, 5)
+            Assert.AreEqual(1, wr.dgvList.RowCount)
+            Assert.AreEqual(r.EntryID, wr.txtEntryID.Text)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = before
+        End Try
+    End Sub
+
     <Test> Public Sub DashboardLookUpIntoTheOpenReceiptScreenShowsTheAskedReceipt()
         Dim look = AppSession.OpenDashboard().ucDB22
         For Each r In {NewReceipt("T"), NewReceipt("U")}
@@ -266,14 +287,20 @@ Public Class WarrantyTests
         Assert.AreEqual("00", CStr(Sql("SELECT WStatus FROM WM_tblWarranty WHERE WRowID=@W", "@W", r.Tickets(0)).Rows(0)(0)))
     End Sub
 
-    <Test> Public Sub MovePrintShowsBothSignerTitles()
+    <Test> Public Sub MovePrintShowsItsSignersTitlesAndNames()
         Dim r = NewReceipt("Q")
         Move(r, "WMT4TN", "WMT5SC")
         Dim f = Open(Of WM_frmMove)("WM")
         AppSession.CallPrivate(f, "DataFind", " WHERE (G.TransID='WM' AND G.MRowID IN (SELECT MRowID FROM IM_tblItemDetail WHERE WRowID='" & r.Tickets(0) & "'))")
-        Dim text = ReportTests.PageText(ReportTests.Preview(CType(f.MdiParent, AD_frmMain), Sub() f.JS_ActionBar1.btnPrint.PerformClick()))
+        Dim pv = ReportTests.Preview(CType(f.MdiParent, AD_frmMain), Sub() f.JS_ActionBar1.btnPrint.PerformClick())
+        Dim text = ReportTests.PageText(pv)
         StringAssert.Contains("Người giao", text)
         StringAssert.Contains("Người nhận", text)
+        StringAssert.Contains(" - " & Date.Today.ToString("dd/MM/yyyy") & vbLf, text, "the voucher's date")
+        StringAssert.Contains("Số dòng: 1 SL: 1" & vbLf, text)
+        ' A signer row: both titles, each with its name under it.
+        Dim lines = ReportTests.SignedText(pv).Split(CChar(vbLf))
+        Assert.That(lines, Has.Member("Chức danh 1").And.Member("Người ký 1").And.Member("Chức danh 2").And.Member("Người ký 2"))
     End Sub
 
     <Test> Public Sub DebtTrialCountsAUnitPutIntoStockAsNoLongerHeld()

@@ -446,6 +446,21 @@ Namespace DevExpress.XtraEditors
             ' Mono sizes a form without control box as if it had no caption, then draws one: give back the client size.
             If Not ControlBox AndAlso Not IsMdiChild AndAlso Not fClientSize.IsEmpty AndAlso ClientSize <> fClientSize Then Size = fClientSize + (Size - ClientSize)
             MyBase.OnLoad(e)
+            fLoaded = True
+            If fActivatedEarly Then
+                fActivatedEarly = False
+                MyBase.OnActivated(EventArgs.Empty)
+            End If
+        End Sub
+        Private fLoaded, fActivatedEarly As Boolean
+        ''' <summary>Mono raises Activated for a new MDI child while it makes its handle, before Load: it is held back
+        ''' and raised after Load, as on .NET, so a screen's Activated finds it loaded.</summary>
+        Protected Overrides Sub OnActivated(e As EventArgs)
+            If IsMdiChild AndAlso Not fLoaded Then
+                fActivatedEarly = True
+                Return
+            End If
+            MyBase.OnActivated(e)
         End Sub
         Private fClientSize As Size
         Protected Overrides Sub SetClientSizeCore(x As Integer, y As Integer)
