@@ -10,4 +10,4 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot)
 VALUES ('WMR000000000001', 'DT1', 'SELECT * FROM [z@OutputName_WM_prtReceipt] ORDER BY iRow, WRowID', 0);
 INSERT INTO FR_tblFastReportSign (MRowID, ReportTitle, Title1, Title2, Title3, Title4, Title5, Signer1, Signer2, Signer3,
   Signer4, Signer5, CreatorID, CreatedDate)
-VALUES ('WMR000000000001', '', 'Khách hàng', 'Người nhận hàng', 'NONE', 'NONE', 'NONE', '[BranchCreator]', '', '', '', '', 'ADMIN', NOW(3));
+VALUES ('WMR000000000001', '', 'Khách hàng', 'Người nhận hàng', 'NONE', 'NONE', 'NONE', '', '', '', '', '', 'ADMIN', NOW(3));
