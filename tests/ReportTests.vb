@@ -43,8 +43,8 @@ Public Class ReportTests
     ''' <summary>Types titles "Chức danh n" and names "Người ký n" (n = 1 to 5) into the preview's signer list, saves them,
     ''' and gives the text of the re-print; the template's signer row is put back after.</summary>
     Friend Shared Function SignedText(pv As FR_frmPreview) As String
-        Dim mrow = CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListPosition()("MRowID")
-        Dim saved = Sql("SELECT * FROM FR_tblFastReportSign WHERE MRowID = @M", "@M", mrow)
+        Dim saved As New FR_clsFastReportSign With {.MRowID = CType(Prop(Prop(pv, "PrintFR"), "InfoFR"), FR_spReportList).ListPosition()("MRowID")}
+        saved.DataGet()
         AppSession.Answer(Function(f)
                               Dim sign = TryCast(f, FR_frmReportSign)
                               If sign Is Nothing OrElse Not sign.Visible Then Return False
@@ -58,12 +58,7 @@ Public Class ReportTests
                           End Function)
         pv.prcFastReport.ToolBar.Items.Single(Function(i) i.Text = "Danh sách người ký báo cáo.").RaiseClick()
         Dim text = PageText(pv)
-        Exec("DELETE FROM FR_tblFastReportSign WHERE MRowID = @M", "@M", mrow)
-        For Each row As DataRow In saved.Rows
-            Dim cols = saved.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToList
-            Exec("INSERT INTO FR_tblFastReportSign (" & String.Join(", ", cols) & ") VALUES (@" & String.Join(", @", cols) & ")",
-                 cols.SelectMany(Function(c) {"@" & c, row(c)}).ToArray)
-        Next
+        Assert.IsTrue(If(saved.IsCustom, saved.DataSave(), saved.DataDel()))
         Return text
     End Function
 
