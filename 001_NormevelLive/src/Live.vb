@@ -55,12 +55,13 @@ Public Class Live
             ezip.StartInfo.FileName = String.Format("{0}\UnRar.Bat", Application.StartupPath)
         Else
             Application.Exit()
+            Return
         End If
         Try
             ezip.Start()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         Application.Exit()
     End Sub
@@ -136,6 +137,7 @@ Public Class Live
             ServicePointManager.ServerCertificateValidationCallback = New Net.Security.RemoteCertificateValidationCallback(Function(sender, certificate, chain, sslPolicyErrors) sslPolicyErrors = Net.Security.SslPolicyErrors.None)
             Webc.DownloadFileAsync(New Uri(LinkFrom), FileName)
         Catch ex As Exception
+            MsgBox(ex.Message)
             Application.Exit()
         End Try
     End Sub
@@ -146,6 +148,11 @@ Public Class Live
 
     Private Sub OnDownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
         ' Complete
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message)
+            Application.Exit()
+            Return
+        End If
         ExtractRar()
     End Sub
 #End Region
@@ -171,6 +178,7 @@ Public Class Live
             ServicePointManager.ServerCertificateValidationCallback = New Net.Security.RemoteCertificateValidationCallback(Function(sender, certificate, chain, sslPolicyErrors) sslPolicyErrors = Net.Security.SslPolicyErrors.None)
             Acc.Start()
         Catch ex As Exception
+            MsgBox(ex.Message)
             Application.Exit()
 
         End Try
@@ -206,7 +214,7 @@ Public Class Live
                     If Data.Item("LivePath").Contains("http") Then
                         txtPath1.Text = Data.Item("LivePath")
                         DefaultLink1 = Data.Item("LivePath")
-                        WebLink = txtPath1.Text.Substring(0, txtPath1.Text.IndexOf("=") + 1)
+                        If txtPath1.Text.Contains("=") Then WebLink = txtPath1.Text.Substring(0, txtPath1.Text.IndexOf("=") + 1)
                     ElseIf Not Data.Item("LivePath").Contains("http") Then
                         txtPath1.Text = String.Format("{0}{1}", WebLink, Data.Item("LivePath"))
                     End If
@@ -236,14 +244,26 @@ Public Class Live
 
     Private Sub btnLink1_Click(sender As Object, e As EventArgs) Handles btnLink1.Click
         KillDevErp()
-        AltoDownload(txtPath1.Text)
+        Try
+            AltoDownload(txtPath1.Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return
+        End Try
+        btnUpdate.Enabled = False
         btnLink1.Enabled = False
         btnLink2.Enabled = False
         btnCancel.Enabled = False
     End Sub
     Private Sub btnLink2_Click(sender As Object, e As EventArgs) Handles btnLink2.Click
         KillDevErp()
-        WebcDownLoad(txtPath2.Text)
+        Try
+            WebcDownLoad(txtPath2.Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return
+        End Try
+        btnUpdate.Enabled = False
         btnLink1.Enabled = False
         btnLink2.Enabled = False
         btnCancel.Enabled = False
@@ -251,7 +271,16 @@ Public Class Live
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         KillDevErp()
         Dim _link As String = String.Format("{0}ln6R84HJQOeLu8JyEwr_9A", WebLink)
-        AltoDownload(_link)
+        Try
+            AltoDownload(_link)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return
+        End Try
+        btnUpdate.Enabled = False
+        btnLink1.Enabled = False
+        btnLink2.Enabled = False
+        btnCancel.Enabled = False
 
     End Sub
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
