@@ -38,8 +38,12 @@ Public Class XmlData
         If _Table Is Nothing Then Return _str
         _Table.TableName = _dtName
         If Not _dsName.Equals("") Then
-            Dim _ds As New DataSet(_dsName)
-            _ds.Tables.Add(_Table)
+            If _Table.DataSet Is Nothing Then
+                Dim _ds As New DataSet(_dsName)
+                _ds.Tables.Add(_Table)
+            Else
+                _Table.DataSet.DataSetName = _dsName
+            End If
         End If
         Dim writer As New StringWriter() ' writer will contain the xml
         ' True also writes child tables.
