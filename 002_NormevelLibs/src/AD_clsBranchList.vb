@@ -143,7 +143,7 @@ Public Class AD_clsBranchList
         ' With no rows this returns a new detached row, so a save, delete or logo update then
         ' sends that row's default BranchID.
         If ListData.Rows.Count > 0 Then
-            Dim nList As DataRow = ListData.Rows(ListBind.Position)
+            Dim nList As DataRow = CType(ListBind.Current, DataRowView).Row
             If nList.RowState = DataRowState.Deleted OrElse nList.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows, but it also commits all other pending
                 ' changes in the table.
