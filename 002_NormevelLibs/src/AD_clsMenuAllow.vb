@@ -66,11 +66,13 @@ Public Class AD_clsMenuAllow
         End If
         Dim ret As DataRow = ListData.Rows(ListBind.Position)
         With ret
-            ' AcceptChanges removes deleted rows but also marks every pending edit as unchanged,
-            ' so a later ListSave will not send those edits.
+            ' Deleted rows stay in ListData.Rows until saved, so the current row is taken from the
+            ' bound view, which leaves pending edits and deletions for ListSave.
             If .RowState = DataRowState.Deleted OrElse .RowState = DataRowState.Detached Then
-                ListData.AcceptChanges()
-                ret = ListPosition()
+                If ListBind.Current Is Nothing Then
+                    Return ListData.NewRow
+                End If
+                ret = CType(ListBind.Current, DataRowView).Row
             End If
         End With
         Return ret
