@@ -28,12 +28,12 @@ Public Class AD_clsSMTP
         End If
 
         ' A missing recipient address returns False without any message.
-        If Recipient.Address.Equals("") Then
+        If String.IsNullOrEmpty(Recipient.Address) Then
             Return ret
         End If
 
         Try
-            Dim _From As MailMessage = New MailMessage()
+            Using _From As MailMessage = New MailMessage()
             With _From
                 .From = New MailAddress(Sender.Address, Sender.Name)
                 .To.Add(New MailAddress(Recipient.Address, Recipient.Name))
@@ -47,6 +47,7 @@ Public Class AD_clsSMTP
                 End If
             End With
             ret = Send(_From)
+            End Using
         Catch ex As Exception
             JS_LogText(ex.Message)
         End Try
@@ -89,7 +90,7 @@ Public Class AD_clsSMTP
     Private Function Send(_Msg As MailMessage) As Boolean
         Dim ret As Boolean = False
         Try
-            Dim client As SmtpClient = New SmtpClient()
+            Using client As SmtpClient = New SmtpClient()
             With client
                 .Host = Sender.Host
                 .Port = Sender.Port
@@ -103,6 +104,7 @@ Public Class AD_clsSMTP
             client.Send(_Msg)
             ' Reached only when SmtpClient.Send returned without throwing.
             ret = True
+            End Using
         Catch ex As Exception
             JS_LogText(ex.Message)
         End Try
