@@ -38,7 +38,7 @@ Public Class AD_clsSender
             PassText = JS_IsNull(tbl.Rows(0).Item("EmailPass"), "")
             ' A missing host becomes "", which makes AD_clsSMTP refuse to send.
             Host = JS_IsNull(tbl.Rows(0).Item("EmailHost"), "")
-            Port = JS_IsNull(tbl.Rows(0).Item("EmailPort"), 0)
+            Port = JS_IsNull(tbl.Rows(0).Item("EmailPort"), Port)
             IsSSL = tbl.Rows(0).Item("IsSSL")
         Else
             ' The second call takes the built-in branch, so this recursion goes only one level
