@@ -208,7 +208,7 @@ Public Class AD_clsUserList
             JS_Subs.JS_FixNull(_Row)
             Return _Row
         Else
-            _Row = ListData.Rows(Me.ListBind.Position)
+            _Row = CType(Me.ListBind.Current, DataRowView).Row
             ' AcceptChanges removes deleted rows, so the position now points at a different row
             ' and the lookup repeats.
             If _Row.RowState() = DataRowState.Deleted OrElse _Row.RowState() = DataRowState.Detached Then
