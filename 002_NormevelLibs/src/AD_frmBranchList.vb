@@ -131,7 +131,7 @@ Public Class AD_frmBranchList
     End Sub
 
     Private Sub btnUpImage_Click(sender As Object, e As EventArgs) Handles btnUpImage.Click
-        Dim oDialog As New OpenFileDialog
+        Using oDialog As New OpenFileDialog
         With oDialog
             .Title = "Chọn logo"
             .Filter = "Image Files(*.JPG;*.PNG)|*.JPG;*.PNG"
@@ -139,14 +139,17 @@ Public Class AD_frmBranchList
 
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 If .FileName <> "" Then
-                    ' imgLogo is set only when ListPic reports success. ListPic and the picture
-                    ' box each get their own image loaded from the file.
-                    If List.ListPic(System.Drawing.Image.FromFile(.FileName), False) Then
-                        imgLogo.Image = System.Drawing.Image.FromFile(.FileName)
-                    End If
+                    ' imgLogo is set only when ListPic reports success. ListPic gets the image
+                    ' loaded from the file and the picture box gets a copy of it.
+                    Using oImage As System.Drawing.Image = System.Drawing.Image.FromFile(.FileName)
+                        If List.ListPic(oImage, False) Then
+                            imgLogo.Image = New System.Drawing.Bitmap(oImage)
+                        End If
+                    End Using
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub btnDelImage_Click(sender As Object, e As EventArgs) Handles btnDelImage.Click
