@@ -32,9 +32,14 @@ Public Class AD_frmDataMaint
     ''' box is ticked, and all three start ticked.
     ''' </summary>
     Private Sub JS_PrintBar1_ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
-        If chkShrink.Checked Then Shrink()
-        If chkBackup.Checked Then Backup()
-        If chkCalcBal.Checked Then CalcBal()
+        Dim ok As Boolean = True
+        If chkShrink.Checked Then ok = CBool(Shrink())
+        If chkBackup.Checked Then ok = CBool(Backup()) AndAlso ok
+        If chkCalcBal.Checked Then ok = CBool(CalcBal()) AndAlso ok
+        If Not ok Then
+            JS_Funs.JS_SetStatus("Bảo trì Data không thành công.")
+            Exit Sub
+        End If
         JS_Funs.JS_SetStatus("Đã thực hiện bảo trì Data.")
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
