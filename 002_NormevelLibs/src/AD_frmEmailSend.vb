@@ -10,6 +10,7 @@ Public Class AD_frmEmailSend
     Public Property SMTP() As New AD_clsSMTP
     Private Property RecipientList() As New DataTable
     Private Property FileList() As New DataTable
+    Private Property AddedFiles() As New List(Of Net.Mail.Attachment)
 
 #Region " RUN-TIME PROPERTY/EVENT "
 
@@ -94,7 +95,7 @@ Public Class AD_frmEmailSend
     End Function
 
     Private Function BefSend() As Boolean
-        If dgvTo.RowCount <= 0 Then
+        If Email_Get().Count <= 0 Then
             JS_PrintBar1.Msg = "Anh/Chị phải nhập thông tin người nhận."
             XtraTabControl1.SelectedTabPage = XtraTabPage2
             Return False
@@ -156,6 +157,12 @@ Public Class AD_frmEmailSend
         If Not Me.BefSend() Then Exit Sub
         Dim blnCheck As Boolean = True
 
+        For Each oldAttach As Net.Mail.Attachment In AddedFiles
+            SMTP.Recipient.Files.Remove(oldAttach)
+            oldAttach.Dispose()
+        Next
+        AddedFiles.Clear()
+
         If FileList.Rows.Count > 0 Then
             For Each dr As DataRow In FileList.Rows
                 If dr("FilePath").Equals("") Then
@@ -165,6 +172,7 @@ Public Class AD_frmEmailSend
                 ' anything is sent.
                 Dim mailAttach As New Net.Mail.Attachment(CStr(dr("FilePath")))
                 SMTP.Recipient.Files.Add(mailAttach)
+                AddedFiles.Add(mailAttach)
             Next
         End If
 
