@@ -339,8 +339,8 @@ Public Class AD_frmLoginOne
     End Function
 
     ''' <summary>
-    ''' The kill loop sits in Finally, so it runs even when starting Normevel.Live.exe fails and that
-    ''' failure is swallowed. Every process whose name contains "normevel.pro" in any case is killed.
+    ''' The kill loop runs only after Normevel.Live.exe has started. If starting it fails, the error
+    ''' is shown and nothing is killed. Every process whose name contains "normevel.pro" in any case is killed.
     ''' </summary>
     Private Sub CallLive()
         Dim newprocess As New Process()
@@ -348,8 +348,6 @@ Public Class AD_frmLoginOne
         newprocess.StartInfo.FileName = $"{Application.StartupPath}\Normevel.Live.exe"
         Try
             newprocess.Start()
-        Catch
-        Finally
             Try
                 Dim processes() As Process = Process.GetProcesses
                 For Each p As Process In processes
@@ -360,6 +358,8 @@ Public Class AD_frmLoginOne
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -397,7 +397,7 @@ Public Class AD_frmLoginOne
         End If
 
         If tbl("IsLocked") Then         'Bị khóa User
-            Msg = $"Tài khoản {JS_LoginID} đã bị khóa."
+            Msg = $"Tài khoản {Login.UserID} đã bị khóa."
         Else
             ' Any value above 0 means the password is accepted. The value 2 also forces a password
             ' change further down.
