@@ -239,7 +239,8 @@ Public Class AD_frmMain
         ' The session dialog may change the database or branch, so the caption is rebuilt
         ' afterwards.
         fSession.ShowDialog(Me)
-        Me.btnData.Caption = JS_Common.Js_Svr.Svr.DataName & " | " & JS_Common.JS_BranchID
+        fSession.Dispose()
+        Me.btnData.Caption = JS_Common.Js_Svr.Svr.DataName & If(JS_Common.JS_BranchID = "", "", " | " & JS_Common.JS_BranchID)
     End Sub
 
     Private Sub btnSettings_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnSettings.ItemClick
@@ -253,6 +254,7 @@ Public Class AD_frmMain
     Private Sub btnLogin_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnLogin.ItemClick
         Dim buff As New AD_frmUserPass
         buff.ShowDialog(Me)
+        buff.Dispose()
     End Sub
     Private Sub btnMenu1_Click(sender As Object, e As EventArgs) Handles btnMenu1.Click
         If JS_Common.Js_UserRoles < 9 Then
@@ -294,6 +296,7 @@ Public Class AD_frmMain
     Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
         Dim fStart As New AD_frmUserStart
         fStart.ShowDialog()
+        fStart.Dispose()
     End Sub
     Private Sub RunWorkerStart(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgrWorker.DoWork
         Me.CallSkin()
@@ -314,8 +317,11 @@ Public Class AD_frmMain
             Me.Invoke(d, New Object() {})
         Else
             JS_Subs.JS_WaitFormShow()
-            Me.ShowForm()
-            JS_Subs.JS_WaitFormClose()
+            Try
+                Me.ShowForm()
+            Finally
+                JS_Subs.JS_WaitFormClose()
+            End Try
         End If
     End Sub
     Private Sub ShowForm()
@@ -331,7 +337,7 @@ Public Class AD_frmMain
         ShowDashboard()
 
         Me.btnLogin.Caption = JS_Common.JS_LoginName
-        Me.btnData.Caption = JS_Common.Js_Svr.Svr.DataName & " | " & JS_Common.JS_BranchID
+        Me.btnData.Caption = JS_Common.Js_Svr.Svr.DataName & If(JS_Common.JS_BranchID = "", "", " | " & JS_Common.JS_BranchID)
         ' An empty StartID means no menu opens automatically after login.
         If Me.UserRow("StartID").Equals("") Then
             Exit Sub
@@ -363,6 +369,7 @@ Public Class AD_frmMain
     Private Sub btnData_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnData.ItemClick
         Dim fData As New AD_frmDataMaint
         fData.ShowDialog(Me)
+        fData.Dispose()
     End Sub
 
 #End Region
