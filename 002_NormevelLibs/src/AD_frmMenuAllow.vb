@@ -200,10 +200,10 @@ Public Class AD_frmMenuAllow
         With dgvList
             .OptionsBehavior.ReadOnly = IIf(iStatus > 1, False, True)
             .OptionsView.ShowAutoFilterRow = True
-            .OptionsCustomization.AllowSort = False
+            .OptionsCustomization.AllowSort = (iStatus <= 1)
             ' In edit mode the filter is switched off, and sorting is cleared and disabled.
             .ActiveFilterEnabled = (iStatus = 1)
-            .ClearSorting()
+            If iStatus > 1 Then .ClearSorting()
         End With
     End Sub
 
