@@ -155,9 +155,8 @@ Public Class AD_frmMenuEditor
     Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As Object, _
                                      ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickAdd
         iStatus = (2)
-        ' Only a row after the first is copied; at position 0 or on an empty list a blank row is
-        ' added.
-        If MenuList.MenuBind.Position > 0 Then
+        ' The selected row is copied; on an empty list a blank row is added.
+        If MenuList.MenuData.Rows.Count > 0 AndAlso MenuList.MenuBind.Position >= 0 Then
             Call JS_CopyRow(MenuList.MenuData, MenuList.MenuBind.Position)
         Else
             Call MenuList.MenuAdd()
