@@ -73,6 +73,8 @@ Public Class AD_frmSession
             JS_Common.JS_ErrorPro.SetError(cldCurrentDate, "Ngày làm việc phải thuộc Kỳ làm việc.")
         Else
             JS_Common.JS_BranchID = cmbBranchID.EditValue
+            JS_Common.JS_CurrentDate = cldCurrentDate.DateTime
+            JS_Common.JS_PeriodID = cmbPeriodID.EditValue
 
             With Config
                 .CustomerID = JS_Common.Js_Svr.CustomerID
