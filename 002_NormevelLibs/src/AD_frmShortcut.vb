@@ -11,8 +11,11 @@ Public Class AD_frmShortcut
             ' Set before the lookup, so OK is returned even when nothing opens.
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             JS_Subs.JS_WaitFormShow()
-            Call Shortcut()
-            JS_Subs.JS_WaitFormClose()
+            Try
+                Call Shortcut()
+            Finally
+                JS_Subs.JS_WaitFormClose()
+            End Try
         End If
     End Sub
 
