@@ -118,10 +118,12 @@ Public Class AD_rptAuditLogs
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 PrintData = .ReturnDataTable
             End With
-            ' Returns True only when a table came back. Any exception is swallowed and gives
-            ' False, so Print stops without showing anything.
+            ' Returns True only when a table came back. Any exception is reported and gives
+            ' False, so Print stops without showing a result.
             If PrintData IsNot Nothing Then blnReturn = True
         Catch ex As Exception
+            If ParaFR.iReturn = 2 Then dgcList.DataSource = Nothing
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return blnReturn
     End Function
