@@ -44,6 +44,7 @@ Partial Public Class AD_rptTemplate
             .CanPrt = MenuAllow.IsPrt
             .iFilter = 0
             .iReport = 0
+            .iReturn = _iReturn
             .OptionText = Me.JS_PrintListed1.TextSelected
         End With
 
