@@ -72,7 +72,7 @@ Public Class AD_ucMenu
             .Height = 300
 
             .BackColor = JS_Common.JS_BackColor
-            .ForeColor = Me.ForeColor
+            .ForeColor = JS_Common.JS_ForeColor
 
             .ImageList = imlMenu
             .ImageIndex = 0
@@ -159,15 +159,20 @@ Public Class AD_ucMenu
             Dim act As New CallBack(Sub() Me.CallForm(_Node))
             Invoke(act)
         Else
-            JS_Subs.JS_WaitFormShow()
-            Dim MenuAllow As New JS_MenuAllow
-            With MenuAllow
-                .MenuID = _Node.Name
-                .MenuName = _Node.Text
-            End With
-            JS_Menu.JS_MenuMdi(MenuAllow)
-            IsProcessing = False
-            JS_Subs.JS_WaitFormClose()
+            Try
+                JS_Subs.JS_WaitFormShow()
+                Dim MenuAllow As New JS_MenuAllow
+                With MenuAllow
+                    .MenuID = _Node.Name
+                    .MenuName = _Node.Text
+                End With
+                JS_Menu.JS_MenuMdi(MenuAllow)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            Finally
+                IsProcessing = False
+                JS_Subs.JS_WaitFormClose()
+            End Try
         End If
 
     End Sub
@@ -184,6 +189,7 @@ Public Class AD_ucMenu
 
         ' Opening a screen runs on a worker thread, and CallForm marshals the work back to the UI
         ' thread. A double-click while a screen is still opening is ignored through IsProcessing.
+        IsProcessing = True
         Dim th As New Thread(Sub() Me.CallForm(e.Node))
         th.Start()
     End Sub
