@@ -223,7 +223,7 @@ Public Class CD_clsCash
 
         If ListBind.Count <= 0 Then Return ListData.NewRow
 
-        Dim eRow = ListData.Rows(ListBind.Position)
+        Dim eRow = CType(ListBind.Current, DataRowView).Row
         If eRow.RowState = DataRowState.Deleted Or eRow.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             eRow = ListPosition()
