@@ -209,7 +209,7 @@ Public Class CD_frmCash
             tabControl2.SelectedTabPageIndex = i
         Next i
         For i As Integer = tabControl3.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabControl3.SelectedTabPageIndex = i
         Next i
     End Sub
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -259,7 +259,9 @@ Public Class CD_frmCash
     Private Sub txtMRowID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Exit Sub
         If tabControl1.SelectedTabPage IsNot pageEntry Then Exit Sub
-        btnAutoID.Enabled = iStatus = 1
+        ' MRowID is bound before BranchID, so the branch is read from the row first.
+        If iStatus = 1 Then cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         DetailLoad()
     End Sub
     Private Sub tabControl1_SelectedPageChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabControl1.SelectedPageChanged
