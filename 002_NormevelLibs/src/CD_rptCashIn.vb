@@ -146,6 +146,7 @@ Public Class CD_rptCashIn
                 _Result = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Result
     End Function
