@@ -112,10 +112,11 @@ Public Class CD_rptCashLedger
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 PrintData = .ReturnDataTable
             End With
-            ' A Nothing result and any exception both give False, and Print then stops without a
-            ' message.
+            ' A Nothing result and any exception both give False, and Print then stops; only an
+            ' exception shows a message.
             If Not PrintData Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #Region "Form"
