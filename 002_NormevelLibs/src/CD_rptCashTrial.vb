@@ -106,10 +106,10 @@ Public Class CD_rptCashTrial
                 .SqlParaAdd("@IsReturn", ParaFR.iReturn = 2) : .SqlParaAdd("@OutputName", JS_OutputName)
                 PrintData = .ReturnDataTable()
             End With
-            ' Any exception leaves the result False, so Print stops without showing anything.
+            ' Any exception leaves the result False, so Print stops without showing the report.
             If PrintData IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
