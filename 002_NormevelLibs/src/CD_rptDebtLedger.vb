@@ -83,8 +83,7 @@ Public Class CD_rptDebtLedger
 
         '@2> Get Source
         PrintData = New DataTable
-        ' PrintData was reset first, so a failed call leaves no stale rows; Print then exits
-        ' without a message.
+        ' PrintData was reset first, so a failed call leaves no stale rows; Print then exits.
         If Not RunSP() Then Exit Sub
 
         '@3> Show Report
@@ -123,7 +122,7 @@ Public Class CD_rptDebtLedger
     End Sub
 
     Public Function RunSP() As Boolean
-        ' Stays False when the call throws, since the exception is swallowed, or when no table is
+        ' Stays False when the call throws, after the error is shown, or when no table is
         ' returned.
         RunSP = False
 
@@ -144,6 +143,7 @@ Public Class CD_rptDebtLedger
 
             If PrintData IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
