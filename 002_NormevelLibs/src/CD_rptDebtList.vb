@@ -95,7 +95,7 @@ Public Class CD_rptDebtList
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed, so a failed call shows nothing and only returns False.
+    ''' Any exception is shown to the user, and the call returns False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _RunSP As Boolean = False
@@ -119,7 +119,7 @@ Public Class CD_rptDebtList
             ' A returned table counts as success even when it has no rows.
             If Not PrintData Is Nothing Then _RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _RunSP
     End Function
