@@ -102,7 +102,7 @@ Public Class CD_rptDebtTrial
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and returns False, so Print just stops with no message.
+    ''' Any exception is shown to the user and returns False, so Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -123,6 +123,7 @@ Public Class CD_rptDebtTrial
             End With
             If PrintData Is Nothing = False Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
