@@ -83,7 +83,7 @@ Public Class CL_cmbObjectList
             ' When the user lacks the right for this menu, no dialog opens and the selection is
             ' left as it was.
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmObjectList
+            Using frm As New CL_frmObjectList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -98,13 +98,14 @@ Public Class CL_cmbObjectList
                     End If
                 End If
             End With
+            End Using
 
 
         End With
     End Sub
 
     Private Sub ShowFind()
-        Dim vFrm As New AD_frmPrintListed
+        Using vFrm As New AD_frmPrintListed
         With vFrm
             ' Only one entry can be picked, since a single ID is written back.
             .IsMultiSelect = False
@@ -122,6 +123,7 @@ Public Class CL_cmbObjectList
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
@@ -203,7 +205,7 @@ Public Class CL_cmbObjectCate
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmObjectCate
+            Using frm As New CL_frmObjectCate
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -216,13 +218,14 @@ Public Class CL_cmbObjectCate
                     End If
                 End If
             End With
+            End Using
 
 
         End With
     End Sub
 
     Private Sub ShowFind()
-        Dim vFrm As New AD_frmPrintListed
+        Using vFrm As New AD_frmPrintListed
         With vFrm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -238,6 +241,7 @@ Public Class CL_cmbObjectCate
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
@@ -318,7 +322,7 @@ Public Class CL_cmbProvinceList
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmProvinceList
+            Using frm As New CL_frmProvinceList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -331,13 +335,14 @@ Public Class CL_cmbProvinceList
                     End If
                 End If
             End With
+            End Using
 
 
         End With
     End Sub
 
     Private Sub ShowFind()
-        Dim vFrm As New AD_frmPrintListed
+        Using vFrm As New AD_frmPrintListed
         With vFrm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -353,6 +358,7 @@ Public Class CL_cmbProvinceList
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
@@ -432,7 +438,7 @@ Public Class CL_cmbErrorList
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmErrorList
+            Using frm As New CL_frmErrorList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -445,13 +451,14 @@ Public Class CL_cmbErrorList
                     End If
                 End If
             End With
+            End Using
 
 
         End With
     End Sub
 
     Private Sub ShowFind()
-        Dim vFrm As New AD_frmPrintListed
+        Using vFrm As New AD_frmPrintListed
         With vFrm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -467,6 +474,7 @@ Public Class CL_cmbErrorList
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
@@ -546,7 +554,7 @@ Public Class CL_cmbReasonList
             .AllowLoad()
 
             If Not .IsRun Then Exit Sub
-            Dim frm As New CL_frmReasonList
+            Using frm As New CL_frmReasonList
             With frm
                 .MenuAllow = vMenu2
                 If .ShowDialog() = DialogResult.OK Then
@@ -559,13 +567,14 @@ Public Class CL_cmbReasonList
                     End If
                 End If
             End With
+            End Using
 
 
         End With
     End Sub
 
     Private Sub ShowFind()
-        Dim vFrm As New AD_frmPrintListed
+        Using vFrm As New AD_frmPrintListed
         With vFrm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -581,6 +590,7 @@ Public Class CL_cmbReasonList
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
