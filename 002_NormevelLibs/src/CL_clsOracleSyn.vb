@@ -201,11 +201,13 @@ Public Class CL_clsOracleSyn
             ' the check above.
             SynSave()
             ' Each fetch refills ListData, so every OracleGet must stay directly before its own
-            ' save. A False result from a save does not undo the stored date.
-            OracleGet(1) : CateSave()
-            OracleGet(2) : ItemSave()
-            OracleGet(3) : CustSave()
-            OracleGet(4) : SeriSave()
+            ' save. A False result from any save stores the previous date again.
+            Dim Saved As Boolean = True
+            OracleGet(1) : Saved = CateSave() And Saved
+            OracleGet(2) : Saved = ItemSave() And Saved
+            OracleGet(3) : Saved = CustSave() And Saved
+            OracleGet(4) : Saved = SeriSave() And Saved
+            If Not Saved Then Date2 = Date1 : SynSave()
         Catch ex As Exception
             ' On an exception the previous date is stored again, so the next run retries the same
             ' window.
