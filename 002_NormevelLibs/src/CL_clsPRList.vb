@@ -126,7 +126,7 @@ Public Class CL_clsPRList
         ' An empty list yields a detached blank row, so Save or Delete then sends that row's
         ' column defaults.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim rowCur As DataRow = ListData.Rows(ListBind.Position)
+        Dim rowCur As DataRow = CType(ListBind.Current, DataRowView).Row
         If rowCur.RowState = DataRowState.Deleted OrElse rowCur.RowState = DataRowState.Detached Then
             ' AcceptChanges removes deleted rows and commits all other pending changes; the
             ' current row is then looked up again.
