@@ -34,6 +34,8 @@ Public Class CL_frmOracleSyn
         ' The dates on screen are copied into Oracle before the background run starts.
         Oracle.Date1 = cldDate1.DateTime
         Oracle.Date2 = cldDate2.DateTime
+        Call Locked(True)
+        JS_Subs.JS_WaitFormShow()
         bgrWorker.RunWorkerAsync()
     End Sub
     Private Sub Locked(IsLocked As Boolean)
@@ -47,6 +49,7 @@ Public Class CL_frmOracleSyn
     ''' whatever the outcome.
     ''' </summary>
     Private Sub SynRun()
+        Try
         If chkCate.Checked Then
             lbl1.Text = Oracle.OracleGet(1)
             ' Because the pull runs on the UI thread, pumping messages here lets the label text
@@ -81,18 +84,22 @@ Public Class CL_frmOracleSyn
                 JS_Funs.JS_SetStatus("Đã tải danh mục Serial.")
             End If
         End If
-        Oracle.SynSave()
+        Finally
+            Oracle.SynSave()
+        End Try
     End Sub
     Private WithEvents bgrWorker As BackgroundWorker
     Private Sub RunWorkerStart(sender As Object, e As DoWorkEventArgs)
-        Call Locked(True)
-        JS_Subs.JS_WaitFormShow()
         Call CallRun()
     End Sub
     Private Sub RunWorkerEnd(sender As Object, e As RunWorkerCompletedEventArgs)
         Call Locked(False)
         JS_Subs.JS_WaitFormClose()
-        JS_PrintBar1.Msg = "Đã lấy dữ liệu xong."
+        If e.Error IsNot Nothing Then
+            JS_PrintBar1.Msg = "Lỗi khi lấy dữ liệu: " & e.Error.Message
+        Else
+            JS_PrintBar1.Msg = "Đã lấy dữ liệu xong."
+        End If
     End Sub
     ''' <summary>
     ''' DoWork runs on a worker thread, so this hands SynRun to the UI thread, and the worker waits
