@@ -108,7 +108,7 @@ Public Class CL_frmUserAllow
 
     Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
 
-        Dim _from = New CL_frmUserCopy
+        Using _from As New CL_frmUserCopy
 
         With _from
             .MenuAllow = MenuAllow.Clone
@@ -120,6 +120,7 @@ Public Class CL_frmUserAllow
             End If
 
         End With
+        End Using
     End Sub
 
     Private Sub dgvList_MouseDown(sender As Object, e As MouseEventArgs)
