@@ -46,6 +46,8 @@ Public Class FR_clsBranchInfo
                 ' for a missing image.
                 If _table.Rows(0).Item("Logo") IsNot DBNull.Value Then
                     LogoStream = JS_Byte2Stream(_table.Rows(0).Item("Logo"))
+                Else
+                    LogoStream = Nothing
                 End If
             End If
         End With
