@@ -10,6 +10,7 @@ Public Class FR_clsReportPrint
     Public Property ParaFR As JS_ParaFR
     Public Property InfoFR As FR_spReportList
     Private Property Sign As FR_clsFastReportSign
+    Private _Prepared As Boolean
     Public Sub New()
         ParaFR = New JS_ParaFR()
         InfoFR = New FR_spReportList()
@@ -23,14 +24,18 @@ Public Class FR_clsReportPrint
     Public Function Print() As Boolean
         Dim _Flag As Boolean = InfoFR.ListFile()
         If _Flag = False Then Return _Flag
+        Dim _Prev As Report = ReportFR
         ReportFR = New Report
         ReportFR.Preview = Preview
         PrepareFR()
+        If Not _Prepared Then ReportFR.Dispose() : ReportFR = _Prev : Return False
         ReportFR.ShowPrepared()
+        If _Prev IsNot Nothing Then _Prev.Dispose()
         Preview.OutlineVisible = False
         Return _Flag
     End Function
     Public Function ExpPdf(Optional ByVal _FileName As String = "") As String
+        Dim _Prev As Report = ReportFR
         ReportFR = New Report
         PrepareFR()
 
@@ -45,13 +50,18 @@ Public Class FR_clsReportPrint
 
         Dim out As New FastReport.Export.Pdf.PDFExport
         Try
+            If Not _Prepared Then Return ""
             ReportFR.Export(out, _FileName)
         Catch ex As Exception
             _FileName = ""
+        Finally
+            ReportFR.Dispose()
+            ReportFR = _Prev
         End Try
         Return _FileName
     End Function
     Private Sub PrepareFR()
+        _Prepared = False
         If ReportFR.IsRunning = True Then Exit Sub
         Try
             With ReportFR
@@ -65,7 +75,7 @@ Public Class FR_clsReportPrint
             Call SetCompany()
             Call SetPara()
             Call RegisterData()
-            ReportFR.Prepare()
+            _Prepared = ReportFR.Prepare()
 
         Catch ex As Exception
             JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
@@ -205,7 +215,9 @@ Public Class FR_clsReportPrint
             Dim img1 As PictureObject = ReportFR.FindObject("picLogo1")
             Dim img2 As PictureObject = ReportFR.FindObject("picLogo2")
             If .LogoStream IsNot Nothing Then
+                .LogoStream.Position = 0
                 If img1 IsNot Nothing Then img1.Image = Image.FromStream(JS_Common.FR_Info.LogoStream)
+                .LogoStream.Position = 0
                 If img2 IsNot Nothing Then img2.Image = Image.FromStream(JS_Common.FR_Info.LogoStream)
             Else
                 If img1 IsNot Nothing Then img1.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\Logo.png")
