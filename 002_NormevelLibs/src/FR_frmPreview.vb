@@ -228,6 +228,7 @@ Public Class FR_frmPreview
             .MRowID = PrintFR.InfoFR.ListPosition()("MRowID")
             If .ShowDialog = DialogResult.OK Then Print()
         End With
+        frm.Dispose()
     End Sub
 
     Private Sub btnLoad_Click(sender As Object, e As EventArgs) Handles btnLoad.Click
@@ -239,6 +240,7 @@ Public Class FR_frmPreview
             .InfoFR = PrintFR.InfoFR
             .ShowDialog()
         End With
+        frm.Dispose()
     End Sub
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Close()
@@ -259,6 +261,7 @@ Public Class FR_frmPreview
             .SMTP.Recipient.Msg = PrintFR.InfoFR.RptRow("ReportTitle")
             .ShowDialog(Me)
         End With
+        frm.Dispose()
     End Sub
     Private Sub ItemClick(sender As Object, e As EventArgs)
         If lblMRowID.Text.Equals("") Then Return
@@ -274,7 +277,7 @@ Public Class FR_frmPreview
             Case "Excel2007Export" : Exp = "ExlsExported"
             Case "Excel2003Document" : Exp = "XlsExported"
             Case "Word2007Export" : Exp = "DocxExported"
-            Case "PowerPoint2007Export" : Exp = "DocExported"
+            Case "PowerPoint2007Export" : Exp = "PptxExported"
             Case "ODSExport" : Exp = "OdsExported"
             Case "ODTExport" : Exp = "OdtExported"
             Case "XMLExport" : Exp = "XmlExported"
