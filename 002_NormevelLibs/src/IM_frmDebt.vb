@@ -360,7 +360,7 @@ Public Class IM_frmDebt
             .GridLayout()
         End With
         Gd = Nothing
-        With dgvItem
+        With dgvSeri
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
         End With
@@ -476,7 +476,7 @@ Public Class IM_frmDebt
             tabControl2.SelectedTabPageIndex = i
         Next
         For i = tabControl3.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabControl3.SelectedTabPageIndex = i
         Next
     End Sub
 
@@ -523,7 +523,9 @@ Public Class IM_frmDebt
     Private Sub txtMRowID_TextChanged(sender As Object, e As EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Exit Sub
         If tabControl1.SelectedTabPage IsNot pageEntry Then Exit Sub
-        btnAutoID.Enabled = (iStatus = 1)
+        ' MRowID's binding is pushed before the branch's, so the branch combo is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = (iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         Call ItemLoad()
     End Sub
 
