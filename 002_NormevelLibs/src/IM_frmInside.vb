@@ -411,7 +411,7 @@ EndOfSub:
             .GridView = dgvSeri
             .GridLayout()
         End With
-        With dgvItem
+        With dgvSeri
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
         End With
@@ -535,7 +535,7 @@ EndOfSub:
             tabControl2.SelectedTabPageIndex = i
         Next
         For i As Integer = tabControl3.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabControl3.SelectedTabPageIndex = i
         Next
     End Sub
     Private Sub Me_Load(ByVal sender As Object, ByVal e As EventArgs) _
@@ -586,7 +586,9 @@ EndOfSub:
         If iStatus > 1 Then Exit Sub
         If tabControl1.SelectedTabPage IsNot pageEntry Then Exit Sub
 
-        btnAutoID.Enabled = iStatus = 1
+        ' MRowID's binding is pushed before the branch's, so the branch combo is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         ItemLoad()
     End Sub
     Private Sub cmbDebtorID_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cmbDebtorID.KeyDown
