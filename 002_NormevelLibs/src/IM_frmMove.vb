@@ -438,7 +438,7 @@ Public Class IM_frmMove
             .GridView = dgvSeri
             .GridLayout()
         End With
-        With dgvItem
+        With dgvSeri
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
         End With
@@ -564,7 +564,7 @@ Public Class IM_frmMove
             tabControl2.SelectedTabPageIndex = i
         Next
         For i As Integer = tabControl3.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabControl3.SelectedTabPageIndex = i
         Next
     End Sub
     ''' <summary>
@@ -623,7 +623,9 @@ Public Class IM_frmMove
     Private Sub txtMRowID_TextChanged(sender As Object, e As System.EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Return
         If tabControl1.SelectedTabPage IsNot pageEntry Then Return
-        btnAutoID.Enabled = (iStatus = 1)
+        ' MRowID's binding is pushed before the branch's, so the branch combo is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = (iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         ItemLoad()
     End Sub
     Private Sub cmbDebtorID_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles cmbDebtorID.KeyDown
