@@ -37,7 +37,7 @@ Public Class IM_frmViewInst
         With JS_FindBar1
             ' Only an ItemID of three or more characters adds a default prefix filter; for example
             ' "ABC" searches ItemID Like "ABC%".
-            If ItemID.Length >= 3 Then
+            If Len(ItemID) >= 3 Then
                 Dim nFIndEachDefault As New JS_Find
                 With nFIndEachDefault
                     .DataField = "ItemID"
@@ -56,7 +56,7 @@ Public Class IM_frmViewInst
             .FindLoad("IMVB")
             ' The same length rule runs the search right away, so a usable ItemID opens the dialog
             ' already filled.
-            If ItemID.Length >= 3 Then
+            If Len(ItemID) >= 3 Then
                 .Find()
             End If
         End With
@@ -183,6 +183,7 @@ Public Class IM_frmViewInst
         If BefSave() = False Then
             Return
         End If
+        SelectedRows = dgvList.CheckSelection.SelectedRows
         If ItemSaved() = False Then
             Return
         End If
