@@ -28,15 +28,15 @@ Public Class IM_rptDebtCard
         With oHeader
             .Caption = "Số lượng"
             .VisibleIndex = 2
-            .Columns.Add(dgbGrid.Columns("ItemQtyB"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyC"))
+            If dgbGrid.Columns("ItemQtyB") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyB"))
+            If dgbGrid.Columns("ItemQtyC") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyC"))
         End With
 
         Dim oHeader2 As New JS_HeaderBand
         With oHeader2
             .Caption = "Thông tin thêm"
             .VisibleIndex = 3
-            .Columns.Add(dgbGrid.Columns("ItemCateName"))
+            If dgbGrid.Columns("ItemCateName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemCateName"))
         End With
         dgbGrid.BandFixed.Caption = "Người nợ"
         dgbGrid.BandScroll.Caption = "Mặt hàng"
@@ -133,10 +133,10 @@ Public Class IM_rptDebtCard
                 PrintData = .ReturnDataTable
             End With
             ' Returns True only when no exception was thrown and a table came back. Any exception
-            ' gives False with no message, and Print then stops quietly.
+            ' shows its message and gives False, and Print then stops.
             If Not PrintData Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
