@@ -36,17 +36,17 @@ Public Class IM_rptDebtEnd
         With lBand2
             .Caption = "Số lượng"
             .VisibleIndex = 2
-            .Columns.Add(dgbGrid.Columns("ItemQtyA"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyB"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyC"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyD"))
+            If dgbGrid.Columns("ItemQtyA") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyA"))
+            If dgbGrid.Columns("ItemQtyB") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyB"))
+            If dgbGrid.Columns("ItemQtyC") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyC"))
+            If dgbGrid.Columns("ItemQtyD") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyD"))
         End With
         Dim lBand3 As JS_HeaderBand
         lBand3 = New JS_HeaderBand
         With lBand3
             .Caption = "Thông tin thêm"
             .VisibleIndex = 3
-            .Columns.Add(dgbGrid.Columns("ItemCateName"))
+            If dgbGrid.Columns("ItemCateName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemCateName"))
         End With
 
         With dgbGrid
@@ -137,8 +137,8 @@ Public Class IM_rptDebtEnd
 
 #Region " SP  "
     ''' <summary>
-    ''' Returns True only when a table comes back; any exception is swallowed and leaves the result
-    ''' False, so Print stops without a message.
+    ''' Returns True only when a table comes back; any exception is shown to the user and leaves the
+    ''' result False, so Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -163,6 +163,7 @@ Public Class IM_rptDebtEnd
                 RunSP = True
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
