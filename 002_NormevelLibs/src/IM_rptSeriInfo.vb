@@ -114,8 +114,8 @@ Public Class IM_rptSeriInfo
         WarrData = New DataTable
         StoreData = New DataTable
 
-        ' Both queries must succeed. Errors are swallowed in RunSP1/RunSP2, so a failure returns
-        ' silently and the grids keep their previous rows.
+        ' Both queries must succeed. RunSP1/RunSP2 show any error in a message, and a failure
+        ' returns and the grids keep their previous rows.
         If Not RunSP1() Then Return
         If Not RunSP2() Then Return
 
@@ -159,6 +159,7 @@ Public Class IM_rptSeriInfo
             If WarrData IsNot Nothing Then bReturn = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         Return bReturn
@@ -179,6 +180,7 @@ Public Class IM_rptSeriInfo
             If StoreData IsNot Nothing Then bReturn = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         Return bReturn
@@ -199,9 +201,9 @@ Public Class IM_rptSeriInfo
     End Sub
 
     ''' <summary>
-    ''' Returns False when the box is empty or several serials match. With several matches the list
+    ''' Returns False when the box is empty, no serial matches or several match. With several matches the list
     ''' pops up and loading waits for a double-click in dgvSeri. A single match fills the number and
-    ''' ID. No match still returns True, and txtSeriID keeps what it held before.
+    ''' ID. No match clears txtSeriID.
     ''' </summary>
     Private Function BarcodeScan() As Boolean
         If txtSeriScan.Text.Equals("") Then Return False
@@ -222,6 +224,9 @@ Public Class IM_rptSeriInfo
                 dgcSeri.DataSource = tblData
                 dgvSeri.BestFitColumns()
                 flpSeri.ShowPopup()
+                Return False
+            Else
+                txtSeriID.Text = ""
                 Return False
             End If
         End With
