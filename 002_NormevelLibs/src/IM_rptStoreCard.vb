@@ -31,10 +31,10 @@ Public Class IM_rptStoreCard
         With bandQty
             .Caption = "Số lượng"
             .VisibleIndex = 2
-            ' The bands look up columns by these names, so the columns must already exist after
-            ' Layout.
-            .Columns.Add(dgbGrid.Columns("ItemQtyB"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyC"))
+            ' The bands look up columns by these names, so a column missing after Layout is
+            ' skipped.
+            If dgbGrid.Columns("ItemQtyB") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyB"))
+            If dgbGrid.Columns("ItemQtyC") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyC"))
         End With
 
         '-----------------------------------------------------------
@@ -44,10 +44,10 @@ Public Class IM_rptStoreCard
         With bandInfo
             .Caption = "Thông tin thêm"
             .VisibleIndex = 3
-            .Columns.Add(dgbGrid.Columns("SoldEntry"))
-            .Columns.Add(dgbGrid.Columns("SoldDate"))
-            .Columns.Add(dgbGrid.Columns("ExpDate"))
-            .Columns.Add(dgbGrid.Columns("ItemCateName"))
+            If dgbGrid.Columns("SoldEntry") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("SoldEntry"))
+            If dgbGrid.Columns("SoldDate") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("SoldDate"))
+            If dgbGrid.Columns("ExpDate") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ExpDate"))
+            If dgbGrid.Columns("ItemCateName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemCateName"))
         End With
         '-----------------------------------------------------------
         ' Hiển thị caption cho band fixed và band scroll
@@ -178,9 +178,9 @@ Public Class IM_rptStoreCard
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' Any exception is swallowed and leaves False, so Print stops without showing a report,
+        ' Any exception is shown to the user and leaves False, so Print stops without showing a report,
         ' grid or pivot.
         Return bReturn
     End Function
