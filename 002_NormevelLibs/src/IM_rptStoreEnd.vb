@@ -26,19 +26,19 @@ Public Class IM_rptStoreEnd
             .VisibleIndex = 2
             ' Columns are found by field name, so the layout or data must provide each of these
             ' names.
-            .Columns.Add(dgbGrid.Columns("QtyWM"))
-            .Columns.Add(dgbGrid.Columns("QtyIM"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyD"))
+            If dgbGrid.Columns("QtyWM") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("QtyWM"))
+            If dgbGrid.Columns("QtyIM") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("QtyIM"))
+            If dgbGrid.Columns("ItemQtyD") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyD"))
         End With
         Dim bOther As New JS_HeaderBand
         With bOther
             .Caption = "Thông tin thêm"
             .VisibleIndex = 3
-            .Columns.Add(dgbGrid.Columns("SoldDate"))
-            .Columns.Add(dgbGrid.Columns("ExpDate"))
-            .Columns.Add(dgbGrid.Columns("ItemCateName"))
-            .Columns.Add(dgbGrid.Columns("ObjectName"))
-            .Columns.Add(dgbGrid.Columns("ReasonName"))
+            If dgbGrid.Columns("SoldDate") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("SoldDate"))
+            If dgbGrid.Columns("ExpDate") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ExpDate"))
+            If dgbGrid.Columns("ItemCateName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemCateName"))
+            If dgbGrid.Columns("ObjectName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ObjectName"))
+            If dgbGrid.Columns("ReasonName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ReasonName"))
         End With
         dgbGrid.BandFixed.Caption = "Kho - nhóm hàng"
         dgbGrid.BandScroll.Caption = "Mặt hàng"
@@ -79,7 +79,7 @@ Public Class IM_rptStoreEnd
         End With
         PrintData = New DataTable
         ' PrintData is reset first, so a failed call never leaves the previous result bound. On
-        ' failure Print exits without showing anything.
+        ' failure RunSP reports the error and Print exits.
         If RunSP() = False Then Exit Sub
 
         ' 1 means print, 2 grid and 3 pivot. Any other value falls through to the printed report.
@@ -140,7 +140,7 @@ Public Class IM_rptStoreEnd
             ' Any exception, or a Nothing result from ReturnDataTable, makes this return False.
             If PrintData IsNot Nothing Then nResult = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return nResult
     End Function
