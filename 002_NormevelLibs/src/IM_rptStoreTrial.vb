@@ -40,12 +40,12 @@ Public Class IM_rptStoreTrial
         With regbandTon
             .Caption = "Số lượng"
             .VisibleIndex = 2
-            ' Grid runs at load before any data is bound, so these named columns must already
-            ' exist in the layout loaded above.
-            .Columns.Add(dgbGrid.Columns("ItemQtyA"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyB"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyC"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyD"))
+            ' Grid runs at load before any data is bound, so these named columns come from the
+            ' layout loaded above; one missing there is skipped.
+            If dgbGrid.Columns("ItemQtyA") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyA"))
+            If dgbGrid.Columns("ItemQtyB") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyB"))
+            If dgbGrid.Columns("ItemQtyC") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyC"))
+            If dgbGrid.Columns("ItemQtyD") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyD"))
         End With
 
         'Xây dựng band thông tin thêm
@@ -53,11 +53,11 @@ Public Class IM_rptStoreTrial
         With regbandInfo
             .Caption = "Thông tin thêm"
             .VisibleIndex = 3
-            .Columns.Add(dgbGrid.Columns("SoldEntry"))
-            .Columns.Add(dgbGrid.Columns("SoldDate"))
-            .Columns.Add(dgbGrid.Columns("ExpDate"))
-            .Columns.Add(dgbGrid.Columns("ItemCateName"))
-            .Columns.Add(dgbGrid.Columns("UserName"))
+            If dgbGrid.Columns("SoldEntry") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("SoldEntry"))
+            If dgbGrid.Columns("SoldDate") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("SoldDate"))
+            If dgbGrid.Columns("ExpDate") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ExpDate"))
+            If dgbGrid.Columns("ItemCateName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemCateName"))
+            If dgbGrid.Columns("UserName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("UserName"))
         End With
 
         'Nạp band vào lưới
@@ -168,10 +168,11 @@ Public Class IM_rptStoreTrial
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 PrintData = .ReturnDataTable()
                 ' Any returned table, even an empty one, counts as success; an exception is
-                ' swallowed and leaves the result False with no message.
+                ' shown to the user and leaves the result False.
                 If PrintData Is Nothing = False Then RunSP = True
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
