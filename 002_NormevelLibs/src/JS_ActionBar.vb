@@ -618,10 +618,10 @@ Public Class JS_ActionBar
                 Next
             End If
             ' Only a form in status 2 or 3 is moved back. It goes to status 1 when the navigator
-            ' is past position 0, otherwise to status 0.
+            ' is on a record (position 0 or more), otherwise to status 0.
             If PaForm.iStatus > 1 Then
                 Try
-                    If naviData.Position > 0 Then
+                    If naviData.Position >= 0 Then
                         PaForm.iStatus = 1
                     Else
                         PaForm.iStatus = 0
@@ -669,7 +669,7 @@ Public Class JS_ActionBar
                 GoTo Finish
             ElseIf Info.iClosed > 0 Then
                 msg = "Chứng từ này đã Đóng. Anh/Chị không thể Lưu thay đổi được."
-                btnDel.Tag = "Deny"
+                btnSave.Tag = "Deny"
                 GoTo Finish
             End If
         End If
