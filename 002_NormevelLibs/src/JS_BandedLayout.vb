@@ -78,13 +78,13 @@ Public Class JS_BandedLayout
                     ' needs at least one column. Otherwise ColCount must match a column Name.
                     If JS_Funs.JS_IsNull(_Row("ColCount"), "").Equals("") Then
                         .ShowInGroupColumnFooter = Me.BandedGrid.Columns(0)
-                        Me.BandedGrid.Columns(Me.BandedGrid.Columns(0).Name).Summary.Add(DevExpress.Data.SummaryItemType.Count, Me.BandedGrid.Columns(0).FieldName, "Count: {0:N0}")
+                        Me.BandedGrid.Columns(0).Summary.Add(DevExpress.Data.SummaryItemType.Count, Me.BandedGrid.Columns(0).FieldName, "Count: {0:N0}")
 
                     Else
-                        .ShowInGroupColumnFooter = Me.BandedGrid.Columns(_Row("ColCount"))
-                        Me.BandedGrid.Columns(
+                        .ShowInGroupColumnFooter = Me.BandedGrid.Columns.ColumnByName(_Row("ColCount"))
+                        Me.BandedGrid.Columns.ColumnByName(
                            _Row("ColCount")).Summary.Add(DevExpress.Data.SummaryItemType.Count,
-                           Me.BandedGrid.Columns(_Row("ColCount")).FieldName,
+                           Me.BandedGrid.Columns.ColumnByName(_Row("ColCount")).FieldName,
                            "Count: {0:N0}")
                     End If
                 End With
@@ -115,7 +115,7 @@ Public Class JS_BandedLayout
             'Fixed 
             .Fixed = IIf(_Row("IsFixed"), DevExpress.XtraGrid.Columns.FixedStyle.Left, DevExpress.XtraGrid.Columns.FixedStyle.None)
             .OptionsColumn.FixedWidth = _Row("IsFixedWidth")
-            .OptionsColumn.AllowEdit = Not _Row("IsAllowEdit")
+            .OptionsColumn.AllowEdit = _Row("IsAllowEdit")
             .FilterMode = DevExpress.XtraGrid.ColumnFilterMode.Value
 
             ' Only visible columns get a band, and each one widens it. For example, fixed columns
@@ -259,7 +259,7 @@ Public Class JS_BandedLayout
                 .FieldName = _Row("ColField")
                 .SummaryType = DevExpress.Data.SummaryItemType.Sum
                 .DisplayFormat = tmp_Format
-                .ShowInGroupColumnFooter = Me.BandedGrid.Columns(_Row("ColName"))
+                .ShowInGroupColumnFooter = tmp_Col
             End With
             Dim footer As New DevExpress.XtraGrid.GridColumnSummaryItem
             With footer
@@ -268,12 +268,12 @@ Public Class JS_BandedLayout
                 .DisplayFormat = tmp_Format
             End With
             Me.BandedGrid.GroupSummary.Add(SumColumns)
-            Me.BandedGrid.Columns(_Row("ColName")).Summary.Add(footer)
+            tmp_Col.Summary.Add(footer)
         End If
         If _Row("IsGroup") Then
             ' Adds an ascending sort on this column. Columns with IsGroup are added in the order
             ' their rows are read.
-            Me.BandedGrid.SortInfo.AddRange(New DevExpress.XtraGrid.Columns.GridColumnSortInfo() {New DevExpress.XtraGrid.Columns.GridColumnSortInfo(Me.BandedGrid.Columns(_Row("ColName")), DevExpress.Data.ColumnSortOrder.Ascending)}, 10)
+            Me.BandedGrid.SortInfo.AddRange(New DevExpress.XtraGrid.Columns.GridColumnSortInfo() {New DevExpress.XtraGrid.Columns.GridColumnSortInfo(tmp_Col, DevExpress.Data.ColumnSortOrder.Ascending)}, 10)
         End If
 
     End Sub
