@@ -153,8 +153,9 @@ Imports DevExpress.Utils
                 Case Keys.F6
                     ' Only users with role level 9 or higher can open the editor.
                     If JS_Common.Js_UserRoles < 9 Then Exit Sub
-                    Dim _frm As New AD_frmComboEditor With {.ComboID = Me.ComboID}
-                    _frm.ShowDialog()
+                    Using _frm As New AD_frmComboEditor With {.ComboID = Me.ComboID}
+                        _frm.ShowDialog()
+                    End Using
                 Case Keys.F2
                     ' Adding is ignored when no MenuID is set.
                     If MenuID.Equals("") Then Exit Sub
