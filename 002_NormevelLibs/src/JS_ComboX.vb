@@ -156,6 +156,7 @@ Imports DevExpress.XtraEditors.Controls
                 If JS_Common.Js_UserRoles < 9 Then Return
                 Dim frmCbEdit = New AD_frmComboEditor With {.ComboID = Me.ComboID}
                 frmCbEdit.ShowDialog()
+                frmCbEdit.Dispose()
             ElseIf e.KeyCode = Keys.F2 Then
                 ' F2 is ignored without MenuID; F3 and F5 always raise their events.
                 If Me.MenuID.Equals("") Then Return
