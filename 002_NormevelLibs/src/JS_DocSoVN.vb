@@ -31,8 +31,7 @@ Public Class JS_DocSoVN
             IsMinus = True
             Number = -Number
         End If
-        ' For zero neither part is set and both keep their previous values, 0 on a new instance,
-        ' which reads as "Không đồng."
+        ' For zero both parts are cleared to 0, which reads as "Không đồng."
         If Me.Number > 0 Then
             If Me.Number = JS_Funs.JS_Round(Me.Number, 0) Then
                 Me.GroupEven = Me.Number
@@ -41,7 +40,14 @@ Public Class JS_DocSoVN
                 Me.GroupEven = Decimal.Truncate(Me.Number)
                 ' The fraction is kept to two places and read later as a whole number of cents.
                 Me.GroupOdd = JS_Funs.JS_Round(Me.Number - Me.GroupEven, 2)
+                If Me.GroupOdd >= 1 Then
+                    Me.GroupEven = Me.GroupEven + 1
+                    Me.GroupOdd = 0
+                End If
             End If
+        Else
+            Me.GroupEven = 0
+            Me.GroupOdd = 0
         End If
         ' Integer digits are cut into groups of three from the right; up to 21 digits give 1 to 7
         ' groups, more give 0 and no group is read.
@@ -90,7 +96,7 @@ Public Class JS_DocSoVN
                     M = M & ReadChar(CType(Temp.Substring(1, 1), Byte))
                 End If
         End Select
-        If OrglID.Equals("VND") Then
+        If OrglID = "VND" Then
             M = " và " & M & "xu"
         Else
             M = " và " & M & "cent"
