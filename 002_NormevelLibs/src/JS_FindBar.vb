@@ -65,6 +65,10 @@ Public Class JS_FindBar
         btnFind.MenuItemAdd("btnClear", "Xóa tất cả điều kiện tìm", "Clear", My.Resources.ClearFillter)
         btnFind.MenuItemAdd("btnSQL", "Hiển thị điều kiện tìm", "SQL", My.Resources.information)
 
+        If btnTool.MenuStrip IsNot Nothing Then
+            btnTool.MenuStrip.Items.RemoveByKey("btnEdit")
+            btnTool.MenuStrip.Items.RemoveByKey("btnExcel")
+        End If
         btnTool.MenuItemAdd("btnEdit", "Hiệu chỉnh Điều kiện tìm", "Edit", My.Resources.Notes2)
         btnTool.MenuItemAdd("btnExcel", "Nhận dữ liệu từ Excel", "Excel", My.Resources.Excel)
         btnTool.ShowArrowButton = False
@@ -164,7 +168,7 @@ Public Class JS_FindBar
         Dim df = "" 'DataField
         Dim fc = "" 'DataFunc
         Dim dv = "" 'DataValue
-        ' Stays True unless some row has a value other than "" or "*", so a lone "*" still counts
+        ' Stays True unless some accepted row has a value other than "" or "*", so a lone "*" still counts
         ' as no condition for IsLockNoneFind.
         IsNoneFindValue = True
         With dgvList
@@ -173,9 +177,6 @@ Public Class JS_FindBar
                 fc = .GetRowCellDisplayText(i, "DataFunc")
                 dv = .GetRowCellDisplayText(i, "DataValue")
                 If JS_IsNull(dv, "").Equals("") Then Continue For
-                If dv.Length > 0 AndAlso Not dv.Equals("*") Then
-                    IsNoneFindValue = False
-                End If
                 Select Case .GetRowCellValue(i, "DataType")
                     ' Numeric types accept only comparison operators; a non-numeric value or any
                     ' other function drops the row.
@@ -210,10 +211,10 @@ Public Class JS_FindBar
                         ' Only 0/"False" and 1/"True" map to a bit test; anything else drops the
                         ' row.
                         Select Case dv
-                            Case 0, "False"
+                            Case "0", "False"
                                 sb = df
                                 sb += "=0"
-                            Case 1, "True"
+                            Case "1", "True"
                                 sb = df
                                 sb += "=1"
                             Case Else
@@ -227,6 +228,9 @@ Public Class JS_FindBar
                         sb &= " N'" & Replace(dv, "'", "''") & "'"
                 End Select
                 If Not sb.Equals("") Then
+                    If dv.Length > 0 AndAlso Not dv.Equals("*") Then
+                        IsNoneFindValue = False
+                    End If
                     sb = "(" & sb & ")"
                     If ws.Equals("") Then
                         ws = sb
