@@ -121,7 +121,7 @@ Partial Public Class JS_Form
         MyBase.New()
 
         If Not Me.DesignMode Then
-            JS_WaitFormShow()
+            If Not JS_DesignMode Then JS_WaitFormShow()
             CanClose = True
             MenuAllow = New JS_MenuAllow()
             CanClose = True
