@@ -119,7 +119,7 @@ Public Class JS_GridBanded
                         ' Only columns whose UnboundType is Decimal are added up. Other selected
                         ' cells, integer columns included, are ignored.
                         If ItemCell.Column.UnboundType = DevExpress.Data.UnboundColumnType.Decimal Then
-                            _dSum += Me.GetRowCellValue(ItemCell.RowHandle, ItemCell.Column.Name)
+                            _dSum += Me.GetRowCellValue(ItemCell.RowHandle, ItemCell.Column)
                         End If
                     Next
                     CType(mdParent, Object).SetSum = _dSum 'MdiParent 's nay bao phai Public: IP_MDI_FunsSum
@@ -467,7 +467,7 @@ Public Class JS_GridBanded
                     Dim oiLocked As Object = Row("iLocked")
                     ' A row with iLocked of 1 or more is not deleted. The message is shown as the
                     ' row error instead.
-                    If oiLocked >= 1 Then
+                    If Not IsDBNull(oiLocked) AndAlso oiLocked >= 1 Then
                         Row.RowError = "Dòng này bị khóa: Cấm xóa"
                         Exit Sub
                     End If
