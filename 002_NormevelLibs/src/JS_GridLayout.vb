@@ -89,8 +89,13 @@ Public Class JS_GridLayout
 
 
             If Not _Row("IsCount") Then Exit Sub
-            ' The count summary is skipped unless ColCount names a column already built.
-            If (GridView.Columns.ColumnByName(_Row("ColCount"))) Is Nothing Then Exit Sub
+            ' The count summary is skipped when ColCount names no column already built. An empty
+            ' ColCount uses the first column.
+            If JS_IsNull(_Row("ColCount"), "").Equals("") Then
+                If GridView.Columns.Count = 0 Then Exit Sub
+            ElseIf (GridView.Columns.ColumnByName(_Row("ColCount"))) Is Nothing Then
+                Exit Sub
+            End If
 
             ' One count item goes in the group rows and another in the footer of the chosen
             ' column.
@@ -102,11 +107,11 @@ Public Class JS_GridLayout
                 If JS_IsNull(_Row("ColCount"), "").Equals("") Then
                     .ShowInGroupColumnFooter = GridView.Columns(0)
 
-                    GridView.Columns(GridView.Columns(0).Name).Summary.Add(SummaryItemType.Count, GridView.Columns(0).FieldName, "Count: {0:N0}")
+                    GridView.Columns(0).Summary.Add(SummaryItemType.Count, GridView.Columns(0).FieldName, "Count: {0:N0}")
                 Else
-                    .ShowInGroupColumnFooter = GridView.Columns(_Row("ColCount"))
+                    .ShowInGroupColumnFooter = GridView.Columns.ColumnByName(_Row("ColCount"))
 
-                    GridView.Columns(_Row("ColCount")).Summary.Add(SummaryItemType.Count, GridView.Columns(_Row("ColCount")).FieldName, "Count: {0:N0}")
+                    GridView.Columns.ColumnByName(_Row("ColCount")).Summary.Add(SummaryItemType.Count, GridView.Columns.ColumnByName(_Row("ColCount")).FieldName, "Count: {0:N0}")
                 End If
 
             End With
@@ -312,7 +317,7 @@ Public Class JS_GridLayout
                 .DisplayFormat = sDisplayFormat
                 ' The sum is shown under this column in each group footer. The total sum goes to
                 ' the view footer, which appears only when IsShowFooter is set.
-                .ShowInGroupColumnFooter = GridView.Columns(_Row("ColName"))
+                .ShowInGroupColumnFooter = colInfo
             End With
 
             Dim smDie As New GridColumnSummaryItem
@@ -323,13 +328,13 @@ Public Class JS_GridLayout
             End With
 
             GridView.GroupSummary.Add(smGroupDie)
-            GridView.Columns(_Row("ColName")).Summary.Add(smDie)
+            colInfo.Summary.Add(smDie)
         End If
 
         If _Row("IsGroup") Then
             ' IsGroup columns are sorted ascending and grouped, in the order of the column
             ' definition rows.
-            GridView.SortInfo.AddRange(New GridColumnSortInfo() {(New GridColumnSortInfo(GridView.Columns(_Row("ColName")), ColumnSortOrder.Ascending))}, 10)
+            GridView.SortInfo.AddRange(New GridColumnSortInfo() {(New GridColumnSortInfo(colInfo, ColumnSortOrder.Ascending))}, 10)
 
         End If
     End Sub
