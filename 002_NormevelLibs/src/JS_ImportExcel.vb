@@ -91,10 +91,7 @@ Public Class JS_ImportExcel
                 Dim sheeted As String
                 For i As Integer = 0 To dgvSheet.GetSelectedRows.Count - 1
                     sheeted = dgvSheet.GetRowCellValue(dgvSheet.GetSelectedRows(i), "SheetName")
-                    ' Every apostrophe and dollar sign is removed from the name, not only those at
-                    ' the ends, before it is passed to Import.
-                    sheeted = Replace(sheeted, "'", "")
-                    sheeted = Replace(sheeted, "$", "")
+                    ' The name is passed to Import as the workbook lists it (ListSheetGet).
                     ExcelImp.Sheeted.Add(sheeted)
                 Next
 
