@@ -217,6 +217,7 @@ Module JS_Menu
         With _frm
             .MenuAllow = _Allow
             .ShowDialog(JS_MainForm)
+            .Dispose()
         End With
     End Sub
 
