@@ -3,6 +3,7 @@ Public Class JS_MsgShow
     Property Msg As String
     Property ButtonStyle As System.Windows.Forms.DialogResult
     Dim _Button As JS_MsgButton
+    Dim _Logo As Image
     ''' <summary>
     ''' Sets the icon at once; any unlisted value falls back to the warning icon.
     ''' </summary>
@@ -68,9 +69,11 @@ Public Class JS_MsgShow
         ' empty, and FromFile throws if the file is missing.
         Select Case JS_Common.Js_Svr.Svr.AppCode
             Case "JSK", "Welvotro"
-                picLogo.Image = Image.FromFile(String.Format("{0}\Devops_lg.png", My.Application.Info.DirectoryPath))
+                _Logo = Image.FromFile(String.Format("{0}\Devops_lg.png", My.Application.Info.DirectoryPath))
+                picLogo.Image = _Logo
             Case "DEV", "ONE", "1DEV", "JSX"
-                picLogo.Image = Image.FromFile(String.Format("{0}\Dalrelin_lg.png", My.Application.Info.DirectoryPath))
+                _Logo = Image.FromFile(String.Format("{0}\Dalrelin_lg.png", My.Application.Info.DirectoryPath))
+                picLogo.Image = _Logo
         End Select
         Select Case _Button
             Case JS_MsgButton.OKOnly
@@ -91,5 +94,9 @@ Public Class JS_MsgShow
 
     Private Sub JS_MsgShow_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         txtMsg.Select(0, 0)
+    End Sub
+
+    Private Sub Me_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If _Logo IsNot Nothing Then _Logo.Dispose()
     End Sub
 End Class
