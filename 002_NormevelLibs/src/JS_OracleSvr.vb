@@ -48,11 +48,12 @@ Public Class JS_OracleSvr
         Dim Status As Boolean = False
         Try
             ' Tests with a separate connection. Any exception is logged and reported as False.
-            Dim cn As New OracleConnection(CNStr)
-            If cn.State <> ConnectionState.Open Then
-                cn.Open()
-                Status = True
-            End If
+            Using cn As New OracleConnection(CNStr)
+                If cn.State <> ConnectionState.Open Then
+                    cn.Open()
+                    Status = True
+                End If
+            End Using
         Catch ex As Exception
             JS_LogText(ex.Message)
         Finally
@@ -62,6 +63,7 @@ Public Class JS_OracleSvr
 
     Public Sub OracleParaAdd(_Name As String, _Value As Object)
         If OracleCmd Is Nothing Then InstantCreated()
+        If OracleCmd Is Nothing Then Return
         Dim para As New OracleParameter
         With para
             .ParameterName = _Name
@@ -71,6 +73,7 @@ Public Class JS_OracleSvr
     End Sub
     Public Sub OracleParaAdd(_Name As String, _OracleDbType As OracleDbType, _Size As Integer, _Value As String)
         If OracleCmd Is Nothing Then InstantCreated()
+        If OracleCmd Is Nothing Then Return
         OracleCmd.Parameters.Add(_Name, _OracleDbType, _Size, _Value)
     End Sub
 
@@ -78,6 +81,7 @@ Public Class JS_OracleSvr
         ' Builds a new command, connection and adapter on every call, which drops all parameters
         ' added before. Call this first, then add parameters.
         InstantCreated()
+        If OracleCmd Is Nothing Then Return
         OracleCmd.Parameters.Clear()
     End Sub
 
