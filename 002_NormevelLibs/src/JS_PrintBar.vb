@@ -211,7 +211,7 @@ Do_Err:
     Private Sub btnPivot_Click(sender As Object, e As EventArgs) Handles btnPivot.Click
         On Error GoTo Do_Err
         btnPivot.Enabled = False
-        RaiseEvent ClickPivot(btnGrid, e)
+        RaiseEvent ClickPivot(btnPivot, e)
 Do_Err:
         btnPivot.Enabled = True
         RaiseEvent ClickAft(btnPivot, e)
