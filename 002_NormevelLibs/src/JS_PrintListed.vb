@@ -19,7 +19,7 @@ Public Class JS_PrintListed
             Me.txtID.Properties.TextEditStyle = value
         End Set
         Get
-            Return Me.txtID.Properties.TextEditStyle = TextEditStyles.DisableTextEditor
+            Return Me.txtID.Properties.TextEditStyle
         End Get
     End Property
     Public Property TextTitle As String
@@ -141,7 +141,8 @@ Public Class JS_PrintListed
         Me.txtID.Text = ""
     End Sub
     Private Sub Find()
-        With New AD_frmPrintListed
+        Using frm As New AD_frmPrintListed
+        With frm
             .Listed = Me.Listed
             .IsMultiSelect = Me.IsMultiSelect
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -154,10 +155,11 @@ Public Class JS_PrintListed
                     Me.Listed.iSelected = 1
                 End If
             Else
-                ' Cancelling the dialog always returns to typed-code mode.
-                Me.Listed.iSelected = 1
+                ' Cancelling the dialog returns to typed-code mode unless the box still shows a list.
+                If Not Me.txtID.Text.Equals("<Listed>") Then Me.Listed.iSelected = 1
             End If
         End With
+        End Using
 
     End Sub
 
