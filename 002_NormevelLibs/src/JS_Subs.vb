@@ -22,6 +22,7 @@ Module JS_Subs
             ' This changes the setting for the whole Windows user account, not only this
             ' application.
             key.SetValue("sShortDate", "dd/MM/yyyy")
+            key.Close()
             key = Nothing
         Catch ex As Exception
 
@@ -191,7 +192,7 @@ Module JS_Subs
     ''' </summary>
     Function JS_UpdateRow(_Row1 As DataRow, _Row2 As DataRow, Optional _PriCol As String = "MRowID") As DataRow
         If _Row1 Is Nothing Then Return _Row2
-        If Not _Row1.Item(_PriCol).Equals(_Row1.Item(_PriCol)) Then Return _Row2
+        If Not _Row1.Item(_PriCol).Equals(_Row2.Item(_PriCol)) Then Return _Row2
         For i1 As Integer = 0 To _Row2.Table.Columns.Count - 1
             _Row2(_Row2.Table.Columns(i1).ColumnName) = _Row1(_Row2.Table.Columns(i1).ColumnName)
         Next
@@ -217,7 +218,7 @@ Module JS_Subs
         Select Case iKindValue
             Case clsTypeColumn.Boolean
                 Dim query = From Row As DataRow In _Data.AsEnumerable
-                                    Let ColumnID As String = JS_IsNull(Row.Field(Of Boolean)(_Col), False)
+                                    Let ColumnID As String = JS_IsNull(Row.Field(Of Object)(_Col), False)
                                     Where ColumnID = CBool(_Value)
                                     Select Row
                 For Each item As DataRow In query
@@ -227,7 +228,7 @@ Module JS_Subs
             ' as Decimal.
             Case clsTypeColumn.Decimal, clsTypeColumn.Byte
                 Dim query = From Row As DataRow In _Data.AsEnumerable
-                                    Let ColumnID As String = JS_IsNull(Row.Field(Of Decimal)(_Col), 0)
+                                    Let ColumnID As String = JS_IsNull(Row.Field(Of Object)(_Col), 0)
                                     Where ColumnID = CDec(_Value)
                                     Select Row
                 For Each item As DataRow In query
@@ -237,7 +238,7 @@ Module JS_Subs
 
             Case clsTypeColumn.DateTime
                 Dim query = From Row As DataRow In _Data.AsEnumerable
-                                    Let ColumnID As String = JS_IsNull(Row.Field(Of Date)(_Col), Today)
+                                    Let ColumnID As String = JS_IsNull(Row.Field(Of Object)(_Col), Today)
                                     Where ColumnID = CDate(_Value)
                                     Select Row
                 For Each item As DataRow In query
