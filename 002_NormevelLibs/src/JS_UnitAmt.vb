@@ -11,6 +11,7 @@ Public Class JS_UnitAmt
         ' the row.
         If IsCalculating Then Exit Sub
         IsCalculating = True
+        Try
         Select Case _Column
             Case ItemQty, UnitCost
                 _Row(ServAmt) = _Row(ItemQty) * _Row(UnitCost)
@@ -23,6 +24,8 @@ Public Class JS_UnitAmt
                     _Row(UnitCost) = _Row(ServAmt) / _Row(ItemQty)
                 End If
         End Select
+        Finally
         IsCalculating = False
+        End Try
     End Sub
 End Class
