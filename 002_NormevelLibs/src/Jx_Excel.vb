@@ -18,6 +18,7 @@ Public Class Jx_Excel
     '//----------------------------------------
     Public Function ListSheetGet() As DataTable
         ' Import and DataGet read from this document, so ListSheetGet must run before Import.
+        If Spreadsheet IsNot Nothing Then Spreadsheet.Dispose()
         Spreadsheet = New SpreadsheetControl
         Spreadsheet.LoadDocument(ExcelFile)
         '//------------------
