@@ -260,7 +260,7 @@ Public Class WM_clsReceipt
     ''' </summary>
     Public Function ListPosition() As DataRow
         If (ListBind.Count <= 0) Then Return ListData.NewRow
-        Dim sdr As DataRow = ListData.Rows(ListBind.Position)
+        Dim sdr As DataRow = CType(ListBind.Current, DataRowView).Row
         If (sdr.RowState = DataRowState.Deleted OrElse sdr.RowState = DataRowState.Detached) Then
             ListData.AcceptChanges()
             sdr = ListPosition()
