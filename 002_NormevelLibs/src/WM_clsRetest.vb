@@ -95,9 +95,8 @@ Public Class WM_clsRetest
     Public Function ListPosition() As DataRow
         ' On an empty list this is a detached row that is never added to ListData.
         If ListBind.Count <= 0 Then Return ListData.NewRow()
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
-        ' AcceptChanges drops deleted rows, and the call repeats so Position is read again against
-        ' the shrunken table.
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
+        ' AcceptChanges drops deleted rows, and the call repeats so the current row is read again.
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             dr = ListPosition()
