@@ -170,10 +170,9 @@ Public Class WM_clsWork
             JS_Subs.JS_FixNull(dr)
             Return dr
         End If
-        Dim _dr As DataRow = ListData.Rows(ListBind.Position)
-        ' AcceptChanges removes deleted rows, and the recursion rereads Position against the
-        ' remaining rows.
-        If _dr.RowState = DataRowState.Deleted OrElse _dr.RowState = DataRowState.Detached Then
+        Dim _dr As DataRow = DirectCast(ListBind.Current, DataRowView).Row
+        ' AcceptChanges removes deleted rows, and the recursion rereads the current row.
+        If _dr.RowState = DataRowState.Deleted Then
             ListData.AcceptChanges()
             _dr = ListPosition()
         End If
