@@ -323,7 +323,7 @@ Error1:
             .GridView = dgvSeri
             .GridLayout()
         End With
-        With dgvItem
+        With dgvSeri
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
         End With
@@ -424,7 +424,7 @@ Error1:
         ' Mặt hàng
         Dim iCount3 As Integer = tabControl3.TabPages.Count - 1
         For i As Integer = iCount3 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabControl3.SelectedTabPageIndex = i
         Next
 
     End Sub
@@ -470,8 +470,10 @@ Error1:
     Private Sub txtMRowID_TextChanged(sender As Object, e As EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Exit Sub
         If Not tabControl1.SelectedTabPage Is pageEntry Then Exit Sub
-        ' The number button is enabled only while viewing a saved voucher.
-        btnAutoID.Enabled = iStatus = 1
+        ' The number button is enabled only while viewing a saved voucher of a branch whose IsEdit
+        ' allows it. MRowID's binding is pushed before the branch's, so the branch is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
 
         'Mặt hàng
         ItemLoad()
