@@ -395,7 +395,7 @@ SysExit:
             .GridLayout()
         End With
 
-        With dgvItem
+        With dgvSeri
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
         End With
@@ -528,7 +528,7 @@ SysExit:
             tabControl2.SelectedTabPageIndex = i
         Next
         For i As Integer = tabItem.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabItem.SelectedTabPageIndex = i
         Next
     End Sub
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -567,7 +567,9 @@ SysExit:
     Private Sub txtMRowID_TextChanged(sender As Object, e As EventArgs) Handles txtMRowID.TextChanged
         If (iStatus > 1) Then Exit Sub
         If (tabControl1.SelectedTabPage IsNot pageEntry) Then Exit Sub
-        btnAutoID.Enabled = (iStatus = 1)
+        ' MRowID's binding is pushed before the branch's, so the branch combo is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = (iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         ItemLoad()
     End Sub
     Private Sub txtMobile_KeyDown(sender As Object, e As KeyEventArgs) Handles txtMobile.KeyDown
