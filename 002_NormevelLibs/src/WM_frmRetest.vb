@@ -188,7 +188,7 @@ ExitError:
             tabControl2.SelectedTabPageIndex = i
         Next
         For i As Integer = tabItem.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = i
+            tabItem.SelectedTabPageIndex = i
         Next
     End Sub
 
