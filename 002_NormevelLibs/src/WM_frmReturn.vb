@@ -465,7 +465,7 @@ Public Class WM_frmReturn
             tabControl2.SelectedTabPageIndex = RIndex
         Next
         For RIndex = tabItem.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = RIndex
+            tabItem.SelectedTabPageIndex = RIndex
         Next
     End Sub
 
@@ -501,7 +501,9 @@ Public Class WM_frmReturn
         ' would replace the rows being entered.
         If iStatus > 1 Then Exit Sub
         If Not tabControl1.SelectedTabPage Is pageEntry Then Exit Sub
-        btnAutoID.Enabled = iStatus = 1
+        ' MRowID's binding is pushed before the branch's, so the branch combo is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = iStatus = 1 AndAlso cmbBranchID.GetColumnValue("IsEdit")
 
         Call ItemLoad()
     End Sub
