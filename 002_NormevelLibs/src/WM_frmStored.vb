@@ -334,7 +334,7 @@ ExitSave:
             .GridLayout()
         End With
 
-        With dgvItem
+        With dgvSeri
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
         End With
@@ -441,7 +441,7 @@ ExitSave:
             tabControl2.SelectedTabPageIndex = nTab
         Next
         For nTab As Integer = tabControl3.TabPages.Count - 1 To 0 Step -1
-            tabControl2.SelectedTabPageIndex = nTab
+            tabControl3.SelectedTabPageIndex = nTab
         Next
     End Sub
     ''' <summary>
@@ -485,8 +485,10 @@ ExitSave:
         If iStatus > 1 Then Exit Sub
         If tabControl1.SelectedTabPage IsNot pageEntry Then Exit Sub
 
-        ' The number button is enabled here only while browsing.
-        btnAutoID.Enabled = (iStatus = 1)
+        ' The number button is enabled here only while browsing, following the branch's IsEdit value.
+        ' MRowID's binding is pushed before the branch's, so the branch combo is read in first.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = (iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         ItemLoad()
     End Sub
     Private Sub cmbDebtorID_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbDebtorID.KeyDown
