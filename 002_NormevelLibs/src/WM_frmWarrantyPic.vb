@@ -77,7 +77,7 @@ Public Class WM_frmWarrantyPic
     End Sub
 
     Private Sub JS_ActionBar1_ClickAdd(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
-        Dim dlg As New OpenFileDialog
+        Using dlg As New OpenFileDialog
         With dlg
             .Title = "Chọn file hình"
             .Filter = "Image Files(*.JPG;*.PNG;*.BMP)|*.JPG;*.PNG;*.BMP"
@@ -86,15 +86,18 @@ Public Class WM_frmWarrantyPic
                 If .FileName <> "" Then
                     ' GetExtension keeps the leading dot, e.g. ".jpg".
                     Dim format As String = Path.GetExtension(.FileName)
-                    If ImageSave(Image.FromFile(.FileName), format) Then
-                        ImageLoad()
-                        ' Replacing the data source resets the position to the first row. MoveLast
-                        ' shows the last one instead.
-                        ImgBind.MoveLast()
-                    End If
+                    Using img As Image = Image.FromFile(.FileName)
+                        If ImageSave(img, format) Then
+                            ImageLoad()
+                            ' Replacing the data source resets the position to the first row. MoveLast
+                            ' shows the last one instead.
+                            ImgBind.MoveLast()
+                        End If
+                    End Using
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub JS_ActionBar1_ClickDel(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickDel
