@@ -152,7 +152,7 @@ Public Class WM_rptAccessories
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and reported only as False. True means a table came back, which
+    ''' Any exception is shown to the user and reported as False. True means a table came back, which
     ''' may have no rows.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -178,6 +178,7 @@ Public Class WM_rptAccessories
             End With
             If PrintData Is Nothing = False Then _B = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _B
 
