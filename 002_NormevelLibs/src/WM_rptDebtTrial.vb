@@ -158,7 +158,7 @@ Public Class WM_rptDebtTrial
             End With
             If Not Me.PrintData Is Nothing Then iRt = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return iRt
     End Function
@@ -218,7 +218,7 @@ Public Class WM_rptDebtTrial
             Case "Serial"
                 Dim oRow As DataRow = Me.dgbGrid.GetDataRow(e.RowHandle)
                 ' Rows with no serial have nothing to open.
-                If oRow.Item("Serial").Equals("") Then Exit Sub
+                If IsDBNull(oRow.Item("Serial")) OrElse oRow.Item("Serial").Equals("") Then Exit Sub
                 JS_ShowEntry("IM19", oRow.Item("Serial"), oRow.Item("SeriID"))
         End Select
     End Sub
