@@ -186,6 +186,7 @@ Public Class WM_rptReceipt
             ' Print then returns without showing anything.
             If Not PrintData Is Nothing Then bRunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return bRunSP
