@@ -156,6 +156,7 @@ Public Class WM_rptRefund
             ' and is shown.
             If PrintData IsNot Nothing Then bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
