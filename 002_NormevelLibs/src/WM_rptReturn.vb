@@ -150,10 +150,11 @@ Public Class WM_rptReturn
                 PrintData = .ReturnDataTable()
             End With
             ' An empty table still counts as success, so a run with zero rows goes on to show an
-            ' empty report, grid or pivot. Any exception is swallowed and returns false, so Print
-            ' stops without a message.
+            ' empty report, grid or pivot. Any exception is shown to the user and returns false,
+            ' so Print stops.
             If PrintData Is Nothing = False Then bReturn = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
         Return bReturn
     End Function
