@@ -125,8 +125,8 @@ Public Class WM_rptReturnDue
     End Sub
 
     ''' <summary>
-    ''' Runs the procedure into PrintData. Any exception is swallowed and reported only as False, so
-    ''' the caller exits without a message.
+    ''' Runs the procedure into PrintData. Any exception is shown to the user and reported as False,
+    ''' so the caller exits.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bRunSP As Boolean = False
@@ -153,6 +153,7 @@ Public Class WM_rptReturnDue
             ' on to display.
             If PrintData IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Text)
         End Try
         Return bRunSP
     End Function
