@@ -163,8 +163,8 @@ Public Class WM_rptServFee
     ''' PrintData.
     ''' </summary>
     Public Function RunSP() As Boolean
-        ' Any exception is caught and leaves the result False. A Nothing table also gives
-        ' False. In either case Print stops without showing anything.
+        ' Any exception is caught, its message is shown, and the result stays False. A Nothing
+        ' table also gives False. In either case Print stops without showing the report.
         RunSP = False
         Try
             With JS_Common.Js_Svr
@@ -189,6 +189,7 @@ Public Class WM_rptServFee
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Function
 
