@@ -152,10 +152,11 @@ Public Class WM_rptSwap
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 PrintData = .ReturnDataTable()
             End With
-            ' A Nothing result counts as failure. Exceptions are swallowed and also leave False,
-            ' so Print just stops without a message.
+            ' A Nothing result counts as failure. Exceptions are reported to the user and also
+            ' leave False, so Print stops.
             If PrintData IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
