@@ -481,10 +481,11 @@ Public Class WM_rptViewPivot
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 Me.PrintData = .ReturnDataTable
             End With
-            ' True for any table that comes back, even an empty one. Any exception is caught and
-            ' yields False with no message, and Print then stops.
+            ' True for any table that comes back, even an empty one. Any exception is caught,
+            ' its message is shown, and it yields False, so Print then stops.
             If Not Me.PrintData Is Nothing Then _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Return
     End Function
