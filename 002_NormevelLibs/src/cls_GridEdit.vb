@@ -87,6 +87,7 @@ Public Class AD_clsGridEditor
                 .Item("ColWidth") = drTmp.Item("ColWidth")
                 .Item("ColType") = drTmp.Item("ColType")
                 .Item("ColEditor") = drTmp.Item("ColEditor")
+                .Item("ColFormat") = drTmp.Item("ColFormat")
                 .Item("ColIndex") = drTmp.Item("ColIndex") + 1
                 .Item("ColTips") = drTmp.Item("ColTips")
                 .Item("NumMin") = drTmp.Item("NumMin")
