@@ -93,6 +93,7 @@ Public Class FR_frmReportList
             .Position = iRowHandle
             .ShowDialog()
         End With
+        FrmEdit.Dispose()
         ' The edit dialog works on the same InfoFR object, so the grid is reloaded after it closes
         ' to show any changes.
         SQLLoad()
