@@ -92,6 +92,7 @@ Public Class FR_frmManager
                 .Position = pos
         }
         frm.ShowDialog()
+        frm.Dispose()
         ' Reloads after the modal dialog closes so query edits show in the grid.
         SQLLoad()
     End Sub
