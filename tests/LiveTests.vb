@@ -77,6 +77,22 @@ Public Class LiveTests
         f.Dispose()
     End Sub
 
+    ' A server that does not answer: the updater says so and keeps its buttons for another try.
+    <Test> Public Sub DeadLinkIsAnsweredAndTheButtonsStay()
+        ShippedProfile("http://127.0.0.1:1/NormevelUpdate.zip")
+        Dim f = OpenLive()
+        Dim shown = 0
+        AppSession.Answer(Function(m)
+                              shown += 1
+                              m.DialogResult = DialogResult.OK
+                              Return True
+                          End Function)
+        CType(Field(f, "btnLink1"), Button).PerformClick()
+        Assert.That(shown, [Is].GreaterThan(0), "the error is shown")
+        Assert.IsTrue(Field(f, "btnLink1").Enabled AndAlso Field(f, "btnLink2").Enabled)
+        f.Dispose()
+    End Sub
+
     <TestCase("btnLink1", "txtPath1"), TestCase("btnLink2", "txtPath2")>
     Public Sub LinkDownloadsBesideTheProgram(button As String, box As String)
         Dim port = 18000 + New Random().Next(1000)
