@@ -77,6 +77,27 @@ Public Class ExcelTests
         Assert.AreEqual("Arial", excel.Selection.Font.Name)
     End Sub
 
+    ''' <summary>A sheet whose own name ends in a dollar sign is read under that name.</summary>
+    <Test>
+    Public Sub SheetNamedWithADollarIsImported()
+        Dim file = WriteXlsx("normevel_items_q.xlsx", "Giá$", {"ItemID", "ItemName", "UMName", "Model"}, {"XQ-01", "Quạt hộp", "Cái", "H1"})
+        Dim main = AppSession.OpenMain()
+        JS_Common.Js_Svr.ReturnDataTable("DELETE FROM CL_tblItemList WHERE ItemID = 'XQ-01'", CommandType.Text)
+        JS_Menu.JS_MenuMdi(New JS_MenuAllow With {.MenuID = "CLI"})
+        AppSession.Pump(Function() main.MdiChildren.OfType(Of CL_frmItemList).Any, 5)
+        Dim items = main.MdiChildren.OfType(Of CL_frmItemList).Single
+        AppSession.Dialog(Of JS_ImportExcel)(
+            Sub() AppSession.CallPrivate(items.JS_FindBar1, "btnTool_MenuItemClick", items.JS_FindBar1.btnTool.MenuStrip.Items("btnExcel"), EventArgs.Empty),
+            Sub(imp)
+                imp.txtFile.Text = file
+                AppSession.CallPrivate(imp, "JS_ActionBar1_ClickSave", imp.JS_ActionBar1, EventArgs.Empty)
+                imp.dgvSheet.SelectRow(0)
+                AppSession.CallPrivate(imp, "JS_ActionBar1_ClickSave", imp.JS_ActionBar1, EventArgs.Empty)
+                Assert.AreEqual(DialogResult.OK, imp.DialogResult)
+            End Sub)
+        Assert.AreEqual("Quạt hộp", JS_Common.Js_Svr.ReturnDataTable("SELECT ItemName FROM CL_tblItemList WHERE ItemID = 'XQ-01'", CommandType.Text).Rows(0)(0))
+    End Sub
+
     ''' <summary>Items from a workbook through the items screen's find bar (JS_ImportExcel, Jx_Excel, CL_spItemList_Imp):
     ''' the screen then shows the imported rows; a row without the item code is left out.</summary>
     <Test>
