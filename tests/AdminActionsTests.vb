@@ -89,6 +89,26 @@ Public Class AdminActionsTests
         Assert.AreEqual("TBAd1", Value("SELECT BranchID FROM AD_tblBranchList WHERE BranchID LIKE 'TB%'"))
     End Sub
 
+    ''' <summary>A list sorted by a click on a column header: Edit and Delete act on the branch shown, not on the
+    ''' loaded row at the same index.</summary>
+    <Test> Public Sub SortedBranchListSavesAndDeletesTheBranchShown()
+        Exec("INSERT INTO AD_tblBranchList (BranchID, BranchName, CreatedDate) VALUES ('TBS1', 'Một', NOW(3)), ('TBS2', 'Hai', NOW(3)), ('TBS3', 'Ba', NOW(3))")
+        Dim f = Screen(Of AD_frmBranchList)("ADB")
+        AppSession.CallPrivate(f, "DataFind", " WHERE (B.BranchID LIKE 'TBS%')")
+        CType(f.JS_ActionBar1.DataSource, BindingSource).Sort = "BranchID DESC"
+        Focus(f, "BranchID", "TBS3")
+        f.JS_ActionBar1.btnEdit.PerformClick()
+        f.txtBranchName.Text = "Ba sửa"
+        f.txtBranchAddr.Text = "x"
+        f.txtPrintLine1.Text = "x" : f.txtPrintLine2.Text = "x" : f.txtPrintLine3.Text = "x"
+        f.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual("Một|Hai|Ba sửa", Value("SELECT GROUP_CONCAT(BranchName ORDER BY BranchID SEPARATOR '|') FROM AD_tblBranchList WHERE BranchID LIKE 'TBS%'"))
+
+        Focus(f, "BranchID", "TBS1")
+        f.JS_ActionBar1.btnDel.PerformClick()
+        Assert.AreEqual("TBS2|TBS3", Value("SELECT GROUP_CONCAT(BranchID ORDER BY BranchID SEPARATOR '|') FROM AD_tblBranchList WHERE BranchID LIKE 'TBS%'"))
+    End Sub
+
     <Test> Public Sub GroupUsersRightsCopyResetAndSignIn()
         Dim g = Screen(Of AD_frmUserGrp)("AUG")
         For Each code In {"TG1", "TG1"}
