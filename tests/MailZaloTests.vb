@@ -12,6 +12,8 @@ Public Class MailZaloTests
     Private ReadOnly Servers As New List(Of Process)
     Private SmtpPort, ZaloPort, RefusingPort As Integer
     Private ReadOnly Gateway As String = Environment.GetEnvironmentVariable("NORMEVEL_ZALO_URL")
+    ''' <summary>When set, MailReport runs it after a failed send and presses Print once more.</summary>
+    Private Resend As Action
 
     Private Shared Function FreePort() As Integer
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
@@ -59,6 +61,7 @@ Public Class MailZaloTests
         JS_Common.JS_MainForm = Nothing
         AppSession.Messages.Clear()
         AppSession.Answer()
+        Resend = Nothing
         Environment.SetEnvironmentVariable("NORMEVEL_ZALO_URL", Gateway)
         Exec("DELETE FROM AD_tblUserEmail WHERE UserID = 'ADMIN'")
         Exec("DELETE FROM AD_tblZaloLogs WHERE WRowID LIKE 'MZT%'")
@@ -101,6 +104,7 @@ Public Class MailZaloTests
                                                                sendForm.dgvTo.SetRowCellValue(i, "Address", recipients(i))
                                                            Next
                                                            AppSession.CallPrivate(sendForm, "ClickPrint", sendForm, EventArgs.Empty)
+                                                           If sendForm.DialogResult <> DialogResult.OK AndAlso Resend IsNot Nothing Then Resend() : AppSession.CallPrivate(sendForm, "ClickPrint", sendForm, EventArgs.Empty)
                                                            If sendForm.DialogResult <> DialogResult.OK Then sendForm.Close()
                                                        End Sub))
                               Return True
@@ -138,6 +142,21 @@ Public Class MailZaloTests
         Assert.AreNotEqual(DialogResult.OK, sendForm.DialogResult)
         Assert.That(AppSession.Messages, Has.Some.Contains("chưa cấu hình Tài khoản gửi mail"))
         Assert.IsFalse(Directory.Exists(Path.Combine(Work, "mail", "new")) AndAlso Directory.GetFiles(Path.Combine(Work, "mail", "new")).Any, "nothing was sent")
+    End Sub
+
+    ''' <summary>A send that fails leaves the form open; pressing Print again once the account is right sends the
+    ''' report attached once.</summary>
+    <Test> Public Sub SendingAgainAfterAFailedSendAttachesTheReportOnce()
+        Dim main = AppSession.OpenMain()
+        SetUpAccount("127.0.0.1")
+        Exec("UPDATE AD_tblUserEmail SET EmailPort=@p WHERE UserID = 'ADMIN'", "@p", FreePort())
+        Resend = Sub() Exec("UPDATE AD_tblUserEmail SET EmailPort=@p WHERE UserID = 'ADMIN'", "@p", SmtpPort)
+        Dim box = Path.Combine(Work, "mail", "new")
+        Dim earlier = If(Directory.Exists(box), Directory.GetFiles(box), {})
+        Dim sendForm = MailReport(main, "khach1@example.vn")
+        Assert.AreEqual(DialogResult.OK, sendForm.DialogResult, "the second send goes through")
+        Dim message = File.ReadAllText(Directory.GetFiles(box).Except(earlier).Single)
+        Assert.AreEqual(1, Text.RegularExpressions.Regex.Matches(message, "\bname=""?AD_rptMenuAllow-\d+\.pdf").Count, "one PDF attachment")
     End Sub
 
     Private Shared Function Zalo(transID As String, rowID As String) As AD_clsZaloLormenix
