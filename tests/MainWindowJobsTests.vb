@@ -52,6 +52,26 @@ Public Class MainWindowJobsTests
         Assert.AreEqual("Normevel | CN01", main.btnData.Caption, "the status bar shows the database and the branch")
     End Sub
 
+    <Test> Public Sub SessionAppliesTheChosenDateAndPeriod()
+        Dim main = AppSession.OpenMain()
+        Dim day = JS_Common.JS_CurrentDate.Date.AddMonths(-1)
+        Dim period = $"{day:yyyy}/{day:MM}"
+        Try
+            Dialog(Of AD_frmSession)(Sub() Click(main, "btnSession_ItemClick"),
+                Sub(f)
+                    f.cmbBranchID.EditValue = "CN01"
+                    f.cmbPeriodID.EditValue = period
+                    f.cldCurrentDate.DateTime = day
+                    f.JS_ActionBar1.btnSave.PerformClick()
+                    Assert.AreEqual(DialogResult.OK, f.DialogResult)
+                End Sub)
+            Assert.AreEqual(day, JS_Common.JS_CurrentDate.Date, "new documents take the chosen working date")
+            Assert.AreEqual(period, JS_Common.JS_PeriodID, "and its period")
+        Finally
+            JS_Menu.JS_SystemLoad()
+        End Try
+    End Sub
+
     <Test> Public Sub GoToBoxOpensMenuOrDocument()
         Dim main = AppSession.OpenMain()
         Dialog(Of AD_frmShortcut)(Sub() AppSession.CallPrivate(main, "Me_KeyDown", main, New KeyEventArgs(Keys.F9)),
