@@ -84,6 +84,20 @@ Public Class LoginTests
         Assert.AreNotEqual(DialogResult.OK, Login.DialogResult, "so the main window exits")
     End Sub
 
+    <Test> Public Sub LockedAccountAlertNamesTheAccountTyped()
+        AppSession.SignIn()
+        Exec("INSERT INTO AD_tblUserList (UserID, UserName, IsLocked, CreatedDate) VALUES ('TL1', 'Khóa thử', 1, NOW(3))")
+        Try
+            Login.txtLoginID.Text = "TL1"
+            Login.txtPass.Text = "tl1pass"
+            Invoke("PressOK")
+            Assert.IsTrue(AppSession.Pump(Function() Toasts().Any(Function(t) t.Contains("Tài khoản TL1 đã bị khóa.")), 5), "the alert toast")
+            Assert.AreNotEqual(DialogResult.OK, Login.DialogResult)
+        Finally
+            Exec("DELETE FROM AD_tblUserList WHERE UserID='TL1'")
+        End Try
+    End Sub
+
     ' The texts shown by open alert toasts (JS_ShowAlert).
     Private Shared Function Toasts() As IEnumerable(Of String)
         Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not TypeOf f Is JS_Form) _
