@@ -162,6 +162,20 @@ Public Class CashTests
         Assert.AreEqual({1, count}, {f.iStatus, f.dgvList.RowCount})
     End Sub
 
+    <Test> Public Sub SortedListDeletesTheFocusedVoucher()
+        Dim first = SaveVoucher("CR", "CDT01", Today, ("CDTTHU1", 10000D, ""))
+        Dim second = SaveVoucher("CR", "CDT02", Today, ("CDTTHU1", 20000D, ""))
+        Dim f = Open(Of CD_frmCash)(AppSession.OpenMain(), "CR")
+        AppSession.CallPrivate(f, "DataFind", " WHERE (G.TransID='CR' AND G.ObjectID LIKE 'CDT0%')")
+        ' Sorted by customer, descending, the grid shows the second voucher above the first.
+        f.dgvList.SortInfo.Add(New DevExpress.XtraGrid.Columns.GridColumnSortInfo(f.dgvList.Columns("ObjectID"), DevExpress.Data.ColumnSortOrder.Descending))
+        Assert.AreEqual(second, f.dgvList.GetRowCellValue(0, "EntryID"))
+        f.dgvList.FocusedRowHandle = 1
+        f.JS_ActionBar1.btnDel.PerformClick()
+        Dim left = Function(id As String) CInt(Scalar("SELECT COUNT(*) FROM AD_tblEntry WHERE EntryID = '" & id & "'"))
+        Assert.AreEqual({0, 1}, {left(first), left(second)}, "the focused voucher is deleted, the other stays")
+    End Sub
+
     <Test> Public Sub ReportScreensShowTheVouchers()
         Dim main = AppSession.OpenMain()
         ' Two receipts and one payment this month for two customers; one receipt line settles part of CDT01's debt.
