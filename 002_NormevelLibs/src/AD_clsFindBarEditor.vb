@@ -115,7 +115,7 @@ Public Class AD_clsFindBarEditor
         If ListData.Rows.Count > 0 Then
             ' With no rows this returns a new detached row, so a save or delete then sends its
             ' default values.
-            Dim nList As DataRow = ListData.Rows(ListBind.Position)
+            Dim nList As DataRow = CType(ListBind.Current, DataRowView).Row
             If nList.RowState = DataRowState.Deleted OrElse nList.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows, and it also commits every other pending
                 ' change in the table.
