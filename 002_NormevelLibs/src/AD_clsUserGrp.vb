@@ -130,7 +130,7 @@ Public Class AD_clsUserGrp
             ListPosition = ListData.NewRow
             JS_FixNull(ListPosition)
         Else
-            ListPosition = ListData.Rows(ListBind.Position)
+            ListPosition = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes deleted rows, and then the lookup repeats for whatever row now
             ' sits at the position.
             If ListPosition.RowState = DataRowState.Deleted OrElse ListPosition.RowState = DataRowState.Detached Then
