@@ -134,7 +134,7 @@ Public Class CL_clsItemGrp
         If ListData.Rows.Count <= 0 Then
             ListPosition = ListData.NewRow
         Else
-            ListPosition = ListData.Rows(ListBind.Position)
+            ListPosition = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes deleted rows, and then the lookup repeats for the row now at
             ' the position.
             If ListPosition.RowState = DataRowState.Deleted OrElse ListPosition.RowState = DataRowState.Detached Then
