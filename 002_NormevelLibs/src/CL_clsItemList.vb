@@ -170,7 +170,7 @@ Public Class CL_clsItemList
         ' On an empty list a new row is returned that is never added. Its fields hold column
         ' defaults or DBNull, and edits to it never reach ListData.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows, and the lookup then repeats on the rows that remain.
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
