@@ -134,9 +134,7 @@ Public Class CL_clsItemSeri
 
     Function ListPosition() As DataRow
         If ListData.Rows.Count > 0 Then
-            ' Position is used as an index into ListData.Rows, so the row matches the screen
-            ' only while ListBind shows rows in table order, with no Sort or Filter.
-            Dim _Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim _Row As DataRow = CType(ListBind.Current, DataRowView).Row
             If _Row.RowState = DataRowState.Deleted OrElse _Row.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows so the retry lands on a live row, but it
                 ' also marks every added or modified row in the table Unchanged.
