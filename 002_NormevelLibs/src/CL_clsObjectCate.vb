@@ -126,7 +126,7 @@ Public Class CL_clsObjectCate
     Public Function ListPosition() As DataRow
         ' With no rows, returns a new row that is never added to the table.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim rowCur As DataRow = ListData.Rows(ListBind.Position)
+        Dim rowCur As DataRow = CType(ListBind.Current, DataRowView).Row
         If rowCur.RowState = DataRowState.Deleted OrElse rowCur.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows but also marks every pending add or edit in the
             ' table as unchanged; the position is then read again.
