@@ -113,9 +113,7 @@ Public Class CL_clsProvinceList
 
     Function ListPosition() As DataRow
         If ListData.Rows.Count > 0 Then
-            ' Position is used as an index into ListData.Rows, so this holds only while
-            ' ListBind is unsorted and unfiltered.
-            Dim _Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim _Row As DataRow = CType(ListBind.Current, DataRowView).Row
             If _Row.RowState = DataRowState.Deleted OrElse _Row.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows before the retry and also marks every
                 ' other pending row Unchanged.
