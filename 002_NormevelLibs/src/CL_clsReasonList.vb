@@ -127,7 +127,7 @@ Public Class CL_clsReasonList
     Public Function ListPosition() As DataRow
         ' On an empty list this returns a blank row that belongs to no table's rows.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim rowCur As DataRow = ListData.Rows(ListBind.Position)
+        Dim rowCur As DataRow = CType(ListBind.Current, DataRowView).Row
         If rowCur.RowState = DataRowState.Deleted OrElse rowCur.RowState = DataRowState.Detached Then
             ' AcceptChanges clears deleted rows and also commits every other pending change in
             ' the table before the row at the current position is fetched again.
