@@ -123,7 +123,7 @@ Public Class CL_clsServFee
     Public Function ListPosition() As DataRow
         ' An empty list returns an unattached blank row.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim rowCur As DataRow = ListData.Rows(ListBind.Position)
+        Dim rowCur As DataRow = CType(ListBind.Current, DataRowView).Row
         If rowCur.RowState = DataRowState.Deleted OrElse rowCur.RowState = DataRowState.Detached Then
             ' AcceptChanges purges deleted rows and commits all other pending edits in the
             ' table, then the lookup repeats.
