@@ -126,7 +126,7 @@ Public Class CL_clsStoreList
         ' With no rows this returns a new detached row, so a save or delete then sends that row's
         ' default column values.
         If ListData.Rows.Count > 0 Then
-            Dim nList As DataRow = ListData.Rows(ListBind.Position)
+            Dim nList As DataRow = CType(ListBind.Current, DataRowView).Row
             If nList.RowState = DataRowState.Deleted OrElse nList.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows, but it also commits every pending added or
                 ' changed row in the table.
