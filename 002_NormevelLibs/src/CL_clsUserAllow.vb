@@ -52,7 +52,7 @@ Public Class CL_clsUserAllow
         ' With no rows, a new row is returned that is not added to the table.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
 
-        Dim Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached current row is dropped by AcceptChanges, and the lookup runs again
         ' on the remaining rows.
         If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then
