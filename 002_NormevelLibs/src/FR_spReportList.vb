@@ -177,7 +177,7 @@ Public Class FR_spReportList
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
-        Dim _row As DataRow = ListData.Rows(ListBind.Position)
+        Dim _row As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges commits pending deletions, then the position is looked up again. This
         ' repeats until the row is live or the table is empty.
         If _row.RowState = DataRowState.Deleted OrElse _row.RowState = DataRowState.Detached Then
@@ -246,7 +246,7 @@ Public Class FR_spReportList
     Public Function SqlDel() As Boolean
         ' The row is read straight from the binding position, without the checks made in
         ' SqlPosition.
-        Dim _row As DataRow = SqlData.Rows(SqlBind.Position)
+        Dim _row As DataRow = CType(SqlBind.Current, DataRowView).Row
         Dim _sqlSvr As SqlSvr = Js_Svr
         With _sqlSvr
             .SqlCmdType = CommandType.Text
@@ -278,7 +278,7 @@ Public Class FR_spReportList
 
     Public Function SqlPosition() As DataRow
         If SqlData.Rows.Count <= 0 Then Return SqlData.NewRow
-        Dim _row As DataRow = SqlData.Rows(SqlBind.Position)
+        Dim _row As DataRow = CType(SqlBind.Current, DataRowView).Row
         ' This works the same way as ListPosition, applied to SqlData.
         If _row.RowState = DataRowState.Deleted OrElse _row.RowState = DataRowState.Detached Then
             SqlData.AcceptChanges()
