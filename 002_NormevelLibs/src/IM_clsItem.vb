@@ -220,15 +220,11 @@ Public Class IM_clsItem
             Return False
         End If
     End Function
-    ''' <summary>
-    ''' Position indexes ListData.Rows directly, so this holds only while ListBind has no sort or
-    ''' filter.
-    ''' </summary>
     Public Function ListPosition() As DataRow
         ' An empty list yields a new detached row that is never added, so callers read column
         ' defaults instead of failing.
         If ListBind.Count <= 0 Then Return ListData.NewRow
-        Dim mRow As DataRow = ListData.Rows(ListBind.Position)
+        Dim mRow As DataRow = CType(ListBind.Current, DataRowView).Row
         If mRow.RowState = DataRowState.Deleted OrElse mRow.RowState = DataRowState.Detached Then
             ' AcceptChanges removes deleted rows but also commits every pending change in
             ' ListData.
