@@ -72,7 +72,7 @@ Public Class CL_cmbItemGrp
             ' Exits without a message when the user lacks run permission for this menu.
             If .IsRun = False Then Exit Sub
         End With
-        Dim frm As New CL_frmItemGrp
+        Using frm As New CL_frmItemGrp
         With frm
             .MenuAllow = mna
             If .ShowDialog = DialogResult.OK Then
@@ -86,9 +86,10 @@ Public Class CL_cmbItemGrp
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub ShowFind()
-        Dim frm As New AD_frmPrintListed
+        Using frm As New AD_frmPrintListed
         With frm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -105,6 +106,7 @@ Public Class CL_cmbItemGrp
                 End If
             End If
         End With
+        End Using
     End Sub
 
 
