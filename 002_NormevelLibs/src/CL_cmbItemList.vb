@@ -73,7 +73,7 @@ Public Class CL_cmbItemList
             ' Exits without a message when the user lacks run permission for this menu.
             If .IsRun = False Then Exit Sub
         End With
-        Dim frm As New CL_frmItemList
+        Using frm As New CL_frmItemList
         With frm
             .MenuAllow = mna
             If .ShowDialog = DialogResult.OK Then
@@ -87,9 +87,10 @@ Public Class CL_cmbItemList
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub ShowFind()
-        Dim frm As New AD_frmPrintListed
+        Using frm As New AD_frmPrintListed
         With frm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -106,6 +107,7 @@ Public Class CL_cmbItemList
                 End If
             End If
         End With
+        End Using
     End Sub
 
 
