@@ -68,7 +68,7 @@ Public Class CL_cmbPRList
             If .IsRun = False Then Exit Sub
         End With
 
-        Dim F As New CL_frmPRList
+        Using F As New CL_frmPRList
         With F
             .MenuAllow = MenuAllow
             If F.ShowDialog() = DialogResult.OK Then
@@ -83,9 +83,10 @@ Public Class CL_cmbPRList
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub ShowFind()
-        Dim F As New AD_frmPrintListed
+        Using F As New AD_frmPrintListed
         With F
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -103,6 +104,7 @@ Public Class CL_cmbPRList
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
         ' Menu names other than these three are ignored.
