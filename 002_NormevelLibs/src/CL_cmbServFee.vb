@@ -70,7 +70,7 @@ Public Class CL_cmbServFee
             If .IsRun = False Then Exit Sub
         End With
 
-        Dim F As New CL_frmServFee
+        Using F As New CL_frmServFee
         With F
             .MenuAllow = MenuAllow
             If F.ShowDialog() = DialogResult.OK Then
@@ -84,9 +84,10 @@ Public Class CL_cmbServFee
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub ShowFind()
-        Dim F As New AD_frmPrintListed
+        Using F As New AD_frmPrintListed
 
         With F
             .IsMultiSelect = False
@@ -105,6 +106,7 @@ Public Class CL_cmbServFee
 
             End If
         End With
+        End Using
     End Sub
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
         ' Unknown menu names do nothing.
