@@ -74,7 +74,7 @@ Public Class CL_cmbStoreList
             ' Exits without a message when the user lacks run permission for this menu.
             If .IsRun = False Then Exit Sub
         End With
-        Dim frm As New CL_frmStoreList
+        Using frm As New CL_frmStoreList
         With frm
             .MenuAllow = mna
             If .ShowDialog = DialogResult.OK Then
@@ -88,9 +88,10 @@ Public Class CL_cmbStoreList
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub ShowFind()
-        Dim frm As New AD_frmPrintListed
+        Using frm As New AD_frmPrintListed
         With frm
             .IsMultiSelect = False
             .Listed.MenuID = MenuID
@@ -107,6 +108,7 @@ Public Class CL_cmbStoreList
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub MenuItemClick(sender As Object, e As EventArgs)
