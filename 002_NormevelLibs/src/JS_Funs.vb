@@ -155,7 +155,7 @@ Module JS_Funs
     End Sub
 
     Public Function JS_MsgBox(ByVal _Msg As String, ByVal _DialogResult As MsgBoxStyle, ByVal _Image As JS_MsgImage, ByVal _Button As JS_MsgButton) As System.Windows.Forms.DialogResult
-        Dim oMsg As JS_MsgShow = New JS_MsgShow
+        Using oMsg As JS_MsgShow = New JS_MsgShow
         With oMsg
             .Msg = _Msg
             .ButtonStyle = CType(_DialogResult, DialogResult)
@@ -169,6 +169,7 @@ Module JS_Funs
                 Return .ShowDialog()
             End If
         End With
+        End Using
     End Function
 
     Public Function JS_InputBox(ByVal _Msg As String, Optional ByVal _Title As String = "",
