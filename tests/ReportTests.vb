@@ -264,6 +264,16 @@ Public Class ReportTests
         StringAssert.EndsWith(": <Listed>; ", pl.TextSelected)
         Assert.IsTrue(pl.DataSave())
         Assert.AreEqual({True, True, False}, {listed("ADMIN"), listed("NV01"), listed("TU1")}, "the two codes picked")
+        ' Opened again and closed without a pick, the picker leaves the picked list in force.
+        AppSession.Answer(Function(f)
+                              Dim pick = TryCast(f, AD_frmPrintListed)
+                              If pick Is Nothing OrElse Not pick.Visible OrElse pick.DialogResult <> DialogResult.None Then Return False
+                              pick.JS_ActionBar1.btnClose.PerformClick()
+                              Return True
+                          End Function)
+        AppSession.CallPrivate(pl, "txtID_KeyDown", pl.txtID, New KeyEventArgs(Keys.F3))
+        Assert.IsTrue(pl.DataSave())
+        Assert.AreEqual({True, True, False}, {listed("ADMIN"), listed("NV01"), listed("TU1")}, "the two codes still picked")
         ' A typed pattern replaces the picked list.
         pl.txtID.Text = "NV*"
         Assert.IsTrue(pl.DataSave())

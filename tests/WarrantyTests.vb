@@ -129,6 +129,17 @@ Public Class WarrantyTests
         Assert.AreEqual(stock - 1, PartStock(), "the part leaves the parts store")
     End Sub
 
+    ''' <summary>A part row whose cost is still empty fails its sum, and the next rows are summed all the same.</summary>
+    <Test> Public Sub WorkAmountsAreSummedAfterARowWithNoCost()
+        Dim parts As New DataTable
+        For Each c In {"ItemQty", "UnitCost", "ServAmt"} : parts.Columns.Add(c, GetType(Decimal)) : Next
+        Dim calc As New JS_UnitAmt
+        Assert.Catch(Sub() calc.AmtCalc(parts.Rows.Add(2D, DBNull.Value, 0D), "ItemQty"))
+        Dim row = parts.Rows.Add(2D, 150000D, 0D)
+        calc.AmtCalc(row, "UnitCost")
+        Assert.AreEqual(300000D, row("ServAmt"))
+    End Sub
+
     <Test> Public Sub RetestRecordsTheTestResult()
         Dim r = Repaired("F", "1PRT", "WMT6KT")
         Dim f = Open(Of WM_frmRetest)("WC")
