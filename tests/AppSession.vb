@@ -19,6 +19,10 @@ Public Module AppSession
         JS_Common.JS_OutputName = user & "1"
         JS_Common.JS_BranchID = "CN01"
         JS_Common.JS_DesignMode = False
+        ' The program's culture, as Sub Main sets it before the login: en-US with day-first dates.
+        Dim culture As New Globalization.CultureInfo("en-US")
+        culture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
+        Thread.CurrentThread.CurrentCulture = culture
     End Sub
 
     ''' <summary>Signs in and loads the system lists, as the main window does after the login.</summary>
