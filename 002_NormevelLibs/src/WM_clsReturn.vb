@@ -203,9 +203,7 @@ Public Class WM_clsReturn
         If ListBind.Count <= 0 Then
             Return ListData.NewRow()
         Else
-            ' Position indexes ListData.Rows directly, so this holds only while ListBind's order
-            ' matches the table's, with no sort or filter.
-            Dim vRow As DataRow = ListData.Rows(ListBind.Position())
+            Dim vRow As DataRow = CType(ListBind.Current, DataRowView).Row
             If vRow.RowState = DataRowState.Deleted OrElse vRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows but also commits every other pending change in
                 ' ListData.
