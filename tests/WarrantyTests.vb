@@ -323,6 +323,36 @@ Public Class WarrantyTests
         Assert.AreEqual({1D, 0D}, {CDec(f.dgbGrid.GetRowCellValue(i, "ItemQtyC")), CDec(f.dgbGrid.GetRowCellValue(i, "ItemQtyD"))}, "returned / still held")
     End Sub
 
+    <Test> Public Sub SortedListsPrintAndSaveTheRowShown()
+        ' Each list is sorted against the order its find returns; the first row shown is the one acted on.
+        Dim w = NewReceipt("W"), x = NewReceipt("X")
+        Dim wr = Open(Of WM_frmReceipt)("WR")
+        AppSession.CallPrivate(wr, "DataFind", " WHERE (G.MRowID IN ('" & w.MRowID & "','" & x.MRowID & "'))")
+        ShowFirst(wr.dgvList, "EntryID", DevExpress.Data.ColumnSortOrder.Ascending)
+        wr.JS_ActionBar1.btnPrint.PerformClick()
+        Assert.AreEqual({w.MRowID}, Column("SELECT DISTINCT WRMRowID FROM zADMIN1_WM_prtReceipt"), "the receipt print")
+
+        Dim y = NewReceipt("Y"), z = NewReceipt("Z")
+        For Each r In {y, z} : Move(r, "WMT4TN", "WMT5SC") : Next
+        Dim serials = " WHERE (T.SeriNo IN ('" & y.Serials(0) & "','" & z.Serials(0) & "'))"
+        Dim ww = Open(Of WM_frmWork)("WW")
+        AppSession.CallPrivate(ww, "DataFind", serials)
+        ShowFirst(ww.dgvList, "WRID", DevExpress.Data.ColumnSortOrder.Descending)
+        ww.JS_ActionBar1.btnPrint.PerformClick()
+        Assert.AreEqual({z.Tickets(0)}, Column("SELECT DISTINCT WRowID FROM zADMIN1_WM_prtWork"), "the repair print")
+
+        For Each r In {y, z} : Repair(r.Tickets(0), "1PRT") : Move(r, "WMT5SC", "WMT6KT") : Next
+        Dim wc = Open(Of WM_frmRetest)("WC")
+        AppSession.CallPrivate(wc, "DataFind", serials)
+        ShowFirst(wc.dgvList, "WRID", DevExpress.Data.ColumnSortOrder.Descending)
+        wc.JS_ActionBar1.btnEdit.PerformClick()
+        wc.cmbTestID.EditValue = "RTS1"
+        wc.JS_ActionBar1.btnSave.PerformClick()
+        Assert.AreEqual(1, wc.iStatus, AppSession.Messages.LastOrDefault)
+        Assert.AreEqual({"", "RTS1"}, Column("SELECT IFNULL(TestID, '') FROM WM_tblWarranty WHERE WRowID IN (@Y, @Z) ORDER BY WRowID = @Z",
+                                            "@Y", y.Tickets(0), "@Z", z.Tickets(0)), "the retest saved")
+    End Sub
+
     ' ---- helpers ---------------------------------------------------------------------------------------------------
     Private Class Receipt
         Public MRowID, EntryID As String
@@ -396,6 +426,16 @@ Public Class WarrantyTests
     Private Shared Function Where(r As Receipt) As String()
         Proc("WM_spWarranty_Set", "@SessionID", "", "@iSession", 0)
         Return Sql("SELECT StoreID FROM WM_tblWarranty WHERE MRowID=@M ORDER BY iRow", "@M", r.MRowID).Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))).ToArray
+    End Function
+
+    ''' <summary>Sorts a list grid on a column and shows its first row.</summary>
+    Private Shared Sub ShowFirst(grid As DevExpress.XtraGrid.Views.Grid.GridView, field As String, order As DevExpress.Data.ColumnSortOrder)
+        grid.SortInfo.Add(New DevExpress.XtraGrid.Columns.GridColumnSortInfo(grid.Columns.ColumnByFieldName(field), order))
+        grid.FocusedRowHandle = 0
+    End Sub
+
+    Private Shared Function Column(text As String, ParamArray args() As Object) As Object()
+        Return Sql(text, args).Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray
     End Function
 
     Private Shared Function Closed(r As Receipt) As Integer
