@@ -24,16 +24,16 @@ Public Class IM_rptDebtTrial
             .VisibleIndex = 2
             ' The quantity and category columns must exist by these field names for the bands to
             ' fill.
-            .Columns.Add(dgbGrid.Columns("ItemQtyA"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyB"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyC"))
-            .Columns.Add(dgbGrid.Columns("ItemQtyD"))
+            If dgbGrid.Columns("ItemQtyA") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyA"))
+            If dgbGrid.Columns("ItemQtyB") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyB"))
+            If dgbGrid.Columns("ItemQtyC") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyC"))
+            If dgbGrid.Columns("ItemQtyD") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemQtyD"))
         End With
         Dim bgInfo As JS_HeaderBand = New JS_HeaderBand
         With bgInfo
             .Caption = "Thông tin thêm"
             .VisibleIndex = 3
-            .Columns.Add(dgbGrid.Columns("ItemCateName"))
+            If dgbGrid.Columns("ItemCateName") IsNot Nothing Then .Columns.Add(dgbGrid.Columns("ItemCateName"))
         End With
         dgbGrid.BandFixed.Caption = "Người nợ"
         dgbGrid.BandScroll.Caption = "Mặt hàng"
