@@ -239,13 +239,13 @@ Public Class AD_clsGridEditor
 
     ''' <summary>
     ''' An empty table yields a new row that is not in the table, so callers get default or
-    ''' DBNull values. Rows(Position) assumes the bound order matches the table order.
+    ''' DBNull values.
     ''' </summary>
     Public Function ListPosition() As DataRow
         If Me.ListData.Rows.Count <= 0 Then
             Return Me.ListData.NewRow
         Else
-            Dim drTmp As DataRow = Me.ListData.Rows(Me.ListBind.Position)
+            Dim drTmp As DataRow = CType(Me.ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows so the lookup can be retried. It also marks
             ' every other pending change in the table as accepted.
             If drTmp.RowState = DataRowState.Deleted OrElse drTmp.RowState = DataRowState.Detached Then
