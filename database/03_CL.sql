@@ -721,7 +721,7 @@ BEGIN
   UPDATE IGNORE CL_tblUserAllow SET EntryID = p_EntryID2 WHERE MenuID = UPPER(p_MenuID) AND EntryID = p_EntryID1;
 END$$
 
--- ---- import from the import tables (issue 17 fills z<OutputName>_<sheet> from Excel, every column as text) ---------
+-- ---- import from the import tables (Jx_Excel fills z<OutputName>_<sheet> from Excel, every column as text) ---------
 -- Every import table of the workstation (z<OutputName>_<sheet> of the user's sheets in YX_tblExcelField) that has the key column(s) p_Key1[, p_Key2] goes into p_Target: rows whose key
 -- exists are updated, the others inserted (p_NewKey, if given, gets a new CL_fnSeriID()); only columns that both
 -- tables have are copied. The rows imported are then shown through p_Find (its alias p_Alias) and the import tables

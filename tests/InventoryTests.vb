@@ -1,6 +1,6 @@
 Imports Normevel.Libs
 
-' The inventory vouchers and reports behind the login (issue 15): stores IMS1/IMS2, items IMUA (plain) and IMUB
+' The inventory vouchers and reports behind the login: stores IMS1/IMS2, items IMUA (plain) and IMUB
 ' (serials IMUB-1, IMUB-2) and object IMUO are this fixture's own rows; each test first removes the vouchers on its
 ' items, so runs start from no stock.
 <TestFixture, Apartment(Threading.ApartmentState.STA), NonParallelizable>
