@@ -81,8 +81,8 @@ Public Class AD_frmMain
         End With
     End Sub
     Private Sub ShowSyn()
-        Dim buell As New CL_clsOracleSyn
-        buell.RunTask()
+        Dim Syn As New CL_clsOracleSyn
+        Syn.RunTask()
     End Sub
 
     Private Sub Me_Activated(sender As Object, e As EventArgs) Handles Me.Activated
@@ -303,10 +303,10 @@ Public Class AD_frmMain
     End Sub
     Private Sub RunWorkerEnd(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgrWorker.RunWorkerCompleted
         ' Background thread, so it does not keep the process alive after the main form exits.
-        Dim buell As New Thread(AddressOf RunTask)
-        buell.IsBackground = True
-        buell.SetApartmentState(Threading.ApartmentState.MTA)
-        buell.Start()
+        Dim thdTask As New Thread(AddressOf RunTask)
+        thdTask.IsBackground = True
+        thdTask.SetApartmentState(Threading.ApartmentState.MTA)
+        thdTask.Start()
     End Sub
     Private Sub CallSkin()
         If Me.InvokeRequired Then
