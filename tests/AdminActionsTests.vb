@@ -61,6 +61,13 @@ Public Class AdminActionsTests
         f.JS_ActionBar1.btnSave.PerformClick()
         Assert.AreEqual("Mã Nhà máy/Đơn vị bị trùng.", JS_Common.JS_ErrorPro.GetError(f.txtBranchID))
         Assert.AreEqual(2, f.iStatus)
+        ' A save that fails on the way says why, and the entry stays open.
+        Dim fails As JS_ActionBar.OnClickSaveBef = Sub(sender, args) Throw New InvalidOperationException("Mất kết nối")
+        AddHandler f.JS_ActionBar1.ClickSaveBef, fails
+        f.JS_ActionBar1.btnSave.PerformClick()
+        RemoveHandler f.JS_ActionBar1.ClickSaveBef, fails
+        Assert.That(AppSession.Messages, Has.Some.Contain("Mất kết nối"))
+        Assert.AreEqual(2, f.iStatus)
         f.JS_ActionBar1.btnUndo.PerformClick()
         Assert.AreEqual(1, f.iStatus)
 

@@ -651,7 +651,7 @@ Public Class JS_ActionBar
         ' Me_KeyDown checks Enabled.
         Dim _Enabled As Boolean = btnSave.Enabled
         ' Any error from here on, whether in a ClickSaveBef or ClickSave handler, the checks or
-        ' DateLocked, jumps to Finish with no message shown. Finish then only restores the button.
+        ' DateLocked, jumps to Finish, which shows it and restores the button.
         On Error GoTo Finish    ' Bỏ qua Save
         btnSave.Enabled = False
         btnSave.Tag = ""
@@ -679,6 +679,7 @@ Public Class JS_ActionBar
         RaiseEvent ClickSave(btnSave, e)
 #End Region
 Finish:
+        If Err.Number <> 0 Then JS_MsgBox(Err.Description, vbYesNo, JS_MsgImage.Warning, JS_MsgButton.CancelOnly)
         ' Save is re-enabled only when there is no parent form or the form is still in an entry
         ' status (2 or 3). When the save moves the form back to 0 or 1, the button stays off.
         If PaForm Is Nothing OrElse PaForm.iStatus > 1 Then
